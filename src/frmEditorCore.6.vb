@@ -1,0 +1,82 @@
+Partial Public Class frmEditorCore
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Stores the pair in the next free row and advances the counter; registering the same pair
+    ''' twice uses two rows.
+    ''' </summary>
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpInterfaceAdmin_PLC, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpProductName, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpProductNamePLC, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpShift, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpShiftName, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpShiftNamePLC, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpShiftPLC, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+    Private Sub colAdd(ByRef adp As datMainCoreTableAdapters.adpQueryLibrary, ByRef dat As DataTable)
+        arrAdapter(arrcounter, 0) = adp
+        arrAdapter(arrcounter, 1) = dat
+        arrcounter = arrcounter + 1
+    End Sub
+
+
+    ''' <summary>
+    ''' Add and Remove use the same ToString text, so items are matched by string equality; removing
+    ''' an absent item does nothing. Other myStr values leave the list unchanged.
+    ''' </summary>
+    Private Sub chkTableAll_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTableAll.CheckedChanged
+        Try
+            If chkTableAll.Checked = True Then
+                Select Case myStr
+                    Case "ProductAdd"
+                        cmbTableSelect.Items.Add(datEditor.ItemSpecification.ToString)
+                        cmbTableSelect.Items.Add(datEditor.GroupItem.ToString)
+                        cmbTableSelect.Items.Add(datEditor.GroupMachine.ToString)
+
+                    Case "StoppageAdd"
+                        cmbTableSelect.Items.Add(datEditor.GroupMachine.ToString)
+                End Select
+            Else
+                Select Case myStr
+                    Case "ProductAdd"
+                        cmbTableSelect.Items.Remove(datEditor.ItemSpecification.ToString)
+                        cmbTableSelect.Items.Remove(datEditor.GroupItem.ToString)
+                        cmbTableSelect.Items.Remove(datEditor.GroupMachine.ToString)
+
+                    Case "StoppageAdd"
+                        cmbTableSelect.Items.Remove(datEditor.GroupMachine.ToString)
+                End Select
+            End If
+
+        Catch ex As Exception
+        End Try
+    End Sub
+
+End Class
