@@ -74,9 +74,9 @@ Public Class CWXConnections
             i = i + 1
             aConnectionKey = "SOFTWARE\\Syvodor Systems\\Interface"
             thisKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(aConnectionKey)
-            For i2 As Int32 = i To (thisKey.ValueCount - 1)
-                If Not thisKey.GetValue("Connection" & i) Is Nothing Then
-                    DeleteKey = "Connection" & i
+            For i2 As Int32 = i To thisKey.ValueCount
+                If Not thisKey.GetValue("Connection" & i2) Is Nothing Then
+                    DeleteKey = "Connection" & i2
                     removeRegKeyValue(DeleteKey)
                 End If
             Next

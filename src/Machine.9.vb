@@ -392,12 +392,12 @@ Err_Handler:
             ' weights. For example, 100000 gives 1, (100000 - 65535) \ 256 = 134 and 34465 - 134 *
             ' 256 = 161, since 1 * 65535 + 134 * 256 + 161 = 100000.
             Counter = Int(CounterValue) \ 65535
-            Me.WriteString(0) = Chr(Counter)
+            Me.ShiftQuantity(0) = Chr(Counter)
             Dim Remainder As System.Int64
             Dim tempp As System.Int64 = (Int(CounterValue) - Counter * 65535) \ 256
-            Me.WriteString(1) = Chr(tempp)
+            Me.ShiftQuantity(1) = Chr(tempp)
             Remainder = Int(CounterValue) - (Counter * 65535 + tempp * 256)
-            Me.WriteString(2) = Chr(Remainder)
+            Me.ShiftQuantity(2) = Chr(Remainder)
 
             Counter = Int(InCounterValue) \ 65535
             Me.ShiftInQuantity(0) = Chr(Counter)

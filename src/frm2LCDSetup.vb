@@ -242,10 +242,10 @@ Partial Public Class frm2LCDSetup
             mfrmScada.thisCommPort.Write(New String(thisCommandBuffer))
 
             'Wait for prompt reply
-            timeVariable = Timer
+            timeVariable = DateAndTime.Timer
             ' This is a half-second pause, with DoEvents keeping the form painting while it waits.
             lngWait = timeVariable + 0.5
-            Do Until Timer >= lngWait
+            Do Until DateAndTime.Timer >= lngWait
                 My.Application.DoEvents()
             Loop
 
@@ -772,10 +772,10 @@ PROC_ERR:
         mfrmScada.thisCommPort.Write(New String(thisCommandBuffer))
 
         'Wait for prompt reply
-        Dim TimeVariable As Double = Timer
+        Dim TimeVariable As Double = DateAndTime.Timer
         Dim lngWait As Double = TimeVariable + 0.5
         ' This busy wait has no DoEvents, so the form does not repaint for half a second.
-        While Timer < lngWait
+        While DateAndTime.Timer < lngWait
         End While
 
         'Send Comand and check if PLC ready reply
@@ -873,11 +873,11 @@ Write_PLC_again:
             mfrmScada.thisCommPort.Write(New String(thisCommandBuffer))
 
             Dim lngWait2 As Double
-            deTime = Timer
+            deTime = DateAndTime.Timer
             lngWait2 = deTime + 0.5
             ' This loop runs only while bytes are already waiting. With an empty buffer it falls
             ' straight through to ReadRFBytes.
-            Do While Timer < lngWait2 And mfrmScada.thisCommPort.BytesToRead > 0
+            Do While DateAndTime.Timer < lngWait2 And mfrmScada.thisCommPort.BytesToRead > 0
             Loop
 
             Comms1 = ""
@@ -955,9 +955,9 @@ Write_Category_PLC_again:
 
             'Update screen and wait
             Me.Refresh()
-            TimeVariable = Timer
+            TimeVariable = DateAndTime.Timer
             lngWait = TimeVariable + 0.5
-            While Timer < lngWait And mfrmScada.thisCommPort.BytesToRead > 0
+            While DateAndTime.Timer < lngWait And mfrmScada.thisCommPort.BytesToRead > 0
             End While
 
             Comms1 = mfrmScada.ReadRFBytes
@@ -1305,9 +1305,9 @@ ErrorHandler:
             mfrmScada.thisCommPort.Write(New String(thisCommandBuffer))
 
             'Wait for prompt reply
-            timeVariable = Timer
+            timeVariable = DateAndTime.Timer
             Dim lngWait As Double = timeVariable + 0.5
-            Do Until Timer >= lngWait
+            Do Until DateAndTime.Timer >= lngWait
             Loop
 
             'Send Comand and check if PLC ready reply
@@ -1334,7 +1334,7 @@ PROC_ERR:
 #Region "Procedures"
 
     Private Sub ButToggle_Click(sender As Object,
-                                e As EventArgs)
+                                e As EventArgs) Handles ButToggle.Click
 #Region "Declarations"
         Dim thisCommandBuffer(25) As Char
         Dim Comms1 As String
@@ -1513,9 +1513,9 @@ PROC_ERR:
             mfrmScada.thisCommPort.Write(New String(thisCommandBuffer))
 
             'Wait for prompt reply
-            timeVariable = Timer
+            timeVariable = DateAndTime.Timer
             Dim lngWait As Double = timeVariable + 0.5
-            Do Until Timer >= lngWait
+            Do Until DateAndTime.Timer >= lngWait
             Loop
 
             'Send Comand and check if PLC ready reply

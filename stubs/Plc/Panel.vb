@@ -1,0 +1,112 @@
+' Stand-in for one PLC panel (not the real device): its state, and its answers to the frames the
+' PC sends (layout in /work/shared/notes/protocol.md). Every reply is built from this state.
+Imports System.Text
+
+Public Class Panel
+    Public Slave As Integer
+    Public Counters(2) As Long                       ' out, input 1, input 2
+    Public CounterOn() As Boolean = {True, True, True} ' W frame: counters 0, 1, 3
+    Public Pos(3) As Integer                         ' panel knobs: product, category, shift, stoppage
+    Public ScadaPos(3) As Integer                    ' the SCADA values, same order
+    Public Enter, EnterSent As Boolean
+    Public PowerUp As Boolean = True
+    Public ShiftLed As Boolean
+    Public FrameLeds(1) As Boolean                   ' stoppage / shift-change LED asked by the last poll
+    Public Stoppages As Integer
+    Public Rate, Pending As Double                   ' pulses per second while running
+    Public Lcd(65551) As Byte                        ' text memory, 16 bytes per row
+    Public Header(12) As Byte                        ' D frame: 6 addresses high/low, category count
+    Public Categories(255) As Integer                ' Y frame: category IDs by entry number
+    Public Shared ReadOnly Latin1 As Encoding = Encoding.Latin1
+
+    Public Sub New(slave As Integer)
+        Me.Slave = slave
+        Array.Fill(Lcd, CByte(32))
+    End Sub
+
+    Public Sub Add(pulses As Long)
+        For i = 0 To 2
+            If CounterOn(i) Then Counters(i) = (Counters(i) + pulses) Mod (256L * 65535)
+        Next
+    End Sub
+
+    ' Returns the reply to a checked frame addressed to this panel, or Nothing for none.
+    Public Function Answer(f() As Byte) As Byte()
+        Dim cmd = ChrW(f(24))
+        Select Case cmd
+            Case "%"c, ":"c, "*"c, "+"c, "-"c, "#"c, "@"c
+                Return Poll(f, cmd)
+            Case "D"c : Array.Copy(f, 5, Header, 0, 13)
+            Case "X"c : Array.Fill(Lcd, CByte(32)) : Array.Clear(Categories)
+            Case "C"c : Array.Copy(f, 7, Lcd, (f(5) * 256 + f(6)) Mod 65536, 16)
+            Case "Y"c
+                For i = f(5) To Math.Min(CInt(f(6)), f(5) + 7)
+                    Dim j = 7 + 2 * (i - f(5))
+                    Categories(i) = f(j) * 256 + f(j + 1)
+                Next
+            Case "Z"c : Return Latin1.GetBytes("<^>" & ChrW(Slave) & "Z" & Latin1.GetString(Header, 0, 12))
+            Case "A"c : Return Row(f(5) * 256 + f(6))
+            Case "S"c : Slave = f(5)
+            Case "W"c
+                For i = 0 To 2 : CounterOn(i) = f(5 + i) <> 0 : Next
+            Case "E"c : ShiftLed = False
+            Case "H"c : PowerUp = False
+            Case "G"c, "R"c, "B"c
+            Case Else : Return Nothing
+        End Select
+        ' The program checks X and Y replies for more than two characters starting "OK".
+        Return Latin1.GetBytes("OK" & cmd)
+    End Function
+
+    Public Function Row(n As Integer) As Byte()
+        Dim r(15) As Byte
+        Array.Copy(Lcd, (n * 16) Mod 65536, r, 0, 16)
+        Return r
+    End Function
+
+    Private Function Poll(f() As Byte, cmd As Char) As Byte()
+        Dim r(32) As Byte, taken = cmd = "#"c OrElse cmd = "@"c
+        If taken Then
+            For i = 0 To 2
+                Counters(i) = If(cmd = "#"c, f(5 + 3 * i) * 65535L + f(6 + 3 * i) * 256 + f(7 + 3 * i), 0)
+            Next
+        End If
+        ' An Enter the PC has seen is accepted by "*"/"+" (classified) or by the reset-Enter flag.
+        If EnterSent AndAlso (cmd = "*"c OrElse cmd = "+"c OrElse f(16) = 1) Then
+            Enter = False
+            If cmd = "*"c OrElse cmd = "+"c Then ScadaPos(1) = Pos(1) : ScadaPos(3) = Pos(3)
+            If f(16) = 1 Then ScadaPos(2) = Pos(2)
+        End If
+        If f(22) = 1 Then ScadaPos(0) = f(20) : ScadaPos(2) = f(21)
+        FrameLeds(0) = f(14) = 1 OrElse f(17) = 1
+        FrameLeds(1) = f(15) = 1 OrElse f(18) = 1
+        Latin1.GetBytes("<^>", 0, 3, r, 0)
+        r(3) = CByte(Slave)
+        For i = 0 To 2
+            Dim v = Counters(i), top = v \ 65535, rest = v - top * 65535, at = If(i = 2, 25, 4 + 3 * i)
+            r(at) = CByte(rest Mod 256) : r(at + 1) = CByte(rest \ 256) : r(at + 2) = CByte(top)
+        Next
+        For k = 0 To 3
+            r(10 + 2 * k) = CByte(Pos(k) And 255) : r(11 + 2 * k) = CByte(ScadaPos(k) And 255)
+        Next
+        r(18) = B(Enter) : r(19) = B(taken) : r(20) = B(PowerUp) : r(21) = CByte(Stoppages And 255)
+        r(22) = B(FrameLeds(0)) : r(23) = B(ShiftLed OrElse FrameLeds(1)) : r(24) = f(19)
+        r(28) = 48 : r(29) = B(PowerUp) : r(30) = 40 : r(31) = 48 : r(32) = 41
+        EnterSent = Enter
+        Dim x As Byte = 0
+        For Each c In r : x = x Xor c : Next
+        r(31) = x
+        Return r
+    End Function
+
+    Private Shared Function B(v As Boolean) As Byte
+        Return If(v, CByte(1), CByte(0))
+    End Function
+
+    Public Function Status() As String
+        Return $"status slave={Slave} out={Counters(0)} in1={Counters(1)} in2={Counters(2)} product={Pos(0)}/{ScadaPos(0)} " &
+            $"category={Pos(1)}/{ScadaPos(1)} shift={Pos(2)}/{ScadaPos(2)} stoppage={Pos(3)}/{ScadaPos(3)} enter={B(Enter)} " &
+            $"powerup={B(PowerUp)} stopled={B(FrameLeds(0))} shiftled={B(ShiftLed OrElse FrameLeds(1))} rate={Rate} " &
+            $"stoppages={Stoppages} on={B(CounterOn(0))},{B(CounterOn(1))},{B(CounterOn(2))} header={String.Join(",", Header)}"
+    End Function
+End Class
