@@ -171,7 +171,8 @@ dialerror:
             sData(21) = Chr(.SCADAShift)
             sData(22) = Chr(If(.ProductSetByUser, 1, 0))
             sData(23) = "("
-            sData(24) = .ThisCommand
+            ' "%" speeds up the restart while the machine has had no reply (see DoMachine).
+            sData(24) = If(.LinkLoss Or .ThisCommand = "", "%", .ThisCommand)
             sData(25) = ")"
             sData(4) = Chr(.CRC_Send(sData, 25))
             .NumberOFPacketsTX = (.NumberOFPacketsTX + 1) Mod 256
@@ -182,8 +183,10 @@ dialerror:
     End Sub
 
     ''' <summary>
-    ''' Waits up to half a second for a reply, then reads until the line is quiet for 50 ms.
-    ''' Returns what came ("" for nothing) and keeps it char by char in myBuffer.
+    ''' Waits up to half a second for a reply, then reads until the line is quiet for 50 ms,
+    ''' letting the window work meanwhile. Returns what came ("" for nothing) and keeps it char
+    ''' by char in myBuffer.
+
     ''' </summary>
     Public Function ReadRFBytes() As String
         Dim sReply As String = ""
@@ -196,6 +199,7 @@ dialerror:
             ElseIf myWatch.ElapsedMilliseconds - lastByte > If(sReply = "", 500, 50) Then
                 Exit Do
             End If
+            My.Application.DoEvents()
             Threading.Thread.Sleep(5)
         Loop
         For i As Integer = 0 To 32

@@ -1,0 +1,106 @@
+Imports System.Threading
+
+''' <summary>
+''' Starts the program's main form once for the tests that need the database and the PLC panel
+''' stand-ins (stubs/start): the connect dialog is answered with a saved connection to
+''' 127.0.0.1 (MIBEZO_SQL_PORT), and the form runs its own message loop on a thread of its own.
+''' Test code that touches the program runs on that thread through OnUi.
+''' </summary>
+Public Class ProgramFixture
+    Implements IDisposable
+
+    Public Scada As frmScada
+    Public ReadOnly State As String = If(Environment.GetEnvironmentVariable("MIBEZO_STATE"), "/tmp/mibezo-state")
+
+    Public Sub New()
+        ' The program opens its port (COM7) relative to the folder it runs in: the repository root.
+        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until IO.File.Exists(IO.Path.Combine(root, "MibeZo.sln"))
+            root = IO.Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Environment.CurrentDirectory = root
+        Dim sPort As String = Environment.GetEnvironmentVariable("MIBEZO_SQL_PORT")
+        Dim thisConnections As New CWXConnections
+        thisConnections.Load(True)
+        thisConnections.Save("127.0.0.1" & If(String.IsNullOrEmpty(sPort), "", "," & sPort), "BSContainers", "SQL", "scada", "scada", "")
+
+        Dim ready As New ManualResetEvent(False)
+        Dim ui As New Thread(Sub()
+                                 WhenShown(Of frmConnect)(Sub(f) f.comOK.PerformClick())
+                                 Scada = New frmScada
+                                 AddHandler Scada.Shown, Sub() ready.Set()
+                                 Application.Run(Scada)
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        If Not ready.WaitOne(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the main window did not open")
+    End Sub
+
+    Public Function OnUi(Of T)(ByVal work As Func(Of T)) As T
+        Return CType(Scada.Invoke(work), T)
+    End Function
+
+    Public Sub OnUi(ByVal work As Action)
+        Scada.Invoke(work)
+    End Sub
+
+    ''' <summary>
+    ''' Run on the UI thread before code that shows a dialog: once a form of type TForm is open,
+    ''' answer runs on it (from inside the dialog's own message loop).
+    ''' </summary>
+    Public Shared Sub WhenShown(Of TForm As Form)(ByVal answer As Action(Of TForm))
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler watch.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If TypeOf f Is TForm AndAlso f.Visible Then
+                                           watch.Stop()
+                                           answer(CType(f, TForm))
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        watch.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Sends one operator line to the PLC panel stand-in and, for "status", returns its answer.
+    ''' </summary>
+    Public Function Panel(ByVal line As String) As String
+        Dim log As String = IO.Path.Combine(State, "plc.log")
+        Dim before As Long = New IO.FileInfo(log).Length
+        IO.File.AppendAllText(IO.Path.Combine(State, "plc.in"), line & vbLf)
+        If Not line.StartsWith("status") Then Return ""
+        For i As Integer = 1 To 50
+            Thread.Sleep(100)
+            Using s As New IO.FileStream(log, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                s.Seek(before, IO.SeekOrigin.Begin)
+                For Each l As String In New IO.StreamReader(s).ReadToEnd().Split(ChrW(10))
+                    If l.Contains("status slave=") Then Return l
+                Next
+            End Using
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Polls a condition on the UI thread until it holds or the time runs out.
+    ''' </summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            If OnUi(condition) Then Return True
+            Thread.Sleep(200)
+        Loop While Now < until
+        Return False
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Scada IsNot Nothing Then OnUi(Sub() Scada.Close())
+    End Sub
+End Class
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
