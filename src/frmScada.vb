@@ -66,7 +66,7 @@ Public Class frmScada
     ''' READONLY ones when this PC has none). A live workstation opens the machines' port first,
     ''' since dialogs shown while loading let the poll timer run.
     ''' </summary>
-    Private Sub LoadMachines()
+    Friend Sub LoadMachines()
         Dim ds As New DataSet
         Dim myAdapter As New SqlDataAdapter("SELECT InterfaceAdmin.PCName, InterfaceAdmin_PLC.PLCID, GroupMachine.GroupName, InterfaceAdmin_PLC.MachineName, " & _
             "InterfaceAdmin_PLC.CensorConstant, InterfaceAdmin_PLC.MeasuringUnit, InterfaceAdmin_PLC.SlaveNumber, InterfaceAdmin_PLC.ScadaRunInterval, " & _
