@@ -70,7 +70,7 @@ Public Class Shift
             SQLString = SQLString & "WHERE [ShiftNameID] = " & Me.ShiftNameID & " "
             SQLCommand = New System.Data.SqlClient.SqlCommand _
                     (SQLString, conCore)
-            SQLCommand.ExecuteReader()
+            SQLCommand.ExecuteNonQuery()
         Catch esave As Exception
             MsgBox(esave.Message, MsgBoxStyle.Critical, esave.Source.ToString & " - ShiftsLoad")
         End Try

@@ -17,6 +17,11 @@ Public Class Panel
     Public Lcd(65551) As Byte                        ' text memory, 16 bytes per row
     Public Header(12) As Byte                        ' D frame: 6 addresses high/low, category count
     Public Categories(255) As Integer                ' Y frame: category IDs by entry number
+    Public Factors() As Double = {1, 1, 1}           ' G frame: sensor factors 0, 1, 3
+    Public Box(10) As Byte                           ' S frame bytes 6-16: debounce ms/5, display, siren, -, debounce ports
+    Public Screen As Char = "H"c                     ' B frame: maintenance screen shown (H = normal)
+    Public Display As Integer                        ' counter on the display (0, 1, 3); B "0" toggles it
+    Public Off As Boolean                            ' switched off: answers nothing
     Public Shared ReadOnly Latin1 As Encoding = Encoding.Latin1
 
     Public Sub New(slave As Integer)
@@ -33,6 +38,7 @@ Public Class Panel
     ' Returns the reply to a checked frame addressed to this panel, or Nothing for none.
     Public Function Answer(f() As Byte) As Byte()
         Dim cmd = ChrW(f(24))
+        If Off Then Return Nothing
         Select Case cmd
             Case "%"c, ":"c, "*"c, "+"c, "-"c, "#"c, "@"c
                 Return Poll(f, cmd)
@@ -46,12 +52,16 @@ Public Class Panel
                 Next
             Case "Z"c : Return Latin1.GetBytes("<^>" & ChrW(Slave) & "Z" & Latin1.GetString(Header, 0, 12))
             Case "A"c : Return Row(f(5) * 256 + f(6))
-            Case "S"c : Slave = f(5)
+            Case "S"c : Slave = f(5) : Array.Copy(f, 6, Box, 0, 11) : Display = f(12)
             Case "W"c
                 For i = 0 To 2 : CounterOn(i) = f(5 + i) <> 0 : Next
             Case "E"c : ShiftLed = False
             Case "H"c : PowerUp = False
-            Case "G"c, "R"c, "B"c
+            Case "G"c
+                For i = 0 To 2 : Factors(i) = CInt(String.Concat(f.Skip(5 + 6 * i).Take(6))) / 1000 : Next
+            Case "R"c : PowerUp = True : Screen = "H"c
+            Case "B"c
+                If f(5) = 48 Then Display = If(Display = 0, 1, If(Display = 1, 3, 0)) Else Screen = ChrW(f(5))
             Case Else : Return Nothing
         End Select
         ' The program checks X and Y replies for more than two characters starting "OK".
@@ -107,6 +117,7 @@ Public Class Panel
         Return $"status slave={Slave} out={Counters(0)} in1={Counters(1)} in2={Counters(2)} product={Pos(0)}/{ScadaPos(0)} " &
             $"category={Pos(1)}/{ScadaPos(1)} shift={Pos(2)}/{ScadaPos(2)} stoppage={Pos(3)}/{ScadaPos(3)} enter={B(Enter)} " &
             $"powerup={B(PowerUp)} stopled={B(FrameLeds(0))} shiftled={B(ShiftLed OrElse FrameLeds(1))} rate={Rate} " &
-            $"stoppages={Stoppages} on={B(CounterOn(0))},{B(CounterOn(1))},{B(CounterOn(2))} header={String.Join(",", Header)}"
+            $"stoppages={Stoppages} on={B(CounterOn(0))},{B(CounterOn(1))},{B(CounterOn(2))} header={String.Join(",", Header)} " &
+            $"screen={Screen} display={Display} factors={String.Join(",", Factors.Select(Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture)))} box={String.Join(",", Box)} off={B(Off)}"
     End Function
 End Class

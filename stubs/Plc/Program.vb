@@ -7,6 +7,7 @@
 '   count <slave> <n>                 add n pulses at once
 '   product|category|shift|stoppage <slave> <pos>   turn a knob (shift also lights the shift LED)
 '   enter <slave>                     press Enter;  powerup <slave>  power-up flag back on
+'   off <slave> / on <slave>          switch the panel off (it answers nothing) and on again
 '   status <slave>                    print the panel state as one line;  row <slave> <n>  print LCD row n
 '   quit
 ' Stdout logs each frame received and each reply.
@@ -80,6 +81,8 @@ Module Program
                 Case "stoppage" : p.Pos(3) = CInt(n)
                 Case "enter" : p.Enter = True
                 Case "powerup" : p.PowerUp = True
+                Case "off" : p.Off = True
+                Case "on" : p.Off = False
                 Case "status" : Console.WriteLine(p.Status())
                 Case "row" : Console.WriteLine($"row slave={p.Slave} {n}: {Panel.Latin1.GetString(p.Row(CInt(n)))}")
                 Case Else : Say($"unknown line '{line}'")
@@ -128,7 +131,7 @@ Module Program
             Dim p = Panels.Find(Function(q) q.Slave = f(3))
             If p Is Nothing Then Say($"ignored {what}: no such slave") : Return Nothing
             Dim reply = p.Answer(f)
-            If reply Is Nothing Then Say($"ignored {what}: unknown command") : Return Nothing
+            If reply Is Nothing Then Say($"ignored {what}: {If(p.Off, "panel off", "unknown command")}") : Return Nothing
             Say($"{what} -> {If(reply.Length = 33, $"poll reply out={p.Counters(0)} enter={reply(18)} powerup={reply(20)}", $"'{Panel.Latin1.GetString(reply)}'")}")
             Return reply
         End SyncLock
