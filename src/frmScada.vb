@@ -59,6 +59,8 @@ Public Class frmScada
             timerMachine.Enabled = False
             startMsgBox(ex.Message, "Connecting to Core_" & sDatabase, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        ' Mono leaves the form disabled by the dialogs shown from its own Load.
+        Me.Enabled = True
     End Sub
 
     ''' <summary>

@@ -1,0 +1,265 @@
+Imports System.Data.SqlClient
+Imports System.Drawing
+Imports System.Linq
+
+''' <summary>
+''' The data editor (frmEditorCore), opened from the main window's "Data Editor" menu and driven
+''' through its tree, buttons, lists and grids; the rules its saves rest on.
+''' </summary>
+<Collection("Program")>
+Public Class EditorTests
+    Private ReadOnly Program As ProgramFixture
+
+    Public Sub New(ByVal fixture As ProgramFixture)
+        Program = fixture
+    End Sub
+
+    ''' <summary>Runs SQL of the test's own beside the program and returns the first value.</summary>
+    Private Function Sql(ByVal text As String, ParamArray values() As Object) As Object
+        Using con As New SqlConnection(Program.OnUi(Function() conCore.ConnectionString))
+            con.Open()
+            Dim cmd As New SqlCommand(text, con)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Opens the editor as the main form's menu does and opens the named tree node.</summary>
+    Private Function OpenEditor(ByVal node As String) As frmEditorCore
+        ' A pooled connection that carried a committed transaction is refused by the stand-in's
+        ' next one (an open problem there), so the editor gets a connection of its own.
+        SqlConnection.ClearAllPools()
+        Return Program.OnUi(Function()
+                                Program.Scada.mnuDataEditor.PerformClick()
+                                Dim ed = Application.OpenForms.OfType(Of frmEditorCore)().Last()
+                                OpenNode(ed, ed.treeMain, node)
+                                Return ed
+                            End Function)
+    End Function
+
+    ''' <summary>
+    ''' Selects a node and takes "Open" from its context menu, opened as a right-click opens it (the
+    ''' WM_CONTEXTMENU message: Mono only sets SourceControl, which mnuOpen reads, on that path).
+    ''' </summary>
+    Private Shared Sub OpenNode(ByVal ed As frmEditorCore, ByVal tree As TreeView, ByVal text As String)
+        Dim all As New List(Of TreeNode)
+        Dim walk As Action(Of TreeNodeCollection) = Sub(nodes)
+                                                        For Each n As TreeNode In nodes
+                                                            all.Add(n) : walk(n.Nodes)
+                                                        Next
+                                                    End Sub
+        walk(tree.Nodes)
+        tree.SelectedNode = all.First(Function(n) n.Text = text)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {Message.Create(tree.Handle, &H7B, tree.Handle, New IntPtr(-1))})
+        ed.mnuOpen.PerformClick()
+        ed.ContextMenu1.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal dialog titled caption (message box or input box) with reply, typing
+    ''' text into an input box first.
+    ''' </summary>
+    Private Shared Sub Answer(ByVal caption As String, ByVal reply As DialogResult, Optional ByVal text As String = Nothing)
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler watch.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Visible AndAlso f.Modal AndAlso f.Text = caption Then
+                                           watch.Stop()
+                                           If text IsNot Nothing Then f.Controls.OfType(Of TextBox)().First().Text = text
+                                           f.DialogResult = reply
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        watch.Start()
+    End Sub
+
+    ''' <summary>The texts of the non-modal messages shown so far; closes them.</summary>
+    Private Shared Function Messages() As String
+        Dim shown = Application.OpenForms.OfType(Of frmMessage)().ToList()
+        Dim all As String = String.Join(" | ", shown.Select(Function(m) m.Label1.Text))
+        shown.ForEach(Sub(m) m.Close())
+        Return all
+    End Function
+
+    Private Shared Function Items(ByVal list As ListBox) As List(Of String)
+        Return list.Items.Cast(Of Object)().Select(Function(o) list.GetItemText(o)).ToList()
+    End Function
+
+    Private Shared Sub Pick(ByVal list As ListBox, ByVal startsWith As String)
+        list.ClearSelected()
+        list.SelectedIndex = Items(list).FindIndex(Function(s) s.StartsWith(startsWith))
+    End Sub
+
+    ''' <summary>
+    ''' Changes a value of the row (key column = key) of the table the grid shows, as typing into
+    ''' its cell does. (Mono's DataGridView makes no columns when only bindSource.DataMember
+    ''' changes, so the rows are reached through bindSource.)
+    ''' </summary>
+    Private Shared Sub Edit(ByVal ed As frmEditorCore, ByVal key As String, ByVal keyValue As Object, ByVal column As String, ByVal value As Object)
+        Dim row = ed.bindSource.List.Cast(Of DataRowView)().First(Function(r) Equals(r(key), keyValue))
+        row.BeginEdit()
+        row(column) = value
+        row.EndEdit()
+    End Sub
+
+    Private Sub Close(ByVal ed As frmEditorCore)
+        Program.OnUi(Sub()
+                         ed.Close()
+                         Messages()
+                     End Sub)
+    End Sub
+
+    Private Function ErrorsForm() As frmErrors
+        Return Program.OnUi(Function() Application.OpenForms.OfType(Of frmErrors)().Last())
+    End Function
+
+    Private Function Ids(ByVal f As frmErrors) As List(Of Integer)
+        Return Program.OnUi(Function() f.DataGridErrors.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToList())
+    End Function
+
+    <Fact>
+    Public Sub ErrorLogShowsTheLatestRowsOneDayUntilADateAndATimeSpan()
+        Sql("INSERT INTO Errors ([Procedure], TimeHappened, ErrorCode, SlaveNumber) VALUES ('EditorTests', '2001-02-03 10:00', 'early', 9), ('EditorTests', '2001-02-03 12:00', 'late', 9)")
+        Dim early As Integer = CInt(Sql("SELECT MIN(ErrorID) FROM Errors WHERE [Procedure] = 'EditorTests'"))
+        Dim ed = OpenEditor("Error Evaluation")
+        Try
+            Dim f = ErrorsForm()
+            Program.OnUi(Sub()
+                             Assert.False(ed.SplitContainer1.Visible)
+                             f.numUpDown.Value = 2
+                             f.cmbView.PerformClick()
+                         End Sub)
+            Dim latest = Ids(f)
+            Assert.Equal(2, latest.Count)
+            Assert.Equal(CInt(Sql("SELECT MAX(ErrorID) FROM Errors")), latest(0))
+            Assert.True(latest(0) > latest(1))
+
+            Program.OnUi(Sub()
+                             f.DTPStart.Value = New Date(2001, 2, 3)
+                             f.rbutDate.Checked = True
+                         End Sub)
+            Assert.Equal({early, early + 1}, Ids(f))
+
+            Program.OnUi(Sub()
+                             f.rbutUntilDate.Checked = True
+                             f.DTPStart.Value = New Date(2001, 2, 1)
+                             f.DTPEnd.Value = New Date(2001, 2, 4)
+                             f.cmbView.PerformClick()
+                         End Sub)
+            Assert.Equal({early, early + 1}, Ids(f))
+
+            Program.OnUi(Sub()
+                             f.RadioButton1.Checked = True
+                             f.DTPStart.Value = New Date(2001, 2, 3, 11, 0, 0)
+                             f.DTPEnd.Value = New Date(2001, 2, 3, 13, 0, 0)
+                             f.cmbView.PerformClick()
+                         End Sub)
+            Assert.Equal({early + 1}, Ids(f))
+            Program.OnUi(Sub() f.cmdGoBack.PerformClick())
+            Assert.True(Program.OnUi(Function() ed.SplitContainer1.Visible))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM Errors WHERE [Procedure] = 'EditorTests'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ErrorLogDeletesTheChosenRowThenAllRowsShown()
+        Sql("INSERT INTO Errors ([Procedure], TimeHappened, ErrorCode, SlaveNumber) VALUES ('EditorPurge', '2001-03-05 10:00', 'a', 9), ('EditorPurge', '2001-03-05 10:01', 'b', 9), ('EditorPurge', '2001-03-05 10:02', 'c', 9)")
+        Dim ed = OpenEditor("Error Evaluation")
+        Try
+            Dim f = ErrorsForm()
+            Program.OnUi(Sub()
+                             f.RadioButton1.Checked = True
+                             f.DTPStart.Value = New Date(2001, 3, 5, 9, 0, 0)
+                             f.DTPEnd.Value = New Date(2001, 3, 5, 11, 0, 0)
+                             f.cmbView.PerformClick()
+                         End Sub)
+            Dim shown = Ids(f)
+            Assert.Equal(3, shown.Count)
+            Program.OnUi(Sub()
+                             f.DataGridErrors.CurrentCell = f.DataGridErrors.Rows(1).Cells(0)
+                             f.cmdDelError.PerformClick()
+                         End Sub)
+            Assert.Equal({shown(0), shown(2)}, Ids(f))
+            Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM Errors WHERE [Procedure] = 'EditorPurge'")))
+
+            Program.OnUi(Sub() f.cmdDeleteAll.PerformClick())
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Errors WHERE [Procedure] = 'EditorPurge'")))
+            Assert.Empty(Ids(f))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM Errors WHERE [Procedure] = 'EditorPurge'")
+        End Try
+    End Sub
+
+    ''' <summary>Edits one cell of the row whose key column holds key in the open grid and saves it.</summary>
+    Private Sub EditAndSave(ByVal ed As frmEditorCore, ByVal key As String, ByVal keyValue As Object, ByVal column As String, ByVal value As Object)
+        Program.OnUi(Sub()
+                         Edit(ed, key, keyValue, column, value)
+                         ed.butUpdate.PerformClick()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlcAndScadaAdminGridsSaveTheirEdits()
+        Dim ed = OpenEditor("PLC Admin")
+        Try
+            EditAndSave(ed, "MachineName", "Press3", "ScreenDumpInterval", 7)
+            Assert.Equal(7, CInt(Sql("SELECT ScreenDumpInterval FROM InterfaceAdmin_PLC WHERE MachineName = 'Press3'")))
+            Assert.Contains("Update successful", Program.OnUi(Function() Messages()))
+            EditAndSave(ed, "MachineName", "Press3", "ScreenDumpInterval", 0)
+            Assert.Equal(0, CInt(Sql("SELECT ScreenDumpInterval FROM InterfaceAdmin_PLC WHERE MachineName = 'Press3'")))
+
+            Program.OnUi(Sub() OpenNode(ed, ed.treeMain, "SCADA Admin"))
+            EditAndSave(ed, "MachineName", "Press3", "WirelessWarningSMSNumber", "0821234567")
+            Assert.Equal("0821234567", Sql("SELECT WirelessWarningSMSNumber FROM InterfaceAdmin WHERE MachineName = 'Press3'"))
+        Finally
+            Close(ed)
+            Sql("UPDATE InterfaceAdmin SET WirelessWarningSMSNumber = '' WHERE MachineName = 'Press3'")
+            Sql("UPDATE InterfaceAdmin_PLC SET ScreenDumpInterval = 0 WHERE MachineName = 'Press3'")
+        End Try
+    End Sub
+
+    ''' <summary>Opens an Add view from the overview node and picks the machine (or group) in the combo.</summary>
+    Private Sub OpenAddView(ByVal ed As frmEditorCore, ByVal node As String, ByVal choice As String)
+        Program.OnUi(Sub()
+                         OpenNode(ed, ed.treeMain, node)
+                         ed.butAdd.PerformClick()
+                         ed.cmbData.SelectedIndex = ed.cmbData.FindStringExact(choice)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShiftNamesAndShiftsAreTakenFromAMachineAndGivenBack()
+        Dim ed = OpenEditor("Shift names")
+        Try
+            For Each v In {New With {.Node = "Shift names", .Item = "Team C , 4", .Table = "ShiftNamePLC WHERE PLCID = 3 AND ShiftNameID = 4"},
+                           New With {.Node = "Shifts", .Item = "Night , 3", .Table = "ShiftPLC WHERE PLCID = 3 AND ShiftID = 3"}}
+                OpenAddView(ed, v.Node, "Press3")
+                Program.OnUi(Sub()
+                                 Assert.Empty(Items(ed.lstOut))
+                                 Pick(ed.lstIn, v.Item)
+                                 Answer("Update Table?", DialogResult.Yes)
+                                 ed.butOut.PerformClick()
+                             End Sub)
+                Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM " & v.Table)))
+                Program.OnUi(Sub()
+                                 ed.cmbData.SelectedIndex = ed.cmbData.FindStringExact("Press3")
+                                 Assert.Equal({v.Item}, Items(ed.lstOut))
+                                 Pick(ed.lstOut, v.Item)
+                                 Answer("Update Table?", DialogResult.Yes)
+                                 ed.butIn.PerformClick()
+                             End Sub)
+                Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM " & v.Table)))
+            Next
+        Finally
+            Close(ed)
+            Sql("INSERT IGNORE INTO ShiftNamePLC VALUES (3, 4)")
+            Sql("INSERT IGNORE INTO ShiftPLC VALUES (3, 3)")
+        End Try
+    End Sub
+End Class
