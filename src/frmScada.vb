@@ -44,8 +44,6 @@ Public Class frmScada
         sUID = thisConnect.cboLogonUserName.Text
         sPassword = thisConnect.txtLogonPassword.Text
         thisConnect.Dispose()
-        ' Mono leaves a form disabled by a dialog shown during its Load.
-        Me.Enabled = True
         PCName = Environment.MachineName
         ToolStripStatusLabel1.Text = sServer & " - Core_" & sDatabase
         ToolStripStatusLabel2.Text = PCName
