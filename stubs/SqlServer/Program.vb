@@ -35,7 +35,7 @@ Public Class Session
     Dim fmtOnly, browse, noCount As Boolean
 
     Sub New(c As TcpClient)
-        client = c : ns = c.GetStream()
+        client = c : c.NoDelay = True : ns = c.GetStream()
     End Sub
 
     Sub Run()
