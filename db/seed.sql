@@ -90,21 +90,23 @@ INSERT INTO Errors (`Procedure`, TimeHappened, ErrorCode, SlaveNumber, StopStatu
  ('SaveClockWorksStoppage (Line-0)', '2024-01-02 14:01:00', 'Timeout expired', 1, 'False', 'True');
 
 -- Press3's shifts of the day the data is loaded: Morning, Afternoon (running), Night not yet begun
+-- (the shift day begins with the 06:00 changeover shift, so before 06:00 it is yesterday)
+SET @day = CURDATE() - INTERVAL (HOUR(NOW()) < 6) DAY;
 INSERT INTO RealTimeUpdate_Press3 (RealtimeUpdateID, effPeriod, PeriodStart, ShiftPOS, SCADALastRecord,
   ShiftNameID, InQuantity, InQuantity2, OutQuantity, Stoppages, TotalRunTime, TotalStopTime, TotalMinutes,
   RunStop, ClockworksRec) VALUES
- (1, CURDATE() + INTERVAL 6 HOUR, CURDATE() + INTERVAL 6 HOUR, 1, CURDATE() + INTERVAL 14 HOUR, 2, 2481, 31, 2440, 2, 425, 55, 480, 'Stopped', 0),
- (2, CURDATE() + INTERVAL 14 HOUR, CURDATE() + INTERVAL 14 HOUR, 2, CURDATE() + INTERVAL 16 HOUR, 3, 1204, 9, 1190, 1, 105, 15, 120, 'Run', 1),
- (3, CURDATE() + INTERVAL 22 HOUR, CURDATE() + INTERVAL 22 HOUR, 3, NULL, 4, 0, 0, 0, 0, 0, 0, 0, NULL, 0);
+ (1, @day + INTERVAL 6 HOUR, @day + INTERVAL 6 HOUR, 1, @day + INTERVAL 14 HOUR, 2, 2481, 31, 2440, 2, 425, 55, 480, 'Stopped', 0),
+ (2, @day + INTERVAL 14 HOUR, @day + INTERVAL 14 HOUR, 2, @day + INTERVAL 16 HOUR, 3, 1204, 9, 1190, 1, 105, 15, 120, 'Run', 1),
+ (3, @day + INTERVAL 22 HOUR, @day + INTERVAL 22 HOUR, 3, NULL, 4, 0, 0, 0, 0, 0, 0, 0, NULL, 0);
 INSERT INTO Quantity_Press3 (RealTimeUpdateID, StartTime, GroupItemID, InQuantity, InQuantity2, OutQuantity)
- SELECT q.r, CURDATE() + INTERVAL q.h MINUTE, gi.GroupItemID, q.o + q.i2 + 5, q.i2, q.o FROM GroupItem gi,
+ SELECT q.r, @day + INTERVAL q.h MINUTE, gi.GroupItemID, q.o + q.i2 + 5, q.i2, q.o FROM GroupItem gi,
  (SELECT 1 r, 360 h, 'Bracket A10' item, 20 i2, 1500 o UNION ALL SELECT 1, 700, 'Hinge C5', 11, 940
   UNION ALL SELECT 2, 840, 'Hinge C5', 9, 1190) q
  WHERE gi.Groupname = 'Press Line 3' AND gi.ItemNumber = q.item;
 -- Stoppages: a stop row (StoppageStatus 1) and the start row that ends it (JoinInt = stop row)
 INSERT INTO LoggedData_Press3 (LoggedID, RealtimeUpdateID, TimeLog, StoppageStatus, JoinInt, CategoryID,
   GroupDelayID, GroupItemID, ShiftNumber, StoppageAccepted)
- SELECT s.id, s.r, CURDATE() + INTERVAL s.m MINUTE, s.st, s.j, d.CategoryID, d.GroupDelayID,
+ SELECT s.id, s.r, @day + INTERVAL s.m MINUTE, s.st, s.j, d.CategoryID, d.GroupDelayID,
   (SELECT GroupItemID FROM GroupItem WHERE Groupname = 'Press Line 3' AND ItemNumber = s.item), s.r, 1
  FROM DelayCode d JOIN
  (SELECT 1 id, 1 r, 480 m, 1 st, NULL j, 'M01' code, 'Bracket A10' item UNION ALL SELECT 2, 1, 510, 0, 1, 'M01', 'Bracket A10'
