@@ -22,11 +22,21 @@ Public Class ProgramFixture
         Dim sPort As String = Environment.GetEnvironmentVariable("MIBEZO_SQL_PORT")
         Dim thisConnections As New CWXConnections
         thisConnections.Load(True)
-        thisConnections.Save("127.0.0.1" & If(String.IsNullOrEmpty(sPort), "", "," & sPort), "BSContainers", "SQL", "scada", "scada", "")
+        Dim sServer As String = "127.0.0.1" & If(String.IsNullOrEmpty(sPort), "", "," & sPort)
+        thisConnections.Save(sServer, "BSContainers", "SQL", "scada", "scada", "")
 
         Dim ready As New ManualResetEvent(False)
         Dim ui As New Thread(Sub()
-                                 WhenShown(Of frmConnect)(Sub(f) f.comOK.PerformClick())
+                                 ' A saved "server,port" does not survive the comma-separated registry value, so
+                                 ' the connection is typed into the dialog.
+                                 WhenShown(Of frmConnect)(Sub(f)
+                                                              f.cboInterface.Text = sServer
+                                                              f.cboDataBaseName.Text = "BSContainers"
+                                                              f.chbLogonWithNT.Checked = False
+                                                              f.cboLogonUserName.Text = "scada"
+                                                              f.txtLogonPassword.Text = "scada"
+                                                              f.comOK.PerformClick()
+                                                          End Sub)
                                  Scada = New frmScada
                                  AddHandler Scada.Shown, Sub() ready.Set()
                                  Application.Run(Scada)
