@@ -42,8 +42,8 @@ Public Class frmTestComms
         Dim sText As String = ""
         Dim sCodes As String = ""
         For Each c As Char In s
-            sText &= If(AscW(c) < 32 OrElse AscW(c) > 126, ".", c)
-            sCodes &= AscW(c) & " "
+            sText &= If(Asc(c) < 32 OrElse Asc(c) > 126, ".", c)
+            sCodes &= Asc(c) & " "
         Next
         Return s.Length & " bytes" & vbCrLf & sText & vbCrLf & sCodes.TrimEnd()
     End Function
