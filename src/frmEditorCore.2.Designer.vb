@@ -94,6 +94,7 @@ Partial Class frmEditorCore
         Me.AdpShiftsOverview = New datMainCoreTableAdapters.adpShiftsOverview
         Me.AdpSubCategory = New datMainCoreTableAdapters.adpSubCategory
         Me.AdpShift = New datMainCoreTableAdapters.adpShift
+        Me.AdpStandarditem1 = New System.Data.SqlClient.SqlDataAdapter
         Me.chkTableAll = New System.Windows.Forms.CheckBox
         Me.ContextMenu1.SuspendLayout()
         Me.panGrid.SuspendLayout()

@@ -41,7 +41,7 @@ Public Class Session
     Sub Run()
         Try
             Do
-                Dim type As Byte, status As Byte
+                Dim type As Byte, status As Byte = 0
                 Dim msg = ReadMessage(type, status)
                 If msg Is Nothing Then Exit Do
                 tw = New TokenWriter()

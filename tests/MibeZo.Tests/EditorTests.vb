@@ -28,9 +28,6 @@ Public Class EditorTests
 
     ''' <summary>Opens the editor as the main form's menu does and opens the named tree node.</summary>
     Private Function OpenEditor(ByVal node As String) As frmEditorCore
-        ' A pooled connection that carried a committed transaction is refused by the stand-in's
-        ' next one (an open problem there), so the editor gets a connection of its own.
-        SqlConnection.ClearAllPools()
         Return Program.OnUi(Function()
                                 Program.Scada.mnuDataEditor.PerformClick()
                                 Dim ed = Application.OpenForms.OfType(Of frmEditorCore)().Last()
@@ -88,15 +85,14 @@ Public Class EditorTests
         Return list.Items.Cast(Of Object)().Select(Function(o) list.GetItemText(o)).ToList()
     End Function
 
-    Private Shared Sub Pick(ByVal list As ListBox, ByVal startsWith As String)
+    Private Shared Sub Pick(ByVal list As ListBox, ByVal text As String)
         list.ClearSelected()
-        list.SelectedIndex = Items(list).FindIndex(Function(s) s.StartsWith(startsWith))
+        list.SelectedIndex = Items(list).FindIndex(Function(s) s.Contains(text))
     End Sub
 
     ''' <summary>
     ''' Changes a value of the row (key column = key) of the table the grid shows, as typing into
-    ''' its cell does. (Mono's DataGridView makes no columns when only bindSource.DataMember
-    ''' changes, so the rows are reached through bindSource.)
+    ''' its cell does (the row reached through bindSource, as the grid's cell edit ends in it).
     ''' </summary>
     Private Shared Sub Edit(ByVal ed As frmEditorCore, ByVal key As String, ByVal keyValue As Object, ByVal column As String, ByVal value As Object)
         Dim row = ed.bindSource.List.Cast(Of DataRowView)().First(Function(r) Equals(r(key), keyValue))
@@ -260,6 +256,229 @@ Public Class EditorTests
             Close(ed)
             Sql("INSERT IGNORE INTO ShiftNamePLC VALUES (3, 4)")
             Sql("INSERT IGNORE INTO ShiftPLC VALUES (3, 3)")
+        End Try
+    End Sub
+
+    ''' <summary>Shows the named table of an Add view in the grid, as picking it in the table list does.</summary>
+    Private Shared Sub ShowTable(ByVal ed As frmEditorCore, ByVal table As String)
+        ed.cmbTableSelect.SelectedIndex = ed.cmbTableSelect.FindStringExact(table)
+    End Sub
+
+    ''' <summary>Adds a row (pairs of column and value) to the table the grid shows, as its new-row line does.</summary>
+    Private Shared Sub AddRow(ByVal ed As frmEditorCore, ParamArray pairs() As Object)
+        Dim row = CType(ed.bindSource.AddNew(), DataRowView)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            row(CStr(pairs(i))) = pairs(i + 1)
+        Next
+        row.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub ProductsAreGivenToAMachineWithAStandardTimeAndTakenBack()
+        Dim ed = OpenEditor("Product Names")
+        Const onPress3 As String = "SELECT StandardTime FROM ProductNamePLC WHERE PLCID = 3 AND ProductNameID = 2"
+        Const inGroup As String = "SELECT COUNT(*) FROM GroupItem WHERE Groupname = 'Press Line 3' AND ItemNumber = 'Bracket A20'"
+        Try
+            Assert.True(Program.OnUi(Function() ed.gridData.Columns.Contains("ProductNameID")))
+            OpenAddView(ed, "Product Names", "Press3")
+            Program.OnUi(Sub()
+                             Assert.Equal("StandardItem1", ed.bindSource.DataMember)
+                             Assert.False(ed.gridData.Columns("NewRowSwitchPosition").Visible)
+                             Assert.Equal(1, Items(ed.lstOut).Count)
+                             Pick(ed.lstOut, "Bracket A20")
+                             Answer("Update Table?", DialogResult.Yes)
+                             Answer("Insert Standard Time", DialogResult.OK, "33")
+                             ed.butIn.PerformClick()
+                         End Sub)
+            Assert.Equal(33.0, CDbl(Sql(onPress3)))
+            Assert.Equal(1, CInt(Sql(inGroup)))
+            Program.OnUi(Sub()
+                             ed.cmbData.SelectedIndex = ed.cmbData.FindStringExact("Press3")
+                             Pick(ed.lstIn, "Bracket A20")
+                             Answer("Update Table?", DialogResult.Yes)
+                             Answer("Standard Times will be deleted", DialogResult.Yes)
+                             ed.butOut.PerformClick()
+                         End Sub)
+            Assert.Null(Sql(onPress3))
+            Assert.Equal(0, CInt(Sql(inGroup)))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM ProductNamePLC WHERE PLCID = 3 AND ProductNameID = 2")
+            Sql("DELETE FROM GroupItem WHERE Groupname = 'Press Line 3' AND ItemNumber = 'Bracket A20'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StoppageCategoriesAndCodesAreAddedAndGivenToAGroup()
+        Dim ed = OpenEditor("Stoppage Codes")
+        Const code As String = "SELECT CategoryID FROM DelayCode WHERE ACode = 'Z01' AND GroupName = "
+        Try
+            Assert.True(Program.OnUi(Function() ed.gridData.Columns.Contains("ACode")))
+            OpenAddView(ed, "Stoppage Codes", "Press Line 3")
+            Program.OnUi(Sub()
+                             ShowTable(ed, "Category")
+                             AddRow(ed, "CategoryID", "TST", "Description", "Test stops")
+                             ShowTable(ed, "DelayCode")
+                             AddRow(ed, "GroupName", "Press Line 3", "ACode", "Z01", "CategoryID", "TST", "SubCategoryID", "UP", "Description", "Test stop", "Planned", False, "Deactivated", False)
+                             ed.butUpdate.PerformClick()
+                         End Sub)
+            Assert.Equal("Test stops", Sql("SELECT Description FROM Category WHERE CategoryID = 'TST'"))
+            Assert.Equal("TST", Sql(code & "'Press Line 3'"))
+            Program.OnUi(Sub()
+                             ed.cmbData.SelectedIndex = ed.cmbData.FindStringExact("Press Line 2")
+                             ed.cmbSorter.SelectedIndex = 1
+                             Pick(ed.lstOut, "Test stop")
+                             Answer("Update Table?", DialogResult.Yes)
+                             ed.butIn.PerformClick()
+                         End Sub)
+            Assert.Equal("TST", Sql(code & "'Press Line 2'"))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM DelayCode WHERE ACode = 'Z01'")
+            Sql("DELETE FROM Category WHERE CategoryID = 'TST'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ASaveThatFailsPartWayLeavesNothingOfIt()
+        Dim ed = OpenEditor("Stoppage Codes")
+        Try
+            OpenAddView(ed, "Stoppage Codes", "Press Line 3")
+            Sql("INSERT INTO Category VALUES ('TSB', 'Behind the back')")
+            Program.OnUi(Sub()
+                             ShowTable(ed, "SubCategory")
+                             AddRow(ed, "SubCategoryID", "TSA", "Description", "Saved first")
+                             ShowTable(ed, "Category")
+                             AddRow(ed, "CategoryID", "TSB", "Description", "Clashes")
+                             ed.butUpdate.PerformClick()
+                             Assert.DoesNotContain("Update successful", Messages())
+                         End Sub)
+            Assert.Null(Sql("SELECT Description FROM SubCategory WHERE SubCategoryID = 'TSA'"))
+            Assert.Equal("Behind the back", Sql("SELECT Description FROM Category WHERE CategoryID = 'TSB'"))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM SubCategory WHERE SubCategoryID = 'TSA'")
+            Sql("DELETE FROM Category WHERE CategoryID = 'TSB'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ARowChangedBehindTheEditorsBackIsNotOverwritten()
+        Dim ed = OpenEditor("Product Names")
+        Const minutes As String = "SELECT ChangeoverMinutes FROM StandardItem WHERE Itemnumber = @p0"
+        Try
+            Program.OnUi(Sub() ed.butAdd.PerformClick())
+            EditAndSave(ed, "Itemnumber", "No Production", "ChangeoverMinutes", 7)
+            Assert.Equal(7.0, CDbl(Sql(minutes, "No Production")))
+            Sql("UPDATE StandardItem SET StandardPrice = 2.5 WHERE Itemnumber = 'No Report'")
+            EditAndSave(ed, "Itemnumber", "No Report", "ChangeoverMinutes", 7)
+            Assert.IsType(Of DBNull)(Sql(minutes, "No Report"))
+        Finally
+            Close(ed)
+            Sql("UPDATE StandardItem SET StandardPrice = NULL, ChangeoverMinutes = NULL WHERE Itemnumber IN ('No Production', 'No Report')")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Deletes a grid row as the Delete key does on .NET: UserDeletingRow, then, unless cancelled, the
+    ''' row's removal and UserDeletedRow (Mono's grid deletes without raising UserDeletingRow).
+    ''' </summary>
+    Private Shared Sub DeleteRow(ByVal grid As DataGridView, ByVal row As DataGridViewRow)
+        Dim raise = Sub(m As String, e As Object) GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
+        Dim deleting As New DataGridViewRowCancelEventArgs(row)
+        raise("OnUserDeletingRow", deleting)
+        If deleting.Cancel Then Return
+        CType(row.DataBoundItem, DataRowView).Delete()
+        raise("OnUserDeletedRow", New DataGridViewRowEventArgs(row))
+    End Sub
+
+    <Fact>
+    Public Sub AProductUsedInAJobIsNotDeletedAnUnusedOneIs()
+        Sql("INSERT INTO StandardItem (Itemnumber) VALUES ('Unused Item')")
+        Dim ed = OpenEditor("Product Names")
+        Try
+            Program.OnUi(Sub() ed.butAdd.PerformClick())
+            For Each item In {"Bracket A10", "Unused Item"}
+                Program.OnUi(Sub()
+                                 Answer("Product Deletion", DialogResult.Yes)
+                                 DeleteRow(ed.gridData, ed.gridData.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells("Itemnumber").Value, item)))
+                             End Sub)
+            Next
+            Assert.Contains("Product is not discontinued", Program.OnUi(Function() Messages()))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Bracket A10'")))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Unused Item'")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Unused Item'")
+        End Try
+    End Sub
+
+    ''' <summary>A control of the form found by its name (for the editor's private query box).</summary>
+    Private Shared Function Find(ByVal parent As Control, ByVal name As String) As Control
+        Return parent.Controls.Find(name, True).First()
+    End Function
+
+    <Fact>
+    Public Sub QueryLibrarySavesLoadsExecutesAndDeletesQueries()
+        Dim ed = OpenEditor("SQL Query")
+        Try
+            Program.OnUi(Sub()
+                             Dim box = Find(ed, "queryBox")
+                             ShowTable(ed, "Machines")
+                             Assert.StartsWith("SELECT MachineName", box.Text)
+                             ed.butAdd.PerformClick()
+                             Assert.Equal(3, ed.bindSource.Count)
+                             box.Text = "UPDATE QueryLibrary SET ExcelScript = 'run' WHERE QueryName = 'Machines'"
+                             ed.butAdd.PerformClick()
+                             For Each query In {"SELECT 1", "SELECT ACode FROM DelayCode"}
+                                 box.Text = query
+                                 Answer("Save Query", DialogResult.OK, "EditorQuery")
+                                 ed.butUpdate.PerformClick()
+                                 Assert.Contains("Save successful", Messages())
+                             Next
+                             ShowTable(ed, "Machines")
+                             ShowTable(ed, "EditorQuery")
+                             Assert.Equal("SELECT ACode FROM DelayCode", box.Text)
+                         End Sub)
+            Assert.Equal("run", Sql("SELECT ExcelScript FROM QueryLibrary WHERE QueryName = 'Machines'"))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM QueryLibrary WHERE QueryName = 'EditorQuery'")))
+            Program.OnUi(Sub() ed.butAdd2.PerformClick())
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM QueryLibrary WHERE QueryName = 'EditorQuery'")))
+        Finally
+            Close(ed)
+            Sql("UPDATE QueryLibrary SET ExcelScript = '' WHERE QueryName = 'Machines'")
+            Sql("DELETE FROM QueryLibrary WHERE QueryName = 'EditorQuery'")
+        End Try
+    End Sub
+
+    ''' <summary>Drops a tree node on the query box as dragging it there does (with the data the tree's drag carries).</summary>
+    Private Shared Sub Drop(ByVal box As Control, ByVal node As TreeNode)
+        Dim e As New DragEventArgs(New DataObject(node.Name), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+        Dim raise = Sub(m As String) GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {e})
+        raise("OnDragEnter")
+        Assert.Equal(DragDropEffects.Copy, e.Effect)
+        raise("OnDragDrop")
+    End Sub
+
+    <Fact>
+    Public Sub TableBrowserShowsTablesAndColumnsAndDropsThemIntoTheQuery()
+        Dim ed = OpenEditor("SQL Query")
+        Try
+            Program.OnUi(Sub()
+                             Dim box = Find(ed, "queryBox")
+                             Dim table = ed.treeSec.Nodes("Interface").Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.ToLower() = "delaycode")
+                             OpenNode(ed, ed.treeSec, table.Text)
+                             Assert.Equal("Select top 100 * from [" & table.Text & "]", box.Text)
+                             box.Text = "SELECT "
+                             Drop(box, table.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.ToLower() = "acode"))
+                             box.Text &= " FROM "
+                             Drop(box, table)
+                             ed.butAdd.PerformClick()
+                             Assert.Equal(33, ed.bindSource.Count)
+                             Assert.Equal(1, ed.gridData.Columns.Count)
+                         End Sub)
+        Finally
+            Close(ed)
         End Try
     End Sub
 End Class
