@@ -79,7 +79,11 @@ Partial Public Class frmEditorCore
         End Try
     End Sub
 
-    ''' <summary>Mono's DataGridView makes no columns when only the binding's DataMember or DataSource changes or a table column is added, so the grid is bound again.</summary>
+    ''' <summary>
+    ''' Mono's DataGridView makes no columns when only the binding's DataMember or DataSource
+    ''' changes or a table column is added, so the grid is bound again.
+    ''' </summary>
+
     Private Sub bindSource_DataMemberChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles bindSource.DataMemberChanged, bindSource.DataSourceChanged, bindSource.ListChanged
         Dim lc = TryCast(e, System.ComponentModel.ListChangedEventArgs)
         If lc IsNot Nothing AndAlso (lc.ListChangedType <> System.ComponentModel.ListChangedType.PropertyDescriptorAdded OrElse gridData.Columns.Contains(lc.PropertyDescriptor.Name) OrElse GetType(IList).IsAssignableFrom(lc.PropertyDescriptor.PropertyType)) Then Exit Sub
