@@ -81,8 +81,8 @@ CREATE TABLE Quantity (QuantityID INT AUTO_INCREMENT PRIMARY KEY, Prime FLOAT, S
 CREATE TABLE ExtendedQuantity (QuantityID INT PRIMARY KEY, `Slow Run Reason` VARCHAR(100),
   `Good Parts` INT, Blanks INT, Rejects INT);
 CREATE TABLE EfficiencyPeriod (EfficiencyID INT AUTO_INCREMENT PRIMARY KEY, MachineID VARCHAR(25),
-  PersonID VARCHAR(50), JobID INT, StartTime DATETIME, EndTime DATETIME, QuantityID INT, AST FLOAT,
-  `AT` FLOAT, STDSpeed FLOAT, STDCost FLOAT, STDPrice FLOAT);
+  PersonID VARCHAR(50), JobID INT, StartTime DATETIME, EndTime DATETIME, QuantityID INT, AST DOUBLE,
+  `AT` DOUBLE, STDSpeed DOUBLE, STDCost DOUBLE, STDPrice DOUBLE);
 CREATE TABLE TimeEvent (TimeEventID INT AUTO_INCREMENT PRIMARY KEY, MachineID VARCHAR(25),
   PersonID VARCHAR(50), JobID INT, `Time` DATETIME, MachineStatus BOOLEAN, OperatorStatus BOOLEAN,
   JobStatus BOOLEAN, QuantityID INT, GroupDelayID INT, ResponsibilityID INT, Note VARCHAR(255),

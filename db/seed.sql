@@ -89,6 +89,15 @@ INSERT INTO Errors (`Procedure`, TimeHappened, ErrorCode, SlaveNumber, StopStatu
  ('LinkLossDo (Line-0)', '2024-01-02 09:12:00', 'No reply from PLC', 2, 'True', 'False'),
  ('SaveClockWorksStoppage (Line-0)', '2024-01-02 14:01:00', 'Timeout expired', 1, 'False', 'True');
 
+-- Press1's and Press2's previous day (shifts and the day's Total row), from which their first start
+-- catches up to the day it runs
+INSERT INTO RealTimeUpdate_Press1 (effPeriod, PeriodStart, ShiftPOS, SCADALastRecord, ShiftNameID, InQuantity,
+  InQuantity2, OutQuantity, Stoppages, TotalRunTime, TotalStopTime, TotalMinutes, RunStop, ClockworksRec)
+ SELECT CURDATE() - INTERVAL 1 DAY + INTERVAL e HOUR, CURDATE() - INTERVAL 1 DAY + INTERVAL h HOUR, pos,
+  CURDATE() - INTERVAL 1 DAY + INTERVAL h + 8 HOUR, 1, 0, 0, 0, 0, 480, 0, 480, 'Run', 0
+ FROM (SELECT 6 e, 6 h, 1 pos UNION ALL SELECT 14, 14, 2 UNION ALL SELECT 22, 22, 3 UNION ALL SELECT 6, 30, 4) d;
+INSERT INTO RealTimeUpdate_Press2 SELECT * FROM RealTimeUpdate_Press1;
+
 -- Press3's shifts of the day the data is loaded: Morning, Afternoon (running), Night not yet begun
 INSERT INTO RealTimeUpdate_Press3 (RealtimeUpdateID, effPeriod, PeriodStart, ShiftPOS, SCADALastRecord,
   ShiftNameID, InQuantity, InQuantity2, OutQuantity, Stoppages, TotalRunTime, TotalStopTime, TotalMinutes,

@@ -14,6 +14,7 @@ Public Class Panel
     Public FrameLeds(1) As Boolean                   ' stoppage / shift-change LED asked by the last poll
     Public Stoppages As Integer
     Public Rate, Pending As Double                   ' pulses per second while running
+    Public Fault As Integer                          ' poll replies: 1 bad checksum, 2 another slave's number, 3 none
     Public Lcd(65551) As Byte                        ' text memory, 16 bytes per row
     Public Header(12) As Byte                        ' D frame: 6 addresses high/low, category count
     Public Categories(255) As Integer                ' Y frame: category IDs by entry number
@@ -93,9 +94,10 @@ Public Class Panel
         r(22) = B(FrameLeds(0)) : r(23) = B(ShiftLed OrElse FrameLeds(1)) : r(24) = f(19)
         r(28) = 48 : r(29) = B(PowerUp) : r(30) = 40 : r(31) = 48 : r(32) = 41
         EnterSent = Enter
+        If Fault = 2 Then r(3) = CByte((Slave + 100) And 255)
         Dim x As Byte = 0
         For Each c In r : x = x Xor c : Next
-        r(31) = x
+        r(31) = If(Fault = 1, x Xor CByte(1), x)
         Return r
     End Function
 

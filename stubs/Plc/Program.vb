@@ -7,6 +7,7 @@
 '   count <slave> <n>                 add n pulses at once
 '   product|category|shift|stoppage <slave> <pos>   turn a knob (shift also lights the shift LED)
 '   enter <slave>                     press Enter;  powerup <slave>  power-up flag back on
+'   fault <slave> <n>                 radio fault on poll replies: 0 none, 1 bad checksum, 2 another slave's number, 3 no reply
 '   status <slave>                    print the panel state as one line;  row <slave> <n>  print LCD row n
 '   quit
 ' Stdout logs each frame received and each reply.
@@ -80,6 +81,7 @@ Module Program
                 Case "stoppage" : p.Pos(3) = CInt(n)
                 Case "enter" : p.Enter = True
                 Case "powerup" : p.PowerUp = True
+                Case "fault" : p.Fault = CInt(n)
                 Case "status" : Console.WriteLine(p.Status())
                 Case "row" : Console.WriteLine($"row slave={p.Slave} {n}: {Panel.Latin1.GetString(p.Row(CInt(n)))}")
                 Case Else : Say($"unknown line '{line}'")
@@ -129,6 +131,7 @@ Module Program
             If p Is Nothing Then Say($"ignored {what}: no such slave") : Return Nothing
             Dim reply = p.Answer(f)
             If reply Is Nothing Then Say($"ignored {what}: unknown command") : Return Nothing
+            If reply.Length = 33 AndAlso p.Fault = 3 Then Say($"{what}: no reply (fault)") : Return Nothing
             Say($"{what} -> {If(reply.Length = 33, $"poll reply out={p.Counters(0)} enter={reply(18)} powerup={reply(20)}", $"'{Panel.Latin1.GetString(reply)}'")}")
             Return reply
         End SyncLock

@@ -35,7 +35,8 @@ Public Class Session
     Dim fmtOnly, browse, noCount As Boolean
 
     Sub New(c As TcpClient)
-        client = c : ns = c.GetStream()
+        ' Each packet goes out as header then body: without NoDelay every reply waits for a delayed ACK.
+        client = c : c.NoDelay = True : ns = c.GetStream()
     End Sub
 
     Sub Run()

@@ -22,11 +22,20 @@ Public Class ProgramFixture
         Dim sPort As String = Environment.GetEnvironmentVariable("MIBEZO_SQL_PORT")
         Dim thisConnections As New CWXConnections
         thisConnections.Load(True)
-        thisConnections.Save("127.0.0.1" & If(String.IsNullOrEmpty(sPort), "", "," & sPort), "BSContainers", "SQL", "scada", "scada", "")
+        thisConnections.Save("127.0.0.1", "BSContainers", "SQL", "scada", "scada", "")
 
         Dim ready As New ManualResetEvent(False)
         Dim ui As New Thread(Sub()
-                                 WhenShown(Of frmConnect)(Sub(f) f.comOK.PerformClick())
+                                 ' A port is typed after the server (a saved connection cannot hold one: it is comma separated).
+                                 WhenShown(Of frmConnect)(Sub(f)
+                                                              If Not String.IsNullOrEmpty(sPort) Then
+                                                                  f.cboInterface.Text = "127.0.0.1," & sPort
+                                                                  f.cboDataBaseName.Text = "BSContainers"
+                                                                  f.cboLogonUserName.Text = "scada"
+                                                                  f.txtLogonPassword.Text = "scada"
+                                                              End If
+                                                              f.comOK.PerformClick()
+                                                          End Sub)
                                  Scada = New frmScada
                                  AddHandler Scada.Shown, Sub() ready.Set()
                                  Application.Run(Scada)
@@ -69,7 +78,11 @@ Public Class ProgramFixture
     Public Function Panel(ByVal line As String) As String
         Dim log As String = IO.Path.Combine(State, "plc.log")
         Dim before As Long = New IO.FileInfo(log).Length
-        IO.File.AppendAllText(IO.Path.Combine(State, "plc.in"), line & vbLf)
+        ' plc.in is a FIFO: opened for writing only (Mono's append mode seeks, which a FIFO refuses).
+        Using fifo As New IO.FileStream(IO.Path.Combine(State, "plc.in"), IO.FileMode.Open, IO.FileAccess.Write)
+            Dim bytes() As Byte = Text.Encoding.ASCII.GetBytes(line & vbLf)
+            fifo.Write(bytes, 0, bytes.Length)
+        End Using
         If Not line.StartsWith("status") Then Return ""
         For i As Integer = 1 To 50
             Thread.Sleep(100)

@@ -1,0 +1,291 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>
+''' Live monitoring of the PLC panels (jobs 4, 8-11, 29) on the panel stand-in, and the link rules
+''' they rest on. Press1 counts and stops; Press2 takes the link faults, power-up and demo LEDs.
+''' </summary>
+<Collection("Program")>
+Public Class MonitoringTests
+    Private ReadOnly Program As ProgramFixture
+
+    Public Sub New(ByVal fixture As ProgramFixture)
+        Program = fixture
+    End Sub
+
+    Private Function Machine(ByVal slave As Integer) As Machine
+        Return Program.OnUi(Function() Program.Scada.mMachines.Cast(Of Machine)().First(Function(m) m.SlaveNumber = slave))
+    End Function
+
+    ''' <summary>Waits until the machine is past its start-up (or recovery) packets.</summary>
+    Private Sub Ready(ByVal m As Machine)
+        Assert.True(Program.WaitFor(Function() m.FstPass > 0 And Not m.SettleTime And Not m.LinkLoss And Not m.SCADAreboot, 60), m.MachineName & " did not settle")
+    End Sub
+
+    Private Function PanelState(ByVal slave As Integer) As Dictionary(Of String, String)
+        Dim state As New Dictionary(Of String, String)
+        For Each pair As String In Program.Panel("status " & slave).Split(" "c)
+            If pair.Contains("=") Then state(pair.Split("="c)(0)) = pair.Split("="c)(1)
+        Next
+        Return state
+    End Function
+
+    Private Function PanelSays(ByVal slave As Integer, ByVal key As String, ByVal value As String) As Boolean
+        Dim until As Date = Now.AddSeconds(20)
+        Do
+            If PanelState(slave)(key) = value Then Return True
+        Loop While Now < until
+        Return False
+    End Function
+
+    Private Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
+        Return Program.OnUi(Function()
+                                Using cmd As New SqlCommand(sql, conCore)
+                                    For i As Integer = 0 To values.Length - 1
+                                        cmd.Parameters.AddWithValue("@p" & i, values(i))
+                                    Next
+                                    Return cmd.ExecuteScalar()
+                                End Using
+                            End Function)
+    End Function
+
+    ''' <summary>Raises a control's own event the way a double-click of the user does.</summary>
+    Private Shared Sub DoubleClick(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {args})
+    End Sub
+
+    ''' <summary>Answers the next InputBox (a dialog with an OK button, not one of the program's forms).</summary>
+    Private Sub WhenInputBox(ByVal text As String)
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler watch.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Visible AndAlso f.AcceptButton IsNot Nothing AndAlso f.GetType().Assembly IsNot GetType(Machine).Assembly Then
+                                           watch.Stop()
+                                           Dim boxes As New List(Of Control)({f})
+                                           For i As Integer = 0 To 3
+                                               boxes.AddRange(boxes.SelectMany(Function(c) c.Controls.Cast(Of Control)()).ToList())
+                                           Next
+                                           boxes.OfType(Of TextBox)().First().Text = text
+                                           CType(f.AcceptButton, Button).PerformClick()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        watch.Start()
+    End Sub
+
+    <Fact>
+    Public Sub LiveCountersRunStatusAndConnectedAreShownOnTheMachinesTab()
+        Dim m As Machine = Machine(1)
+        Ready(m)
+        Program.Panel("run 1 5")
+        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run" AndAlso CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value) > 0 _
+            AndAlso Program.Scada.ToolStripStatusLabel3.Text = "Connected", 40))
+        Dim shown As Integer = Program.OnUi(Function() CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value))
+        Assert.True(Program.WaitFor(Function() CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value) > shown, 10), "the count does not rise")
+    End Sub
+
+    <Fact>
+    Public Sub RunAndStopAreDetectedAndThePeriodIsSaved()
+        Dim m As Machine = Machine(1)
+        Ready(m)
+        Program.Panel("run 1 5")
+        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run" And m.CurrentPeriod.OutQuantity > 0, 40))
+        Dim id As Integer = Program.OnUi(Function() m.CurrentPeriod.RealtimeUpdateID)
+        Assert.True(Program.WaitFor(Function() CInt(Scalar("SELECT OutQuantity FROM RealTimeUpdate_Press1 WHERE RealtimeUpdateID = @p0", id)) > 0 _
+            And CStr(Scalar("SELECT RunStop FROM RealTimeUpdate_Press1 WHERE RealtimeUpdateID = @p0", id)) = "Run", 20))
+        Dim lastLog As Integer = CInt(Scalar("SELECT ISNULL(MAX(LoggedID), 0) FROM LoggedData_Press1"))
+        Program.Panel("stop 1")
+        ' Stopped once the count stays still for ScadaStopInterval: an open stoppage row is logged.
+        Assert.True(Program.WaitFor(Function() m.Stoppage And m.CurrentPeriod.Status = "Stopped", 40))
+        Assert.True(CBool(Scalar("SELECT StoppageStatus FROM LoggedData_Press1 WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_Press1) AND LoggedID > @p0", lastLog)))
+    End Sub
+
+    <Fact>
+    Public Sub AStoppageIsClassifiedWithEnterAtThePanel()
+        Dim m As Machine = Machine(1)
+        Ready(m)
+        Program.Panel("run 1 5")
+        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run", 40))
+        Program.Panel("stop 1")
+        Assert.True(Program.WaitFor(Function() m.Stoppage, 40))
+        Dim category As StoppageCategory = Program.OnUi(Function() m.MachineStoppageCategories.Cast(Of StoppageCategory)().First(
+            Function(c) c IsNot m.MachineStoppageCategories.DefaultStoppageCategory AndAlso c.MachineStoppages.Count > 0 _
+                AndAlso UCase(c.StoppageCategoryName) <> "CONFIGURATION CHANGES"))
+        Dim code As Stoppage = category.MachineStoppages.Cast(Of Stoppage)().Last()
+        Program.Panel("category 1 " & category.SwitchPosition)
+        Program.Panel("stoppage 1 " & code.SwitchPosition)
+        Program.Panel("enter 1")
+        ' The open stoppage row takes the knobs; "*" or "+" back makes the panel take them and drop Enter.
+        Assert.True(Program.WaitFor(Function() CStr(Scalar("SELECT CategoryID FROM LoggedData_Press1 WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_Press1)")) = category.StoppageCategoryID _
+            And CInt(Scalar("SELECT GroupDelayID FROM LoggedData_Press1 WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_Press1)")) = code.StoppageID, 20))
+        Assert.True(PanelSays(1, "enter", "0"))
+        Assert.Equal(category.SwitchPosition & "/" & category.SwitchPosition, PanelState(1)("category"))
+        Program.Panel("category 1 0")
+        Program.Panel("stoppage 1 0")
+    End Sub
+
+    <Fact>
+    Public Sub ACounterCorrectedOnTheGridReachesThePanelBeyond65535()
+        Dim m As Machine = Machine(1)
+        Ready(m)
+        Program.Panel("stop 1")
+        ' 70000 = 1 * 65535 + 17 * 256 + 209: every one of the three bytes is used.
+        Program.OnUi(Sub()
+                         WhenInputBox("70000")
+                         DoubleClick(m.MachineGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(m.MachineGrid.Columns("Out Quantity").Index, m.ShiftTime - 1))
+                     End Sub)
+        Assert.True(PanelSays(1, "out", "70000"))
+        ' Read back from the panel's replies (DoMachine) as the same value.
+        Assert.True(Program.WaitFor(Function() m.TachoNewValue = 70000 And m.ThisCommand = "*", 20))
+    End Sub
+
+    <Fact>
+    Public Sub ProductAndShiftChangedFromThePcAreTakenByThePanel()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        For Each title As String In New String() {"Change Product", "Change Sift"}
+            Dim key As String = If(title = "Change Product", "product", "shift")
+            Dim box As TextBox = If(title = "Change Product", m.txtProductScada, m.txtSiftScada)
+            Dim before As Integer = Program.OnUi(Function() If(title = "Change Product", m.SCADAProduct, m.SCADAShift))
+            Dim chosen As String = ""
+            For Each pick As Boolean In New Boolean() {True, False}
+                Program.OnUi(Sub()
+                                 ProgramFixture.WhenShown(Of frmStatus)(Sub(f)
+                                                                            Assert.Equal(title, f.Text)
+                                                                            f.cboStatus.SelectedIndex = If(pick, (f.cboStatus.SelectedIndex + 1) Mod f.cboStatus.Items.Count, f.cboStatus.FindString(before & " - "))
+                                                                            chosen = Split(f.cboStatus.Text, " - ")(0)
+                                                                            f.OK_Button.PerformClick()
+                                                                        End Sub)
+                                 DoubleClick(box, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+                             End Sub)
+                Assert.True(PanelSays(2, key, PanelState(2)(key).Split("/"c)(0) & "/" & chosen), title & " " & chosen)
+                Assert.True(Program.WaitFor(Function() box.Text.StartsWith(chosen & " - "), 10))
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DemoLedsSetInFrmDemoReachThePanel()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        Assert.True(PanelSays(2, "shiftled", "0"))
+        ' As mnuDemo_Click opens it (the menu item reports Enabled = False under Mono here: see the report).
+        Dim demo As frmDemo = Program.OnUi(Function()
+                                               Dim f As New frmDemo With {.mfrmScada = Program.Scada, .thisMachine = m}
+                                               f.Show()
+                                               Return f
+                                           End Function)
+        Program.OnUi(Sub()
+                         demo.ChkStoppageLED.Checked = True
+                         demo.ChkShiftLED.Checked = True
+                     End Sub)
+        Assert.True(PanelSays(2, "stopled", "1"))
+        Assert.True(PanelSays(2, "shiftled", "1"))
+        Program.OnUi(Sub()
+                         demo.Close()
+                         m.StopDemo = False
+                         m.ShiftDemo = False
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PowerUpAtThePanelIsClearedAndCountedAsPowerLoss()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        Dim losses As Integer = Program.OnUi(Function() m.PowerLossCount)
+        Program.Panel("powerup 2")
+        Assert.True(Program.WaitFor(Function() m.PowerLossCount = losses + 1, 20))
+        Assert.True(PanelSays(2, "powerup", "0"))
+        Ready(m)
+    End Sub
+
+    <Fact>
+    Public Sub NoReplyIsALinkLossUntilRepliesComeAgain()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        Dim lost As Integer = Program.OnUi(Function() m.RFLossCount)
+        Program.Panel("fault 2 3")
+        Try
+            Assert.True(Program.WaitFor(Function() m.LinkLoss And m.RFLossCount > lost + 2 And m.CurrentPeriod.Status = "Link Loss", 30))
+        Finally
+            Program.Panel("fault 2 0")
+        End Try
+        Ready(m)
+    End Sub
+
+    <Fact>
+    Public Sub RepliesWithABadChecksumOrFromAnotherSlaveAreNotTaken()
+        Dim m As Machine = Machine(2)
+        For Each fault As Integer In New Integer() {1, 2}
+            Ready(m)
+            Dim crc As Double = Program.OnUi(Function() m.CRCCount)
+            Dim lost As Integer = Program.OnUi(Function() m.RFLossCount)
+            Program.Panel("fault 2 " & fault)
+            Try
+                Assert.True(Program.WaitFor(Function() m.LinkLoss And m.RFLossCount > lost, 20))
+                Assert.Equal(If(fault = 1, True, False), Program.OnUi(Function() m.CRCCount > crc))
+            Finally
+                Program.Panel("fault 2 0")
+            End Try
+        Next
+        Ready(m)
+    End Sub
+
+    <Fact>
+    Public Sub ThePanelAnswersNoFrameWithABadChecksumOrForAnotherSlave()
+        Dim m As Machine = Machine(1)
+        Program.OnUi(Sub() frmLCDVisable = True)
+        Threading.Thread.Sleep(1500)
+        Try
+            Dim replies As String() = Program.OnUi(Function()
+                                                       Dim answers As New List(Of String)
+                                                       For Each kind As Integer In New Integer() {0, 1, 2}
+                                                           Dim frame() As Char = ("<^>" & Chr(If(kind = 2, 9, 1)) & New String("0"c, 19) & "(:)").ToCharArray()
+                                                           frame(4) = Chr(m.CRC_Send(frame, 25) Xor If(kind = 1, 1, 0))
+                                                           Program.Scada.thisCommPort.DiscardInBuffer()
+                                                           Program.Scada.thisCommPort.Write(New String(frame))
+                                                           answers.Add(Program.Scada.ReadRFBytes())
+                                                       Next
+                                                       Return answers.ToArray()
+                                                   End Function)
+            Assert.Equal(33, replies(0).Length)
+            Assert.Equal("", replies(1))
+            Assert.Equal("", replies(2))
+        Finally
+            Program.OnUi(Sub() frmLCDVisable = False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SwitchPositionsThatMatchNothingShowTheDefaultEntry()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        Program.Panel("category 2 77")
+        Program.Panel("stoppage 2 77")
+        Try
+            Assert.True(Program.WaitFor(Function() m.txtStoppageCategoryPlc.Text = "77 - No Value" And m.txtStoppagePlc.Text = "77 - No Value" _
+                And m.CurrentPLCStoppageCategory Is m.MachineStoppageCategories.DefaultStoppageCategory _
+                And m.CurrentPLCStoppage Is m.MachineStoppageCategories.DefaultStoppage, 20))
+        Finally
+            Program.Panel("category 2 0")
+            Program.Panel("stoppage 2 0")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AFailedPollIsLoggedInErrorsAndShownOnTheStatusBar()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        Dim last As Integer = CInt(Scalar("SELECT ISNULL(MAX(ErrorID), 0) FROM Errors"))
+        ' The serial port going away makes the poll fail.
+        Program.OnUi(Sub() Program.Scada.thisCommPort.Close())
+        Try
+            Assert.True(Program.WaitFor(Function() CInt(Scalar("SELECT COUNT(*) FROM Errors WHERE ErrorID > @p0 AND [Procedure] LIKE 'frmScada.PollMachine%'", last)) > 0, 20))
+            Assert.StartsWith("Error(", Program.OnUi(Function() Program.Scada.ToolStripStatusLabel4.Text))
+        Finally
+            Program.OnUi(Sub() Program.Scada.thisCommPort.Open())
+        End Try
+        Ready(m)
+    End Sub
+End Class
