@@ -35,6 +35,7 @@ Public Class Session
     Dim fmtOnly, browse, noCount As Boolean
 
     Sub New(c As TcpClient)
+        ' Each packet goes out as header then body: without NoDelay every reply waits for a delayed ACK.
         client = c : c.NoDelay = True : ns = c.GetStream()
     End Sub
 
