@@ -170,12 +170,14 @@ Public Class MonitoringTests
         Dim m As Machine = Machine(2)
         Ready(m)
         Assert.True(PanelSays(2, "shiftled", "0"))
-        ' As mnuDemo_Click opens it (the menu item reports Enabled = False under Mono here: see the report).
+        ' The main menu's Demo opens frmDemo on the selected tab's machine.
         Dim demo As frmDemo = Program.OnUi(Function()
-                                               Dim f As New frmDemo With {.mfrmScada = Program.Scada, .thisMachine = m}
-                                               f.Show()
-                                               Return f
+                                               Program.Scada.TabControl1.SelectedTab = m.ScadeTabPage
+                                               Program.Scada.mnuDemo.PerformClick()
+                                               Return Application.OpenForms.OfType(Of frmDemo)().Last()
                                            End Function)
+        Assert.Same(m, demo.thisMachine)
+
         Program.OnUi(Sub()
                          demo.ChkStoppageLED.Checked = True
                          demo.ChkShiftLED.Checked = True
