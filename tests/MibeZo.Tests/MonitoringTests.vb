@@ -56,23 +56,17 @@ Public Class MonitoringTests
 
     ''' <summary>Answers the next InputBox (a dialog with an OK button, not one of the program's forms).</summary>
     Private Sub WhenInputBox(ByVal text As String)
-        Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler watch.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.Visible AndAlso f.AcceptButton IsNot Nothing AndAlso f.GetType().Assembly IsNot GetType(Machine).Assembly Then
-                                           watch.Stop()
-                                           Dim boxes As New List(Of Control)({f})
-                                           For i As Integer = 0 To 3
-                                               boxes.AddRange(boxes.SelectMany(Function(c) c.Controls.Cast(Of Control)()).ToList())
-                                           Next
-                                           boxes.OfType(Of TextBox)().First().Text = text
-                                           CType(f.AcceptButton, Button).PerformClick()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        watch.Start()
+        ProgramFixture.WhenShown(Function(f) f.AcceptButton IsNot Nothing AndAlso f.GetType().Assembly IsNot GetType(Machine).Assembly,
+                                 Sub(f)
+                                     Dim boxes As New List(Of Control)({f})
+                                     For i As Integer = 0 To 3
+                                         boxes.AddRange(boxes.SelectMany(Function(c) c.Controls.Cast(Of Control)()).ToList())
+                                     Next
+                                     boxes.OfType(Of TextBox)().First().Text = text
+                                     CType(f.AcceptButton, Button).PerformClick()
+                                 End Sub)
     End Sub
+
 
     <Fact>
     Public Sub LiveCountersRunStatusAndConnectedAreShownOnTheMachinesTab()

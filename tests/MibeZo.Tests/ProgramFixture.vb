@@ -60,18 +60,26 @@ Public Class ProgramFixture
     ''' answer runs on it (from inside the dialog's own message loop).
     ''' </summary>
     Public Shared Sub WhenShown(Of TForm As Form)(ByVal answer As Action(Of TForm))
+        WhenShown(Function(f) TypeOf f Is TForm, Sub(f) answer(CType(f, TForm)))
+    End Sub
+
+    ''' <summary>
+    ''' The same for the first visible form that match accepts, such as a library's dialog.
+    ''' </summary>
+    Public Shared Sub WhenShown(ByVal match As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
         Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler watch.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If TypeOf f Is TForm AndAlso f.Visible Then
+                                       If f.Visible AndAlso match(f) Then
                                            watch.Stop()
-                                           answer(CType(f, TForm))
+                                           answer(f)
                                            Exit For
                                        End If
                                    Next
                                End Sub
         watch.Start()
     End Sub
+
 
     ''' <summary>
     ''' Sends one operator line to the PLC panel stand-in and, for "status", returns its answer.
