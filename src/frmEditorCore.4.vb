@@ -13,6 +13,10 @@ Partial Public Class frmEditorCore
             End If
 
             Cursor = Cursors.WaitCursor
+            ' Mono's grid moves its current cell into the new-row line when the current row (the
+            ' last one, as lstIn's pick makes it) is deleted below, and so adds a blank row to the
+            ' save. Leaving no current cell stops that.
+            gridData.CurrentCell = Nothing
             If myStr = "ProductAdd" Then
                 If MsgBox("Standard Times will be lost. Are you sure you want to continue?", MsgBoxStyle.YesNo, "Standard Times will be deleted") <> MsgBoxResult.Yes Then
                     Cursor = Cursors.Default
@@ -332,6 +336,9 @@ Partial Public Class frmEditorCore
 
                 Case Else
                     Dim queryString As String = cmbTableSelect.SelectedItem.ToString
+                    ' Mono's grid moves its current cell to the old list position when the list
+                    ' changes and fails there on a shorter table, so the position starts at the top.
+                    bindSource.Position = 0
                     bindSource.DataMember = cmbTableSelect.SelectedItem.ToString
 
                     If cmbTableSelect.Visible And cmbTableSelect.Enabled Then
