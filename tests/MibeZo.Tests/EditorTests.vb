@@ -59,19 +59,13 @@ Public Class EditorTests
     ''' text into an input box first.
     ''' </summary>
     Private Shared Sub Answer(ByVal caption As String, ByVal reply As DialogResult, Optional ByVal text As String = Nothing)
-        Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler watch.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.Visible AndAlso f.Modal AndAlso f.Text = caption Then
-                                           watch.Stop()
-                                           If text IsNot Nothing Then f.Controls.OfType(Of TextBox)().First().Text = text
-                                           f.DialogResult = reply
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        watch.Start()
+        ProgramFixture.WhenShown(Function(f) f.Modal AndAlso f.Text = caption,
+                                 Sub(f)
+                                     If text IsNot Nothing Then f.Controls.OfType(Of TextBox)().First().Text = text
+                                     f.DialogResult = reply
+                                 End Sub)
     End Sub
+
 
     ''' <summary>The texts of the non-modal messages shown so far; closes them.</summary>
     Private Shared Function Messages() As String
