@@ -284,4 +284,33 @@ Public Class MonitoringTests
         End Try
         Ready(m)
     End Sub
+    <Fact>
+    Public Sub AtTheEndOfAShiftThePeriodIsClosedAndTheNextShiftBegins()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        ' The machine is put back in the shift before the clock's one (on the day before for the first
+        ' shift): that shift's time is up, so the next poll rolls over to the shift the clock is in.
+        Dim shift As Short = Program.OnUi(Function() m.ShiftTime)
+        Dim current As Period = Program.OnUi(Function() m.CurrentPeriod)
+        Dim last As Period = Program.OnUi(Function()
+                                              Dim p As Period = m.MachinePeriods.Item(If(shift = 1, m.NumberOfShifts, shift - 1) - 1)
+                                              If shift = 1 Then m.myCurrentDate = m.myCurrentDate.AddDays(-1)
+                                              m.ShiftTime = CShort(p.GridRow)
+                                              m.CurrentPeriod = p
+                                              m.ProductStart = p.ShiftStart
+                                              Return p
+                                          End Function)
+        Try
+            Assert.True(Program.WaitFor(Function() m.ShiftTime = shift And m.CurrentPeriod Is current And m.ShiftChangeActive, 20))
+            ' The new period's product starts with the shift, and its quantity row is written from there.
+            Assert.Equal(current.ShiftStart, Program.OnUi(Function() m.ProductStart))
+            Assert.True(Program.WaitFor(Function() CInt(Scalar("SELECT COUNT(*) FROM Quantity_Press2 WHERE RealTimeUpdateID = @p0 AND StartTime = @p1", current.RealtimeUpdateID, current.ShiftStart)) = 1, 10))
+            ' The old period's row is closed at the shift's length: run plus stop, never more than it.
+            Dim row = Function(col As String) CInt(Scalar("SELECT " & col & " FROM RealTimeUpdate_Press2 WHERE RealtimeUpdateID = @p0", last.RealtimeUpdateID))
+            Assert.Equal(row("TotalMinutes"), row("TotalRunTime") + row("TotalStopTime"))
+            Assert.InRange(row("TotalMinutes"), 0, last.ShiftDurationMinutes)
+        Finally
+            Program.OnUi(Sub() m.ShiftChangeActive = False)
+        End Try
+    End Sub
 End Class
