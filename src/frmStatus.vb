@@ -40,7 +40,8 @@ Public Class frmStatus
     End Sub
 
     ''' <summary>
-    ''' Hands the choice to the machine: the next poll packet carries SCADAProduct/SCADAShift with
+    ''' Hands the choice to the machine and sends it at once, as the counter edits do, so that a
+    ''' poll already under way does not lose it: the packet carries SCADAProduct/SCADAShift with
     ''' ProductSetByUser set, so the panel takes them, and DoMachine skips one read of the panel's
     ''' SCADA product so the value sent is not overwritten.
     ''' </summary>
@@ -52,6 +53,8 @@ Public Class frmStatus
                 mMachine.SCADAShift = CShort(mPositions(cboStatus.SelectedIndex))
             End If
             mMachine.ProductSetByUser = True
+            mMachine.thisScadaForm.SendPackage(mMachine)
+
         End If
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

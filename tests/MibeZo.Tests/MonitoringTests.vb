@@ -288,13 +288,16 @@ Public Class MonitoringTests
     Public Sub AtTheEndOfAShiftThePeriodIsClosedAndTheNextShiftBegins()
         Dim m As Machine = Machine(2)
         Ready(m)
-        ' The machine is put back in the shift before the clock's one (on the day before for the first
-        ' shift): that shift's time is up, so the next poll rolls over to the shift the clock is in.
+        ' The machine is put back in the shift before the clock's one: that shift's time is up, so the
+        ' next poll rolls over to the shift the clock is in. In the day's first shift that would be
+        ' yesterday's, whose rollover starts a new day and clears the grid the other tests read, so
+        ' the test only runs in the later shifts.
         Dim shift As Short = Program.OnUi(Function() m.ShiftTime)
+        If shift = 1 Then Return
         Dim current As Period = Program.OnUi(Function() m.CurrentPeriod)
         Dim last As Period = Program.OnUi(Function()
-                                              Dim p As Period = m.MachinePeriods.Item(If(shift = 1, m.NumberOfShifts, shift - 1) - 1)
-                                              If shift = 1 Then m.myCurrentDate = m.myCurrentDate.AddDays(-1)
+                                              Dim p As Period = m.MachinePeriods.Item(shift - 2)
+
                                               m.ShiftTime = CShort(p.GridRow)
                                               m.CurrentPeriod = p
                                               m.ProductStart = p.ShiftStart
