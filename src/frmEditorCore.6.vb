@@ -83,10 +83,13 @@ Partial Public Class frmEditorCore
     ''' Mono's DataGridView makes no columns when only the binding's DataMember or DataSource
     ''' changes or a table column is added, so the grid is bound again.
     ''' </summary>
-
     Private Sub bindSource_DataMemberChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles bindSource.DataMemberChanged, bindSource.DataSourceChanged, bindSource.ListChanged
-        Dim lc = TryCast(e, System.ComponentModel.ListChangedEventArgs)
-        If lc IsNot Nothing AndAlso (lc.ListChangedType <> System.ComponentModel.ListChangedType.PropertyDescriptorAdded OrElse gridData.Columns.Contains(lc.PropertyDescriptor.Name) OrElse GetType(IList).IsAssignableFrom(lc.PropertyDescriptor.PropertyType)) Then Exit Sub
+        ' Of the list changes only a new table column the grid lacks counts (not a relation).
+        Dim listChange = TryCast(e, System.ComponentModel.ListChangedEventArgs)
+        If listChange IsNot Nothing AndAlso _
+            (listChange.ListChangedType <> System.ComponentModel.ListChangedType.PropertyDescriptorAdded _
+             OrElse gridData.Columns.Contains(listChange.PropertyDescriptor.Name) _
+             OrElse GetType(IList).IsAssignableFrom(listChange.PropertyDescriptor.PropertyType)) Then Exit Sub
         If gridData.DataSource Is bindSource Then gridData.DataSource = Nothing : gridData.DataSource = bindSource
     End Sub
 End Class
