@@ -82,6 +82,40 @@ Public Class ProgramFixture
 
 
     ''' <summary>
+    ''' Clicks a point of a control with the X pointer, as the user's mouse does (twice for a
+    ''' double-click): xdotool moves the pointer there and presses the left button, and the window
+    ''' under it takes the events through Mono's own handling. Call it from the test's thread.
+    ''' </summary>
+    Public Sub Click(ByVal target As Control, ByVal point As Drawing.Point, Optional ByVal clicks As Integer = 1)
+        Dim p As Drawing.Point = OnUi(Function() target.PointToScreen(point))
+        Xdotool("mousemove " & p.X & " " & p.Y & " click --repeat " & clicks & " --delay 80 1")
+    End Sub
+
+    ''' <summary>The middle of a grid cell, for Click.</summary>
+    Public Function CellPoint(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer) As Drawing.Point
+        Return OnUi(Function()
+                        Dim r As Drawing.Rectangle = grid.GetCellDisplayRectangle(column, row, False)
+                        Return New Drawing.Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+                    End Function)
+    End Function
+
+    ''' <summary>
+    ''' Presses keys on the keyboard (xdotool key names such as "Tab", "Delete", "Return") or, with
+    ''' typing, types the text: the window with the focus takes them as from the user's keyboard.
+    ''' </summary>
+    Public Sub Keys(ByVal names As String, Optional ByVal typing As Boolean = False)
+        Xdotool(If(typing, "type --delay 50 """ & names & """", "key --delay 50 " & names))
+    End Sub
+
+    Private Sub Xdotool(ByVal args As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        ' The events reach the program through the X queue, not through Invoke: give it time to take them.
+        Thread.Sleep(300)
+    End Sub
+
+    ''' <summary>
     ''' Sends one operator line to the PLC panel stand-in and, for "status", returns its answer.
     ''' </summary>
     Public Function Panel(ByVal line As String) As String
