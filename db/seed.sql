@@ -49,9 +49,10 @@ INSERT INTO GroupItem (Groupname, ItemNumber, ListOrder)
  WHERE i.Itemnumber IN ('No Production', 'No Report');
 
 -- Stoppage categories and codes ('No Value' is the default, 'Undefined Minutes' counts time
--- without contact; CC product changeover and SE set-up start efficiency changeovers; GEN and
--- NSH are not offered on the panel)
-INSERT INTO Category VALUES ('NV', 'No Value'), ('UM', 'Undefined Minutes'), ('CC', 'CC'), ('SE', 'SE'),
+-- without contact; CC product changeover and SE set-up start efficiency changeovers, and the
+-- panel's Enter takes a CC code as a product changeover only under the name 'Configuration
+-- Changes'; GEN and NSH are not offered on the panel)
+INSERT INTO Category VALUES ('NV', 'No Value'), ('UM', 'Undefined Minutes'), ('CC', 'Configuration Changes'), ('SE', 'SE'),
  ('GEN', 'General'), ('NSH', 'No Shift'), ('MEC', 'Mechanical'), ('ELE', 'Electrical'), ('MAT', 'Material');
 INSERT INTO SubCategory VALUES ('NA', 'Not Applicable'), ('PL', 'Planned'), ('UP', 'Unplanned');
 INSERT INTO DelayCode (GroupName, ACode, Planned, CategoryID, SubCategoryID, Description)

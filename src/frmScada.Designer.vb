@@ -51,6 +51,7 @@ Partial Class frmScada
         '
         'mnuPLCSetup
         '
+        Me.mnuPLCSetup.Enabled = False
         Me.mnuPLCSetup.Name = "mnuPLCSetup"
         Me.mnuPLCSetup.Text = "PLC Setup"
         '
@@ -61,6 +62,7 @@ Partial Class frmScada
         '
         'mnuDemo
         '
+        Me.mnuDemo.Enabled = False
         Me.mnuDemo.Name = "mnuDemo"
         Me.mnuDemo.Text = "Demo"
         '

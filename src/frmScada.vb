@@ -26,6 +26,8 @@ Public Class frmScada
     ''' </summary>
     Public LoadReadOnly As Boolean
     Private mPolling As Boolean
+    ''' <summary>Machines sent for at once (SendPackage) while another exchange was under way.</summary>
+    Private mWaiting As New List(Of Machine)
 
     Private Sub frmScada_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim thisConnections As New CWXConnections
@@ -106,6 +108,7 @@ Public Class frmScada
                 thisMachine.DoReadOnly()
             Else
                 PollMachine(thisMachine)
+                SendWaiting()
             End If
             If frmLCDVisable Then Exit For
         Next
@@ -115,15 +118,20 @@ Public Class frmScada
     Private Sub PollMachine(ByVal thisMachine As Machine)
         On Error GoTo dialerror
         Dim sReply As String
+        Dim bSetByUser As Boolean = thisMachine.ProductSetByUser
 
-        SendPackage(thisMachine)
+        WritePackage(thisMachine)
         sReply = ReadRFBytes()
         If sReply.Length >= 33 AndAlso Asc(sReply(3)) = thisMachine.SlaveNumber Then
             If thisMachine.CRC_Send(sReply.ToCharArray(), 32) = &H30 Then
                 For i As Integer = 0 To 32
                     thisMachine.myBuffer(i) = sReply(i)
                 Next
+                ' A product or shift chosen while this reply was awaited was not in the packet:
+                ' DoMachine reads past this reply, and the choice goes with the next packet.
+                bSetByUser = thisMachine.ProductSetByUser And Not bSetByUser
                 thisMachine.DoMachine()
+                If bSetByUser Then thisMachine.ProductSetByUser = True
                 Exit Sub
             End If
             thisMachine.CRCCount = thisMachine.CRCCount + 1
@@ -150,7 +158,7 @@ dialerror:
     ''' The panel answers with 33 bytes, laid out as Machine.DoMachine reads them, ending with
     ''' "(", a checksum that makes the XOR of all 33 bytes &amp;H30, and ")".
     ''' </summary>
-    Public Sub SendPackage(ByVal thisMachine As Machine)
+    Private Sub WritePackage(ByVal thisMachine As Machine)
         Dim sData(25) As Char
         With thisMachine
             sData(0) = "<"
@@ -182,6 +190,27 @@ dialerror:
             thisCommPort.Write(New String(sData))
             .LEDPacketSendToPLC.Image = If(.LEDPacketSendToPLC.Image Is .ImageRed, .ImageGray, .ImageRed)
         End With
+    End Sub
+
+    ''' <summary>
+    ''' Sends the machine's packet at once (a counter edit or a product/shift choice) and takes the
+    ''' reply as a poll does. Made while an exchange is under way (ReadRFBytes lets the window work
+    ''' meanwhile), it goes out when that exchange is over, so that neither loses its reply.
+    ''' </summary>
+    Public Sub SendPackage(ByVal thisMachine As Machine)
+        If Not mWaiting.Contains(thisMachine) Then mWaiting.Add(thisMachine)
+        If mPolling Then Exit Sub
+        mPolling = True
+        SendWaiting()
+        mPolling = False
+    End Sub
+
+    Private Sub SendWaiting()
+        Do While mWaiting.Count > 0
+            Dim thisMachine As Machine = mWaiting(0)
+            mWaiting.RemoveAt(0)
+            PollMachine(thisMachine)
+        Loop
     End Sub
 
     ''' <summary>

@@ -40,10 +40,10 @@ Public Class frmStatus
     End Sub
 
     ''' <summary>
-    ''' Hands the choice to the machine and sends it at once, as the counter edits do, so that a
-    ''' poll already under way does not lose it: the packet carries SCADAProduct/SCADAShift with
-    ''' ProductSetByUser set, so the panel takes them, and DoMachine skips one read of the panel's
-    ''' SCADA product so the value sent is not overwritten.
+    ''' Hands the choice to the machine and sends it through SendPackage, as the counter edits do:
+    ''' the packet carries SCADAProduct/SCADAShift with ProductSetByUser set, so the panel takes
+    ''' them, and DoMachine skips one read of the panel's SCADA product so the value sent is not
+    ''' overwritten.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         If cboStatus.SelectedIndex >= 0 Then
@@ -54,7 +54,6 @@ Public Class frmStatus
             End If
             mMachine.ProductSetByUser = True
             mMachine.thisScadaForm.SendPackage(mMachine)
-
         End If
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

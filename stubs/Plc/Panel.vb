@@ -1,5 +1,6 @@
 ' Stand-in for one PLC panel (not the real device): its state, and its answers to the frames the
-' PC sends (layout in /work/shared/notes/protocol.md). Every reply is built from this state.
+' PC sends (the poll's layout is in the comment of src/frmScada.vb's WritePackage, the reply's in
+' Machine.DoMachine). Every reply is built from this state.
 Imports System.Text
 
 Public Class Panel
@@ -10,11 +11,14 @@ Public Class Panel
     Public ScadaPos(3) As Integer                    ' the SCADA values, same order
     Public Enter, EnterSent As Boolean
     Public PowerUp As Boolean = True
-    Public ShiftLed As Boolean
-    Public FrameLeds(1) As Boolean                   ' stoppage / shift-change LED asked by the last poll
+    Public ShiftLed As Boolean                       ' shift knob turned: lit until an E frame
+    Public FrameLeds(1) As Boolean                   ' stoppage / shift-change LED as the last poll left it
+    Public LedsOut(1) As Boolean                     ' those LEDs put out (E, "-") while the PC still asks for them
+    Public ShiftStarts As New List(Of TimeSpan)      ' its machine's shift start times
+    Public LastPoll As Date = Date.Now
     Public Stoppages As Integer
     Public Rate, Pending As Double                   ' pulses per second while running
-    Public Fault As Integer                          ' poll replies: 1 bad checksum, 2 another slave's number, 3 none
+    Public Fault As Integer                          ' poll replies: 1 bad checksum, 2 another slave's number, 3 none, 4 late
     Public Lcd(65551) As Byte                        ' text memory, 16 bytes per row
     Public Header(12) As Byte                        ' D frame: 6 addresses high/low, category count
     Public Categories(255) As Integer                ' Y frame: category IDs by entry number
@@ -56,7 +60,7 @@ Public Class Panel
             Case "S"c : Slave = f(5) : Array.Copy(f, 6, Box, 0, 11) : Display = f(12)
             Case "W"c
                 For i = 0 To 2 : CounterOn(i) = f(5 + i) <> 0 : Next
-            Case "E"c : ShiftLed = False
+            Case "E"c : ShiftLed = False : LedsOut(0) = True : LedsOut(1) = True
             Case "H"c : PowerUp = False
             Case "G"c
                 For i = 0 To 2 : Factors(i) = CInt(String.Concat(f.Skip(5 + 6 * i).Take(6))) / 1000 : Next
@@ -76,8 +80,9 @@ Public Class Panel
     End Function
 
     Private Function Poll(f() As Byte, cmd As Char) As Byte()
-        Dim r(32) As Byte, taken = cmd = "#"c OrElse cmd = "@"c
-        If taken Then
+        ' The commands the panel carries out are answered with byte 19 = 1; the PC then goes back to "*".
+        Dim r(32) As Byte, taken = "#@+-".Contains(cmd)
+        If cmd = "#"c OrElse cmd = "@"c Then
             For i = 0 To 2
                 Counters(i) = If(cmd = "#"c, f(5 + 3 * i) * 65535L + f(6 + 3 * i) * 256 + f(7 + 3 * i), 0)
             Next
@@ -89,8 +94,16 @@ Public Class Panel
             If f(16) = 1 Then ScadaPos(2) = Pos(2)
         End If
         If f(22) = 1 Then ScadaPos(0) = f(20) : ScadaPos(2) = f(21)
-        FrameLeds(0) = f(14) = 1 OrElse f(17) = 1
-        FrameLeds(1) = f(15) = 1 OrElse f(18) = 1
+        ' A changeover accepted by the PC ("@") makes the product knob the SCADA product.
+        If cmd = "@"c Then ScadaPos(0) = Pos(0)
+        ' The PC's request (bytes 14/15) lights an LED until an E frame or, for the stoppage LED,
+        ' "-" puts it out; once the PC has seen it out and drops the request, a new one lights it
+        ' again. The demo bytes 17/18 light them while set.
+        If cmd = "-"c Then LedsOut(0) = True
+        For k = 0 To 1
+            If f(14 + k) <> 1 Then LedsOut(k) = False
+            FrameLeds(k) = (f(14 + k) = 1 AndAlso Not LedsOut(k)) OrElse f(17 + k) = 1
+        Next
         Latin1.GetBytes("<^>", 0, 3, r, 0)
         r(3) = CByte(Slave)
         For i = 0 To 2
@@ -108,6 +121,11 @@ Public Class Panel
         Dim x As Byte = 0
         For Each c In r : x = x Xor c : Next
         r(31) = If(Fault = 1, x Xor CByte(1), x)
+        ' At a shift start the panel begins the new shift from zero, after answering the first poll
+        ' from then on with the ended shift's counts, with which the PC closes that shift.
+        Dim polled = Date.Now
+        If ShiftStarts.Any(Function(t) {polled.Date.AddDays(-1) + t, polled.Date + t}.Any(Function(s) s > LastPoll AndAlso s <= polled)) Then Array.Clear(Counters)
+        LastPoll = polled
         Return r
     End Function
 
@@ -120,6 +138,6 @@ Public Class Panel
             $"category={Pos(1)}/{ScadaPos(1)} shift={Pos(2)}/{ScadaPos(2)} stoppage={Pos(3)}/{ScadaPos(3)} enter={B(Enter)} " &
             $"powerup={B(PowerUp)} stopled={B(FrameLeds(0))} shiftled={B(ShiftLed OrElse FrameLeds(1))} rate={Rate} " &
             $"stoppages={Stoppages} on={B(CounterOn(0))},{B(CounterOn(1))},{B(CounterOn(2))} header={String.Join(",", Header)} " &
-            $"screen={Screen} display={Display} factors={String.Join(",", Factors.Select(Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture)))} box={String.Join(",", Box)} off={B(Off)}"
+            $"shifts={String.Join(",", ShiftStarts)} screen={Screen} display={Display} factors={String.Join(",", Factors.Select(Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture)))} box={String.Join(",", Box)} off={B(Off)}"
     End Function
 End Class

@@ -1,14 +1,17 @@
 ' Stand-in PLC panels (not the real hardware): plays the panels of the given slave numbers on
 ' the far end of a serial line (a socat pty pair), answering the PC's frames from each panel's
 ' state (Panel.vb). Command line:  Plc <pty device> [slave ...] [<fifo path>]   (slaves default 1 2)
-' Operator lines, on standard input or the FIFO (reopened after each writer closes it):
+' Operator lines, on standard input or the FIFO (held open for writing too, so that it never ends
+' between writers: a line written while the reader closed at its end was lost):
 '   run <slave> <pulses per second>   start counting (out counter and both inputs)
 '   stop <slave>                      stop counting (adds one to the panel's stoppage count)
 '   count <slave> <n>                 add n pulses at once
 '   product|category|shift|stoppage <slave> <pos>   turn a knob (shift also lights the shift LED)
+'   shifts <slave> <hh:mm>[,<hh:mm>...]   the machine's shift start times (stubs/start sends them)
 '   enter <slave>                     press Enter;  powerup <slave>  power-up flag back on
 '   off <slave> / on <slave>          switch the panel off (it answers nothing) and on again
-'   fault <slave> <n>                 radio fault on poll replies: 0 none, 1 bad checksum, 2 another slave's number, 3 no reply
+'   fault <slave> <n>                 radio fault on poll replies: 0 none, 1 bad checksum, 2 another slave's number, 3 no reply,
+'                                     4 late reply (0.3 s)
 '   status <slave>                    print the panel state as one line;  row <slave> <n>  print LCD row n
 '   quit
 ' Stdout logs each frame received and each reply.
@@ -26,9 +29,7 @@ Module Program
         If Panels.Count = 0 Then Panels.AddRange({New Panel(1), New Panel(2)})
         Say($"panels {String.Join(" ", Panels.Select(Function(p) p.Slave))} on {args(0)}")
         Start(Sub() ReadLines(Console.In))
-        If fifo IsNot Nothing Then Start(Sub()
-                                             Do : Using r As New StreamReader(fifo) : ReadLines(r) : End Using : Loop
-                                         End Sub)
+        If fifo IsNot Nothing Then Start(Sub() ReadLines(New StreamReader(New FileStream(fifo, FileMode.Open, FileAccess.ReadWrite))))
         Dim tick As New Timer(Sub()
                                   SyncLock Panels
                                       For Each p In Panels
@@ -69,7 +70,7 @@ Module Program
         SyncLock Panels
             Dim p = Panels.Find(Function(x) w.Length > 1 AndAlso x.Slave.ToString() = w(1))
             If p Is Nothing Then Say($"no panel for '{line}'") : Return
-            Dim n = If(w.Length > 2, Double.Parse(w(2), Globalization.CultureInfo.InvariantCulture), 0)
+            Dim n = If(w.Length > 2 AndAlso w(0) <> "shifts", Double.Parse(w(2), Globalization.CultureInfo.InvariantCulture), 0)
             Select Case w(0)
                 Case "run" : p.Rate = n
                 Case "stop"
@@ -80,6 +81,7 @@ Module Program
                 Case "category" : p.Pos(1) = CInt(n)
                 Case "shift" : p.Pos(2) = CInt(n) : p.ShiftLed = True
                 Case "stoppage" : p.Pos(3) = CInt(n)
+                Case "shifts" : p.ShiftStarts = w.Skip(2).SelectMany(Function(a) a.Split(","c)).Select(Function(t) TimeSpan.Parse(t)).ToList()
                 Case "enter" : p.Enter = True
                 Case "powerup" : p.PowerUp = True
                 Case "off" : p.Off = True
@@ -136,6 +138,7 @@ Module Program
             If reply Is Nothing Then Say($"ignored {what}: {If(p.Off, "panel off", "unknown command")}") : Return Nothing
             If reply.Length = 33 AndAlso p.Fault = 3 Then Say($"{what}: no reply (fault)") : Return Nothing
             Say($"{what} -> {If(reply.Length = 33, $"poll reply out={p.Counters(0)} enter={reply(18)} powerup={reply(20)}", $"'{Panel.Latin1.GetString(reply)}'")}")
+            If reply.Length = 33 AndAlso p.Fault = 4 Then Thread.Sleep(300)
             Return reply
         End SyncLock
     End Function

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Reflection
 
 ''' <summary>
 ''' Live monitoring of the PLC panels (jobs 4, 8-11, 29) on the panel stand-in, and the link rules
@@ -49,9 +48,28 @@ Public Class MonitoringTests
                             End Function)
     End Function
 
-    ''' <summary>Raises a control's own event the way a double-click of the user does.</summary>
-    Private Shared Sub DoubleClick(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {args})
+    ''' <summary>Double-clicks a control of the machine's tab with the mouse, at a point or in its middle.</summary>
+    Private Sub DoubleClick(ByVal m As Machine, ByVal target As Control, Optional ByVal point As Drawing.Point? = Nothing)
+        Program.OnUi(Sub() Program.Scada.TabControl1.SelectedTab = m.ScadeTabPage)
+        Program.Click(target, If(point, New Drawing.Point(target.Width \ 2, target.Height \ 2)), 2)
+    End Sub
+
+    ''' <summary>The middle of the machine's grid cell in the current shift's row.</summary>
+    Private Function ShiftCell(ByVal m As Machine, ByVal column As String) As Drawing.Point
+        Return Program.CellPoint(m.MachineGrid, Program.OnUi(Function() m.MachineGrid.Columns(column).Index), Program.OnUi(Function() m.ShiftTime - 1))
+    End Function
+
+    ''' <summary>The newest row of a machine's stoppage log.</summary>
+    Private Function LastLogged(ByVal machineName As String, ByVal column As String) As Object
+        Return Scalar("SELECT " & column & " FROM LoggedData_" & machineName & " WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_" & machineName & ")")
+    End Function
+
+    ''' <summary>Runs the machine's panel until the PC sees it run, then stops it until the PC logs the stoppage.</summary>
+    Private Sub RunThenStop(ByVal m As Machine)
+        Program.Panel("run " & m.SlaveNumber & " 5")
+        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run", 40))
+        Program.Panel("stop " & m.SlaveNumber)
+        Assert.True(Program.WaitFor(Function() m.Stoppage, 40))
     End Sub
 
     ''' <summary>Answers the next InputBox (a dialog with an OK button, not one of the program's forms).</summary>
@@ -125,13 +143,99 @@ Public Class MonitoringTests
         Ready(m)
         Program.Panel("stop 1")
         ' 70000 = 1 * 65535 + 17 * 256 + 209: every one of the three bytes is used.
-        Program.OnUi(Sub()
-                         WhenInputBox("70000")
-                         DoubleClick(m.MachineGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(m.MachineGrid.Columns("Out Quantity").Index, m.ShiftTime - 1))
-                     End Sub)
+        Program.OnUi(Sub() WhenInputBox("70000"))
+        DoubleClick(m, m.MachineGrid, ShiftCell(m, "Out Quantity"))
         Assert.True(PanelSays(1, "out", "70000"))
         ' Read back from the panel's replies (DoMachine) as the same value.
         Assert.True(Program.WaitFor(Function() m.TachoNewValue = 70000 And m.ThisCommand = "*", 20))
+    End Sub
+
+    ''' <summary>
+    ''' The edit is made while Press2's poll waits for its (late) reply: that reply is still taken, and
+    ''' the "#" goes to Press1 once, its reply taken as a poll's.
+    ''' </summary>
+    <Fact>
+    Public Sub ACounterEditDuringTheOtherMachinesPollLosesNoPacketAndSendsOnce()
+        Dim m As Machine = Machine(1), other As Machine = Machine(2)
+        Ready(m)
+        Ready(other)
+        Program.Panel("stop 1")
+        Dim cell As Drawing.Point = ShiftCell(m, "Out Quantity")
+        Dim lost As Integer = Program.OnUi(Function() other.RFLossCount)
+        Program.OnUi(Sub() WhenInputBox("4321"))
+        Program.Panel("fault 2 4")
+        Dim before As Long = Program.PanelLogLength()
+        Try
+            Do Until Program.PanelLog(before).Contains("slave 2 '")
+                Threading.Thread.Sleep(10)
+            Loop
+            DoubleClick(m, m.MachineGrid, cell)
+            Assert.True(PanelSays(1, "out", "4321"))
+            Assert.True(Program.WaitFor(Function() m.TachoNewValue = 4321 And m.ThisCommand = "*", 20))
+        Finally
+            Program.Panel("fault 2 0")
+        End Try
+        Assert.Equal(1, Split(Program.PanelLog(before), "slave 1 '#'").Length - 1)
+        Assert.Equal(lost, Program.OnUi(Function() other.RFLossCount))
+    End Sub
+
+    <Fact>
+    Public Sub AChangeoverAtThePanelZeroesTheCountersAndStartsTheNewProduct()
+        Dim m As Machine = Machine(1)
+        Ready(m)
+        RunThenStop(m)
+        Dim changeover As StoppageCategory = Program.OnUi(Function() m.MachineStoppageCategories.Cast(Of StoppageCategory)().First(Function(c) c.StoppageCategoryID = "CC"))
+        Dim code As Stoppage = changeover.MachineStoppages.Cast(Of Stoppage)().First()
+        Dim product As Product = Program.OnUi(Function() m.MachineProducts.Cast(Of Product)().First(Function(p) p.SwitchPosition <> m.SCADAProduct))
+        Dim before As Long = Program.PanelLogLength()
+        Program.Panel("product 1 " & product.SwitchPosition)
+        Program.Panel("category 1 " & changeover.SwitchPosition)
+        Program.Panel("stoppage 1 " & code.SwitchPosition)
+        Program.Panel("enter 1")
+        Try
+            ' "@" zeroes the panel's counters and makes the new product its SCADA product.
+            Assert.True(PanelSays(1, "product", product.SwitchPosition & "/" & product.SwitchPosition))
+            Assert.Contains("slave 1 '@'", Program.PanelLog(before))
+            ' The open stoppage becomes the changeover, of the new product, which starts with it.
+            Assert.True(Program.WaitFor(Function() CStr(LastLogged("Press1", "CategoryID")) = "CC" And CInt(LastLogged("Press1", "GroupDelayID")) = code.StoppageID, 20))
+            Assert.Equal(product.GroupItemID, CInt(LastLogged("Press1", "GroupItemID")))
+            Dim start As Date = CDate(LastLogged("Press1", "TimeLog"))
+            Assert.True(Program.WaitFor(Function() m.SCADAProduct = product.SwitchPosition And m.ProductStart = start And m.TachoNewValue = 0, 20))
+            Dim id As Integer = Program.OnUi(Function() m.CurrentPeriod.RealtimeUpdateID)
+            Assert.True(Program.WaitFor(Function() CInt(Scalar("SELECT COUNT(*) FROM Quantity_Press1 WHERE RealTimeUpdateID = @p0 AND StartTime = @p1 AND GroupItemID = @p2", id, start, product.GroupItemID)) = 1, 20))
+        Finally
+            Program.Panel("category 1 0")
+            Program.Panel("stoppage 1 0")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A shift confirmed with Enter while the machine runs puts the shift LED out (E frame), so a
+    ''' stoppage's Enter afterwards is taken as a stoppage again.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterAShiftConfirmationAStoppageIsClassifiedWithEnter()
+        Dim m As Machine = Machine(2)
+        Ready(m)
+        Program.Panel("run 2 5")
+        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run", 40))
+        Program.Panel("shift 2 " & PanelState(2)("shift").Split("/"c)(0))
+        Assert.True(Program.WaitFor(Function() m.ShiftChangeLED, 20))
+        Program.Panel("enter 2")
+        Assert.True(Program.WaitFor(Function() Not m.ShiftChangeLED And Not m.LEDShiftChangePLC, 20))
+        Assert.True(PanelSays(2, "enter", "0"))
+        Program.Panel("stop 2")
+        Assert.True(Program.WaitFor(Function() m.Stoppage, 40))
+        Dim category As StoppageCategory = Program.OnUi(Function() m.MachineStoppageCategories.Cast(Of StoppageCategory)().First(
+            Function(c) c IsNot m.MachineStoppageCategories.DefaultStoppageCategory AndAlso c.MachineStoppages.Count > 0 AndAlso c.StoppageCategoryID <> "CC"))
+        Program.Panel("category 2 " & category.SwitchPosition)
+        Program.Panel("enter 2")
+        Try
+            Assert.True(Program.WaitFor(Function() CStr(LastLogged("Press2", "CategoryID")) = category.StoppageCategoryID, 20))
+            Assert.True(PanelSays(2, "stopled", "1"))
+        Finally
+            Program.Panel("category 2 0")
+        End Try
     End Sub
 
     <Fact>
@@ -151,8 +255,8 @@ Public Class MonitoringTests
                                                                             chosen = Split(f.cboStatus.Text, " - ")(0)
                                                                             f.OK_Button.PerformClick()
                                                                         End Sub)
-                                 DoubleClick(box, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
                              End Sub)
+                DoubleClick(m, box)
                 Assert.True(PanelSays(2, key, PanelState(2)(key).Split("/"c)(0) & "/" & chosen), title & " " & chosen)
                 Assert.True(Program.WaitFor(Function() box.Text.StartsWith(chosen & " - "), 10))
             Next
@@ -294,6 +398,15 @@ Public Class MonitoringTests
         ' the test only runs in the later shifts.
         Dim shift As Short = Program.OnUi(Function() m.ShiftTime)
         If shift = 1 Then Return
+        Program.Panel("run 2 5")
+        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run", 40))
+        Program.Panel("count 2 100")
+        ' The panel is given a shift start now while polling pauses, so that it starts its next shift
+        ' at the poll at which the PC does.
+        Dim shifts As String = PanelState(2)("shifts")
+        Program.OnUi(Sub() frmLCDVisable = True)
+        Threading.Thread.Sleep(1500)
+        Program.Panel("shifts 2 " & Now.ToString("HH:mm:ss"))
         Dim current As Period = Program.OnUi(Function() m.CurrentPeriod)
         Dim last As Period = Program.OnUi(Function()
                                               Dim p As Period = m.MachinePeriods.Item(shift - 2)
@@ -301,6 +414,7 @@ Public Class MonitoringTests
                                               m.ShiftTime = CShort(p.GridRow)
                                               m.CurrentPeriod = p
                                               m.ProductStart = p.ShiftStart
+                                              frmLCDVisable = False
                                               Return p
                                           End Function)
         Try
@@ -312,8 +426,16 @@ Public Class MonitoringTests
             Dim row = Function(col As String) CInt(Scalar("SELECT " & col & " FROM RealTimeUpdate_Press2 WHERE RealtimeUpdateID = @p0", last.RealtimeUpdateID))
             Assert.Equal(row("TotalMinutes"), row("TotalRunTime") + row("TotalStopTime"))
             Assert.InRange(row("TotalMinutes"), 0, last.ShiftDurationMinutes)
+            ' The old shift keeps its count, the new one counts from zero, and the Total is their sum.
+            Assert.True(Program.WaitFor(Function() last.OutQuantity >= 100 And current.OutQuantity > 0 And current.OutQuantity < 100, 20))
+            Program.OnUi(Sub()
+                             Dim cells = m.MachineGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("Out Quantity").Value)).ToList()
+                             Assert.Equal(cells.Last(), cells.Take(cells.Count - 1).Sum())
+                         End Sub)
         Finally
             Program.OnUi(Sub() m.ShiftChangeActive = False)
+            Program.Panel("shifts 2 " & shifts)
+            Program.Panel("stop 2")
         End Try
     End Sub
 End Class

@@ -119,8 +119,7 @@ Public Class ProgramFixture
     ''' Sends one operator line to the PLC panel stand-in and, for "status", returns its answer.
     ''' </summary>
     Public Function Panel(ByVal line As String) As String
-        Dim log As String = IO.Path.Combine(State, "plc.log")
-        Dim before As Long = New IO.FileInfo(log).Length
+        Dim before As Long = PanelLogLength()
         ' plc.in is a FIFO, which Mono cannot open for appending (that seeks).
         Using w As New IO.StreamWriter(New IO.FileStream(IO.Path.Combine(State, "plc.in"), IO.FileMode.Open, IO.FileAccess.Write))
             w.Write(line & vbLf)
@@ -128,14 +127,23 @@ Public Class ProgramFixture
         If Not line.StartsWith("status") Then Return ""
         For i As Integer = 1 To 50
             Thread.Sleep(100)
-            Using s As New IO.FileStream(log, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                s.Seek(before, IO.SeekOrigin.Begin)
-                For Each l As String In New IO.StreamReader(s).ReadToEnd().Split(ChrW(10))
-                    If l.Contains("status slave=") Then Return l
-                Next
-            End Using
+            For Each l As String In PanelLog(before).Split(ChrW(10))
+                If l.Contains("status slave=") Then Return l
+            Next
         Next
         Return ""
+    End Function
+
+    Public Function PanelLogLength() As Long
+        Return New IO.FileInfo(IO.Path.Combine(State, "plc.log")).Length
+    End Function
+
+    ''' <summary>What the panel stand-in logged (frames, replies, status lines) since a length of its log.</summary>
+    Public Function PanelLog(ByVal since As Long) As String
+        Using s As New IO.FileStream(IO.Path.Combine(State, "plc.log"), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+            s.Seek(since, IO.SeekOrigin.Begin)
+            Return New IO.StreamReader(s, Text.Encoding.GetEncoding(28591)).ReadToEnd()
+        End Using
     End Function
 
     ''' <summary>
