@@ -164,7 +164,8 @@ Public Class LcdSetupTests
                     f.DataGridView1.Rows.Clear()
                     f.butReadAll.PerformClick()
                     Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow).ToArray()
-                    Assert.Equal(texts.Select(Function(t) t.PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))
+                    ' A row holds 16 characters, so a longer name comes back cut.
+                    Assert.Equal(texts.Select(Function(t) Left(t, 16).PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))
                     Assert.Equal({"Start Line 4", "Shift 1", "Shift 4", "Product 1", "Product 4", "Stoppage 1", "Stoppage 12"},
                                  {3, 4, 7, 8, 11, 12, 23}.Select(Function(i) CStr(rows(i).HeaderCell.Value)))
                     Assert.Equal(23 * 16, CInt(rows(23).Cells("Index").Value))
