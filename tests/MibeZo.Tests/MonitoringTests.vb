@@ -64,6 +64,12 @@ Public Class MonitoringTests
         Return Scalar("SELECT " & column & " FROM LoggedData_" & machineName & " WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_" & machineName & ")")
     End Function
 
+    ''' <summary>A category with codes that is neither the default nor the changeovers'.</summary>
+    Private Function OrdinaryCategory(ByVal m As Machine) As StoppageCategory
+        Return Program.OnUi(Function() m.MachineStoppageCategories.Cast(Of StoppageCategory)().First(
+            Function(c) c IsNot m.MachineStoppageCategories.DefaultStoppageCategory AndAlso c.MachineStoppages.Count > 0 AndAlso c.StoppageCategoryID <> "CC"))
+    End Function
+
     ''' <summary>Runs the machine's panel until the PC sees it run, then stops it until the PC logs the stoppage.</summary>
     Private Sub RunThenStop(ByVal m As Machine)
         Program.Panel("run " & m.SlaveNumber & " 5")
@@ -117,20 +123,15 @@ Public Class MonitoringTests
     Public Sub AStoppageIsClassifiedWithEnterAtThePanel()
         Dim m As Machine = Machine(1)
         Ready(m)
-        Program.Panel("run 1 5")
-        Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run", 40))
-        Program.Panel("stop 1")
-        Assert.True(Program.WaitFor(Function() m.Stoppage, 40))
-        Dim category As StoppageCategory = Program.OnUi(Function() m.MachineStoppageCategories.Cast(Of StoppageCategory)().First(
-            Function(c) c IsNot m.MachineStoppageCategories.DefaultStoppageCategory AndAlso c.MachineStoppages.Count > 0 _
-                AndAlso UCase(c.StoppageCategoryName) <> "CONFIGURATION CHANGES"))
+        RunThenStop(m)
+        Dim category As StoppageCategory = OrdinaryCategory(m)
         Dim code As Stoppage = category.MachineStoppages.Cast(Of Stoppage)().Last()
         Program.Panel("category 1 " & category.SwitchPosition)
         Program.Panel("stoppage 1 " & code.SwitchPosition)
         Program.Panel("enter 1")
         ' The open stoppage row takes the knobs; "*" or "+" back makes the panel take them and drop Enter.
-        Assert.True(Program.WaitFor(Function() CStr(Scalar("SELECT CategoryID FROM LoggedData_Press1 WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_Press1)")) = category.StoppageCategoryID _
-            And CInt(Scalar("SELECT GroupDelayID FROM LoggedData_Press1 WHERE LoggedID = (SELECT MAX(LoggedID) FROM LoggedData_Press1)")) = code.StoppageID, 20))
+        Assert.True(Program.WaitFor(Function() CStr(LastLogged("Press1", "CategoryID")) = category.StoppageCategoryID _
+            And CInt(LastLogged("Press1", "GroupDelayID")) = code.StoppageID, 20))
         Assert.True(PanelSays(1, "enter", "0"))
         Assert.Equal(category.SwitchPosition & "/" & category.SwitchPosition, PanelState(1)("category"))
         Program.Panel("category 1 0")
@@ -166,9 +167,10 @@ Public Class MonitoringTests
         Program.Panel("fault 2 4")
         Dim before As Long = Program.PanelLogLength()
         Try
-            Do Until Program.PanelLog(before).Contains("slave 2 '")
+            For i As Integer = 1 To 500
+                If Program.PanelLog(before).Contains("slave 2 '") Then Exit For
                 Threading.Thread.Sleep(10)
-            Loop
+            Next
             DoubleClick(m, m.MachineGrid, cell)
             Assert.True(PanelSays(1, "out", "4321"))
             Assert.True(Program.WaitFor(Function() m.TachoNewValue = 4321 And m.ThisCommand = "*", 20))
@@ -226,8 +228,7 @@ Public Class MonitoringTests
         Assert.True(PanelSays(2, "enter", "0"))
         Program.Panel("stop 2")
         Assert.True(Program.WaitFor(Function() m.Stoppage, 40))
-        Dim category As StoppageCategory = Program.OnUi(Function() m.MachineStoppageCategories.Cast(Of StoppageCategory)().First(
-            Function(c) c IsNot m.MachineStoppageCategories.DefaultStoppageCategory AndAlso c.MachineStoppages.Count > 0 AndAlso c.StoppageCategoryID <> "CC"))
+        Dim category As StoppageCategory = OrdinaryCategory(m)
         Program.Panel("category 2 " & category.SwitchPosition)
         Program.Panel("enter 2")
         Try
