@@ -92,4 +92,99 @@ Partial Public Class frmEditorCore
              OrElse GetType(IList).IsAssignableFrom(listChange.PropertyDescriptor.PropertyType)) Then Exit Sub
         If gridData.DataSource Is bindSource Then gridData.DataSource = Nothing : gridData.DataSource = bindSource
     End Sub
+
+    ''' <summary>True on Mono's WinForms, whose grid the handlers below mend.</summary>
+    Private Shared ReadOnly onMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    ''' <summary>The new-row line the current cell rests on while Mono may not start a row there.</summary>
+    Private heldRow As DataGridViewRow
+
+    ''' <summary>
+    ''' Mono's grid starts a row (AddNew) as soon as its current cell enters the new-row line, and then
+    ''' takes the line away from under the cell: entered from the last row, or on the move that leaves a
+    ''' cell of the started row (Tab, Enter), that cancels rows, commits empty ones or fails (index out of
+    ''' range), and a refill that lands the cell there leaves an empty row behind. So on Mono the line
+    ''' holds the current cell while the list allows no new row, and the row starts on the first key,
+    ''' as Windows' grid does (gridData_StartRow).
+    ''' </summary>
+    Private Sub gridData_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridData.CellEnter
+        If Not onMono Then Exit Sub
+        Dim row As DataGridViewRow = gridData.Rows(e.RowIndex)
+        If e.RowIndex = gridData.NewRowIndex OrElse row Is heldRow Then
+            heldRow = row
+            allowNewRows(False)
+            ' Entering from another row moved the binding position to the last row, and the cell with it.
+            If gridData.CurrentCellAddress.Y <> e.RowIndex Then gridData.CurrentCell = row.Cells(e.ColumnIndex)
+        ElseIf heldRow IsNot Nothing Then
+            heldRow = Nothing
+            allowNewRows(True)
+        End If
+    End Sub
+
+    ''' <summary>The first key in the held new-row line starts the row, as Windows' grid does.</summary>
+    Private Sub gridData_StartRow(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles gridData.CellBeginEdit
+        If heldRow Is Nothing OrElse gridData.Rows(e.RowIndex) IsNot heldRow Then Exit Sub
+        heldRow = Nothing
+        allowNewRows(True)
+        bindSource.CurrencyManager.AddNew()
+        gridData_UserAddedRow(gridData, New DataGridViewRowEventArgs(gridData.CurrentRow))
+        gridData.BeginEdit(True)
+        e.Cancel = True
+    End Sub
+
+    ''' <summary>
+    ''' Switches the list's AllowNew without the reset it raises; a reset while the line was held has
+    ''' left the grid without it, so it is put back.
+    ''' </summary>
+    Private Sub allowNewRows(ByVal allow As Boolean)
+        Dim view As DataView = TryCast(bindSource.List, DataView)
+        If view Is Nothing Then Exit Sub
+        bindSource.RaiseListChangedEvents = False
+        view.AllowNew = allow
+        bindSource.RaiseListChangedEvents = True
+        If allow AndAlso gridData.AllowUserToAddRows AndAlso gridData.Rows.Count = bindSource.Count Then
+            gridData.AllowUserToAddRows = False : gridData.AllowUserToAddRows = True
+        End If
+    End Sub
+
+    ''' <summary>The row the current cell last left, for gridData_RowEnter (Mono).</summary>
+    Private rowLeft As Integer = -1
+
+    ''' <summary>
+    ''' Mono's grid raises neither RowValidating nor RowValidated, so on Mono the row left is validated
+    ''' when the current cell has entered another row or the grid loses the focus, as Windows does on
+    ''' leaving it (a row being added is committed first). Mono's grid shows a row twice when it hears
+    ''' the commit of a row it added, so the binding is kept quiet while the position move commits it.
+    ''' </summary>
+    Private Sub gridData_RowLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridData.RowLeave
+        If Not onMono Then Exit Sub
+        rowLeft = e.RowIndex
+        bindSource.RaiseListChangedEvents = Not rowBeingAdded()
+    End Sub
+
+    Private Sub gridData_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridData.RowEnter
+        If Not onMono Then Exit Sub
+        bindSource.RaiseListChangedEvents = True
+        ' After the move: a save from RowValidated that resets the grid would break Mono's move under way.
+        If rowLeft >= 0 AndAlso rowLeft <> e.RowIndex Then BeginInvoke(New Action(Of Integer)(AddressOf validateRow), rowLeft)
+        rowLeft = -1
+    End Sub
+
+    Private Sub gridData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridData.Leave
+        If onMono Then validateRow(gridData.CurrentCellAddress.Y)
+    End Sub
+
+    Private Sub validateRow(ByVal row As Integer)
+        If row < 0 OrElse row >= bindSource.Count Then Exit Sub
+        If rowBeingAdded() AndAlso bindSource.Position = row Then
+            bindSource.RaiseListChangedEvents = False : bindSource.EndEdit() : bindSource.RaiseListChangedEvents = True
+        End If
+        Dim validating As New DataGridViewCellCancelEventArgs(gridData.CurrentCellAddress.X, row)
+        gridData_RowValidating(gridData, validating)
+        If Not validating.Cancel Then gridData_RowValidated(gridData, New DataGridViewCellEventArgs(gridData.CurrentCellAddress.X, row))
+    End Sub
+
+    Private Function rowBeingAdded() As Boolean
+        Dim current As DataRowView = TryCast(bindSource.Current, DataRowView)
+        Return current IsNot Nothing AndAlso current.IsNew
+    End Function
 End Class

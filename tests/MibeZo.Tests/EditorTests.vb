@@ -258,13 +258,65 @@ Public Class EditorTests
         ed.cmbTableSelect.SelectedIndex = ed.cmbTableSelect.FindStringExact(table)
     End Sub
 
-    ''' <summary>Adds a row (pairs of column and value) to the table the grid shows, as its new-row line does.</summary>
-    Private Shared Sub AddRow(ByVal ed As frmEditorCore, ParamArray pairs() As Object)
-        Dim row = CType(ed.bindSource.AddNew(), DataRowView)
+    ''' <summary>Runs xdotool for what the fixture's Click and Keys do not cover (wheel, window focus).</summary>
+    Private Shared Sub Xdotool(ByVal args As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Threading.Thread.Sleep(300)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a control that is to take keys next, and gives it the keyboard as a window manager does
+    ''' for the window clicked: Xvfb runs none, and Mono on its own gives the keyboard to no window once
+    ''' a message window has closed.
+    ''' </summary>
+    Private Sub ClickForKeys(ByVal target As Control, ByVal point As Point)
+        Program.Click(target, point)
+        Xdotool("windowfocus " & Program.OnUi(Function() target.Handle).ToString())
+    End Sub
+
+    ''' <summary>
+    ''' Types a row into the grid's new-row line as the user does (pairs of column and text): the mouse
+    ''' wheel brings the line into view when it is out of sight (the grid takes the wheel once clicked),
+    ''' a click on its cell of the first column, then Tab until the current cell is in the next column.
+    ''' </summary>
+    Private Sub TypeRow(ByVal ed As frmEditorCore, ParamArray pairs() As String)
+        Dim grid As DataGridView = ed.gridData
+        Dim row As Integer = Program.OnUi(Function() grid.NewRowIndex)
+        If Program.OnUi(Function() grid.GetCellDisplayRectangle(0, row, False).Bottom > grid.ClientSize.Height) Then
+            ClickForKeys(grid, Program.CellPoint(grid, -1, 0))
+            Dim middle As Point = Program.OnUi(Function() grid.PointToScreen(New Point(grid.Width \ 2, grid.Height \ 2)))
+            Xdotool("mousemove " & middle.X & " " & middle.Y & " click --repeat 20 --delay 20 5")
+        End If
+        ClickForKeys(grid, Program.CellPoint(grid, Program.OnUi(Function() grid.Columns(pairs(0)).Index), row))
         For i As Integer = 0 To pairs.Length - 1 Step 2
-            row(CStr(pairs(i))) = pairs(i + 1)
+            Dim column As String = pairs(i)
+            For tabs As Integer = 1 To 10
+                If Program.OnUi(Function() grid.CurrentCell.OwningColumn.Name) = column Then Exit For
+                Program.Keys("Tab")
+            Next
+            Program.Keys(pairs(i + 1), True)
         Next
-        row.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub AProductTypedIntoTheNewRowLineIsSavedAndListed()
+        Dim ed = OpenEditor("Product Names")
+        Try
+            OpenAddView(ed, "Product Names", "Press3")
+            TypeRow(ed, "Itemnumber", "Test Widget", "NewRowSwitchPosition", "9", "NewRowProductCode", "TW9")
+            Program.Click(ed.gridData, Program.CellPoint(ed.gridData, 0, 0))
+            Assert.True(Program.WaitFor(Function() Items(ed.lstOut).Any(Function(s) s.Contains("Test Widget")), 15))
+            Assert.Equal("TW9", Sql("SELECT ProductCode FROM ProductName WHERE ProductName = 'Test Widget'"))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM ItemSpecification WHERE ItemNumber = 'Test Widget'")))
+            Assert.Contains("Bracket A10", Program.OnUi(Function() String.Join("|", Items(ed.lstIn))))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM ProductName WHERE ProductName = 'Test Widget'")
+            Sql("DELETE FROM ItemSpecification WHERE ItemNumber = 'Test Widget'")
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Test Widget'")
+        End Try
     End Sub
 
     <Fact>
@@ -309,13 +361,13 @@ Public Class EditorTests
         Try
             Assert.True(Program.OnUi(Function() ed.gridData.Columns.Contains("ACode")))
             OpenAddView(ed, "Stoppage Codes", "Press Line 3")
-            Program.OnUi(Sub()
-                             ShowTable(ed, "Category")
-                             AddRow(ed, "CategoryID", "TST", "Description", "Test stops")
-                             ShowTable(ed, "DelayCode")
-                             AddRow(ed, "GroupName", "Press Line 3", "ACode", "Z01", "CategoryID", "TST", "SubCategoryID", "UP", "Description", "Test stop", "Planned", False, "Deactivated", False)
-                             ed.butUpdate.PerformClick()
-                         End Sub)
+            Program.OnUi(Sub() ShowTable(ed, "Category"))
+            TypeRow(ed, "CategoryID", "TST", "Description", "Test stops")
+            Program.OnUi(Sub() ShowTable(ed, "DelayCode"))
+            ' A check box cell is ticked and unticked with the space bar (Planned, Deactivated: False).
+            TypeRow(ed, "GroupName", "Press Line 3", "ACode", "Z01", "Planned", "  ", "CategoryID", "TST", "SubCategoryID", "UP", "Description", "Test stop", "Deactivated", "  ")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Update successful"), 10))
             Assert.Equal("Test stops", Sql("SELECT Description FROM Category WHERE CategoryID = 'TST'"))
             Assert.Equal("TST", Sql(code & "'Press Line 3'"))
             Program.OnUi(Sub()
@@ -350,14 +402,12 @@ Public Class EditorTests
         Try
             OpenAddView(ed, "Stoppage Codes", "Press Line 3")
             Sql("INSERT INTO Category VALUES ('TSB', 'Behind the back')")
-            Program.OnUi(Sub()
-                             ShowTable(ed, "SubCategory")
-                             AddRow(ed, "SubCategoryID", "TSA", "Description", "Saved first")
-                             ShowTable(ed, "Category")
-                             AddRow(ed, "CategoryID", "TSB", "Description", "Clashes")
-                             ed.butUpdate.PerformClick()
-                             Assert.DoesNotContain("Update successful", Messages())
-                         End Sub)
+            Program.OnUi(Sub() ShowTable(ed, "SubCategory"))
+            TypeRow(ed, "SubCategoryID", "TSA", "Description", "Saved first")
+            Program.OnUi(Sub() ShowTable(ed, "Category"))
+            TypeRow(ed, "CategoryID", "TSB", "Description", "Clashes")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.False(Program.WaitFor(Function() Messages().Contains("Update successful"), 3))
             Assert.Null(Sql("SELECT Description FROM SubCategory WHERE SubCategoryID = 'TSA'"))
             Assert.Equal("Behind the back", Sql("SELECT Description FROM Category WHERE CategoryID = 'TSB'"))
         Finally
