@@ -187,4 +187,25 @@ Partial Public Class frmEditorCore
         Dim current As DataRowView = TryCast(bindSource.Current, DataRowView)
         Return current IsNot Nothing AndAlso current.IsNew
     End Function
+
+    ''' <summary>
+    ''' Mono's grid deletes the selected rows on the Delete key without raising UserDeletingRow or
+    ''' UserDeletedRow, so on Mono the key is taken here and goes the way Windows' grid takes it; the
+    ''' selection is cleared so that Mono's own handling that follows finds nothing to delete.
+    ''' </summary>
+    Private Sub gridData_DeleteKey(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gridData.KeyDown
+        If Not onMono OrElse e.KeyCode <> Keys.Delete OrElse Not gridData.AllowUserToDeleteRows Then Exit Sub
+        Dim selected() As DataGridViewRow = gridData.SelectedRows.Cast(Of DataGridViewRow)().ToArray()
+        If selected.Length = 0 Then Exit Sub
+        For Each row As DataGridViewRow In selected
+            If row.IsNewRow Then Continue For
+            Dim deleting As New DataGridViewRowCancelEventArgs(row)
+            gridData_UserDeletingRow(gridData, deleting)
+            If deleting.Cancel Then Continue For
+            bindSource.RemoveAt(row.Index)
+            gridData_UserDeletedRow(gridData, New DataGridViewRowEventArgs(row))
+        Next
+        gridData.ClearSelection()
+        e.Handled = True
+    End Sub
 End Class

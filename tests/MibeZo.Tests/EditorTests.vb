@@ -434,34 +434,27 @@ Public Class EditorTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Deletes a grid row as the Delete key does on .NET: UserDeletingRow, then, unless cancelled, the
-    ''' row's removal and UserDeletedRow (Mono's grid deletes without raising UserDeletingRow).
-    ''' </summary>
-    Private Shared Sub DeleteRow(ByVal grid As DataGridView, ByVal row As DataGridViewRow)
-        Dim raise = Sub(m As String, e As Object) GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
-        Dim deleting As New DataGridViewRowCancelEventArgs(row)
-        raise("OnUserDeletingRow", deleting)
-        If deleting.Cancel Then Return
-        CType(row.DataBoundItem, DataRowView).Delete()
-        raise("OnUserDeletedRow", New DataGridViewRowEventArgs(row))
+    ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
+    Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
+        Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
+        ClickForKeys(grid, Program.CellPoint(grid, -1, row))
+        Program.Keys("Delete")
     End Sub
 
     <Fact>
-    Public Sub AProductUsedInAJobIsNotDeletedAnUnusedOneIs()
+    Public Sub DeleteRefusesAProductAJobUsesAndDeletesAnUnusedOne()
         Sql("INSERT INTO StandardItem (Itemnumber) VALUES ('Unused Item')")
         Dim ed = OpenEditor("Product Names")
         Try
-            Program.OnUi(Sub() ed.butAdd.PerformClick())
-            For Each item In {"Bracket A10", "Unused Item"}
-                Program.OnUi(Sub()
-                                 Answer("Product Deletion", DialogResult.Yes)
-                                 DeleteRow(ed.gridData, ed.gridData.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells("Itemnumber").Value, item)))
-                             End Sub)
-            Next
-            Assert.Contains("Product is not discontinued", Program.OnUi(Function() Messages()))
-            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Bracket A10'")))
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Unused Item'")))
+            Program.OnUi(Sub()
+                             ed.butAdd.PerformClick()
+                             Answer("Product Deletion", DialogResult.Yes)
+                         End Sub)
+            PressDelete(ed.gridData, "Itemnumber", "Bracket A10")
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Product is not discontinued"), 10))
+            PressDelete(ed.gridData, "Itemnumber", "Unused Item")
+            Assert.True(Program.WaitFor(Function() CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Unused Item'")) = 0, 10))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM ProductName WHERE ProductName = 'Bracket A10'")))
         Finally
             Close(ed)
             Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Unused Item'")
