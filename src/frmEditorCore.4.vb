@@ -284,6 +284,9 @@ Partial Public Class frmEditorCore
                         ' does not send them again.
                         datEditor.AcceptChanges()
 
+                        ' Mono's combo drops its selection when AcceptChanges resets its list, where Windows'
+                        ' keeps the item at the binding's position; without it the lists refill for PLCID 0.
+                        If cmbSorter.Visible Then cmbData.SelectedIndex = BindingContext(cmbData.DataSource).Position
                         If cmbSorter.Visible Then cmbSorter_SelectedIndexChanged(sender, e)
                         startMsgBox("Update successful", "Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else

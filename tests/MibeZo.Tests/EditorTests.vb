@@ -253,6 +253,35 @@ Public Class EditorTests
         End Try
     End Sub
 
+    ''' <summary>Picks a table from the Select Table list as the user does: a click on it and Down.</summary>
+    Private Sub ChooseNextTable(ByVal ed As frmEditorCore)
+        ClickForKeys(ed.cmbTableSelect, New Point(20, 8))
+        Program.Keys("Down")
+    End Sub
+
+    <Fact>
+    Public Sub ShiftNameAndShiftOpenFromSelectTableAndANewShiftNameIsSaved()
+        Dim ed = OpenEditor("Shift names")
+        Try
+            OpenAddView(ed, "Shift names", "Press1")
+            ChooseNextTable(ed)
+            Assert.Equal("ShiftName", Program.OnUi(Function() ed.bindSource.DataMember))
+            TypeRow(ed, "ShiftName", "Test Shift", "SwitchPosition", "8")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Update successful"), 10))
+            Assert.Equal("8", Sql("SELECT SwitchPosition FROM ShiftName WHERE ShiftName = 'Test Shift'"))
+            ' Both lists refill for the machine chosen (not PLCID 0).
+            Assert.Contains("Test Shift", Program.OnUi(Function() String.Join("|", Items(ed.lstOut))))
+            Assert.Contains("Team A", Program.OnUi(Function() String.Join("|", Items(ed.lstIn))))
+            OpenAddView(ed, "Shifts", "Press1")
+            ChooseNextTable(ed)
+            Assert.True(Program.OnUi(Function() ed.bindSource.DataMember = "Shift" AndAlso ed.gridData.Columns.Contains("ShiftTime")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM ShiftName WHERE ShiftName = 'Test Shift'")
+        End Try
+    End Sub
+
     ''' <summary>Shows the named table of an Add view in the grid, as picking it in the table list does.</summary>
     Private Shared Sub ShowTable(ByVal ed As frmEditorCore, ByVal table As String)
         ed.cmbTableSelect.SelectedIndex = ed.cmbTableSelect.FindStringExact(table)
