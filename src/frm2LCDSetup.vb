@@ -460,7 +460,9 @@ ErrorHandler:
         On Error GoTo PROC_ERR
 
         ' Only a click in the Scada column re-reads that row, and the reply lands in the PLC cell.
-        If DataGridView1.CurrentRow.Cells("Scada").Selected Then
+        ' Mono raises CellClick before it marks the clicked cell Selected (Windows after), so there
+        ' the click on the Scada cell itself counts.
+        If DataGridView1.CurrentRow.Cells("Scada").Selected OrElse e.ColumnIndex = DataGridView1.Columns("Scada").Index Then
             'Get the Cell select in the Scada column
             Cursor = Cursors.WaitCursor
             mfrmScada.thisCommPort.DiscardInBuffer()

@@ -158,23 +158,38 @@ Public Class LcdSetupTests
     ''' </summary>
     <Fact>
     Public Sub ReadBringsBackTheMenuFromThePanelAndACellClickRereadsARow()
-        OnSetup(Sub(f)
-                    Dim texts = ScadaTexts(f)
-                    f.ButSaveAll.PerformClick()
-                    f.DataGridView1.Rows.Clear()
-                    f.butReadAll.PerformClick()
-                    Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow).ToArray()
-                    Assert.Equal(texts.Select(Function(t) t.PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))
-                    Assert.Equal({"Start Line 4", "Shift 1", "Shift 4", "Product 1", "Product 4", "Stoppage 1", "Stoppage 12"},
-                                 {3, 4, 7, 8, 11, 12, 23}.Select(Function(i) CStr(rows(i).HeaderCell.Value)))
-                    Assert.Equal(23 * 16, CInt(rows(23).Cells("Index").Value))
-
-                    rows(5).Cells("PLC").Value = "stale"
-                    f.DataGridView1.CurrentCell = rows(5).Cells("Scada")
-                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                        .Invoke(f.DataGridView1, New Object() {New DataGridViewCellEventArgs(2, 5)})
-                    Assert.Equal("Team A".PadRight(16), rows(5).Cells("PLC").Value)
-                End Sub)
+        ' The screen is opened without waiting for it: the click on a Scada cell goes through X, which
+        ' the UI thread takes only while it is free, so the work is done from here.
+        Dim watch As System.Windows.Forms.Timer = Nothing
+        Program.OnUi(Sub()
+                         watch = New System.Windows.Forms.Timer With {.Interval = 100}
+                         AddHandler watch.Tick, AddressOf AnswerMessageBoxes
+                         watch.Start()
+                         Program.Scada.BeginInvoke(New MethodInvoker(AddressOf Program.Scada.mnuPLCSetup.PerformClick))
+                     End Sub)
+        Assert.True(Program.WaitFor(Function() Application.OpenForms.OfType(Of frm2LCDSetup)().Any(Function(s) s.Visible), 30))
+        Dim f As frm2LCDSetup = Program.OnUi(Function() Application.OpenForms.OfType(Of frm2LCDSetup)().First())
+        Try
+            Program.OnUi(Sub()
+                             Dim texts = ScadaTexts(f)
+                             f.ButSaveAll.PerformClick()
+                             f.DataGridView1.Rows.Clear()
+                             f.butReadAll.PerformClick()
+                             Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow).ToArray()
+                             Assert.Equal(texts.Select(Function(t) t.PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))
+                             Assert.Equal({"Start Line 4", "Shift 1", "Shift 4", "Product 1", "Product 4", "Stoppage 1", "Stoppage 12"},
+                                          {3, 4, 7, 8, 11, 12, 23}.Select(Function(i) CStr(rows(i).HeaderCell.Value)))
+                             Assert.Equal(23 * 16, CInt(rows(23).Cells("Index").Value))
+                             rows(5).Cells("PLC").Value = "stale"
+                         End Sub)
+            Program.Click(f.DataGridView1, Program.CellPoint(f.DataGridView1, Program.OnUi(Function() f.DataGridView1.Columns("Scada").Index), 5))
+            Assert.True(Program.WaitFor(Function() CStr(f.DataGridView1.Rows(5).Cells("PLC").Value) = "Team A".PadRight(16), 10))
+        Finally
+            Program.OnUi(Sub()
+                             f.Close()
+                             watch.Dispose()
+                         End Sub)
+        End Try
     End Sub
 
     <Fact>
