@@ -253,18 +253,91 @@ Public Class EditorTests
         End Try
     End Sub
 
+    ''' <summary>Picks a table from the Select Table list as the user does: a click on it and Down.</summary>
+    Private Sub ChooseNextTable(ByVal ed As frmEditorCore)
+        ClickForKeys(ed.cmbTableSelect, New Point(20, 8))
+        Program.Keys("Down")
+    End Sub
+
+    <Fact>
+    Public Sub ShiftNameAndShiftOpenFromSelectTableAndANewShiftNameIsSaved()
+        Dim ed = OpenEditor("Shift names")
+        Try
+            OpenAddView(ed, "Shift names", "Press1")
+            ChooseNextTable(ed)
+            Assert.Equal("ShiftName", Program.OnUi(Function() ed.bindSource.DataMember))
+            TypeRow(ed, "ShiftName", "Test Shift", "SwitchPosition", "8")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Update successful"), 10))
+            Assert.Equal("8", Sql("SELECT SwitchPosition FROM ShiftName WHERE ShiftName = 'Test Shift'"))
+            ' Both lists refill for the machine chosen (not PLCID 0).
+            Assert.Contains("Test Shift", Program.OnUi(Function() String.Join("|", Items(ed.lstOut))))
+            Assert.Contains("Team A", Program.OnUi(Function() String.Join("|", Items(ed.lstIn))))
+            OpenAddView(ed, "Shifts", "Press1")
+            ChooseNextTable(ed)
+            Assert.True(Program.OnUi(Function() ed.bindSource.DataMember = "Shift" AndAlso ed.gridData.Columns.Contains("ShiftTime")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM ShiftName WHERE ShiftName = 'Test Shift'")
+        End Try
+    End Sub
+
     ''' <summary>Shows the named table of an Add view in the grid, as picking it in the table list does.</summary>
     Private Shared Sub ShowTable(ByVal ed As frmEditorCore, ByVal table As String)
         ed.cmbTableSelect.SelectedIndex = ed.cmbTableSelect.FindStringExact(table)
     End Sub
 
-    ''' <summary>Adds a row (pairs of column and value) to the table the grid shows, as its new-row line does.</summary>
-    Private Shared Sub AddRow(ByVal ed As frmEditorCore, ParamArray pairs() As Object)
-        Dim row = CType(ed.bindSource.AddNew(), DataRowView)
+    ''' <summary>
+    ''' Clicks a control that is to take keys next, and gives it the keyboard as a window manager does
+    ''' for the window clicked: Xvfb runs none, and Mono on its own gives the keyboard to no window once
+    ''' a message window has closed.
+    ''' </summary>
+    Private Sub ClickForKeys(ByVal target As Control, ByVal point As Point)
+        Program.Click(target, point)
+        Program.Xdotool("windowfocus " & Program.OnUi(Function() target.Handle).ToString())
+    End Sub
+
+    ''' <summary>
+    ''' Types a row into the grid's new-row line as the user does (pairs of column and text): the mouse
+    ''' wheel brings the line into view when it is out of sight (the grid takes the wheel once clicked),
+    ''' a click on its cell of the first column, then Tab until the current cell is in the next column.
+    ''' </summary>
+    Private Sub TypeRow(ByVal ed As frmEditorCore, ParamArray pairs() As String)
+        Dim grid As DataGridView = ed.gridData
+        Dim row As Integer = Program.OnUi(Function() grid.NewRowIndex)
+        If Program.OnUi(Function() grid.GetCellDisplayRectangle(0, row, False).Bottom > grid.ClientSize.Height) Then
+            ClickForKeys(grid, Program.CellPoint(grid, -1, 0))
+            Dim middle As Point = Program.OnUi(Function() grid.PointToScreen(New Point(grid.Width \ 2, grid.Height \ 2)))
+            Program.Xdotool("mousemove " & middle.X & " " & middle.Y & " click --repeat 20 --delay 20 5")
+        End If
+        ClickForKeys(grid, Program.CellPoint(grid, Program.OnUi(Function() grid.Columns(pairs(0)).Index), row))
         For i As Integer = 0 To pairs.Length - 1 Step 2
-            row(CStr(pairs(i))) = pairs(i + 1)
+            Dim column As String = pairs(i)
+            For tabs As Integer = 1 To 10
+                If Program.OnUi(Function() grid.CurrentCell.OwningColumn.Name) = column Then Exit For
+                Program.Keys("Tab")
+            Next
+            Program.Keys(pairs(i + 1), True)
         Next
-        row.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub AProductTypedIntoTheNewRowLineIsSavedAndListed()
+        Dim ed = OpenEditor("Product Names")
+        Try
+            OpenAddView(ed, "Product Names", "Press3")
+            TypeRow(ed, "Itemnumber", "Test Widget", "NewRowSwitchPosition", "9", "NewRowProductCode", "TW9")
+            Program.Click(ed.gridData, Program.CellPoint(ed.gridData, 0, 0))
+            Assert.True(Program.WaitFor(Function() Items(ed.lstOut).Any(Function(s) s.Contains("Test Widget")), 15))
+            Assert.Equal("TW9", Sql("SELECT ProductCode FROM ProductName WHERE ProductName = 'Test Widget'"))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM ItemSpecification WHERE ItemNumber = 'Test Widget'")))
+            Assert.Contains("Bracket A10", Program.OnUi(Function() String.Join("|", Items(ed.lstIn))))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM ProductName WHERE ProductName = 'Test Widget'")
+            Sql("DELETE FROM ItemSpecification WHERE ItemNumber = 'Test Widget'")
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Test Widget'")
+        End Try
     End Sub
 
     <Fact>
@@ -309,13 +382,13 @@ Public Class EditorTests
         Try
             Assert.True(Program.OnUi(Function() ed.gridData.Columns.Contains("ACode")))
             OpenAddView(ed, "Stoppage Codes", "Press Line 3")
-            Program.OnUi(Sub()
-                             ShowTable(ed, "Category")
-                             AddRow(ed, "CategoryID", "TST", "Description", "Test stops")
-                             ShowTable(ed, "DelayCode")
-                             AddRow(ed, "GroupName", "Press Line 3", "ACode", "Z01", "CategoryID", "TST", "SubCategoryID", "UP", "Description", "Test stop", "Planned", False, "Deactivated", False)
-                             ed.butUpdate.PerformClick()
-                         End Sub)
+            Program.OnUi(Sub() ShowTable(ed, "Category"))
+            TypeRow(ed, "CategoryID", "TST", "Description", "Test stops")
+            Program.OnUi(Sub() ShowTable(ed, "DelayCode"))
+            ' A check box cell is ticked and unticked with the space bar (Planned, Deactivated: False).
+            TypeRow(ed, "GroupName", "Press Line 3", "ACode", "Z01", "Planned", "  ", "CategoryID", "TST", "SubCategoryID", "UP", "Description", "Test stop", "Deactivated", "  ")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Update successful"), 10))
             Assert.Equal("Test stops", Sql("SELECT Description FROM Category WHERE CategoryID = 'TST'"))
             Assert.Equal("TST", Sql(code & "'Press Line 3'"))
             Program.OnUi(Sub()
@@ -350,14 +423,12 @@ Public Class EditorTests
         Try
             OpenAddView(ed, "Stoppage Codes", "Press Line 3")
             Sql("INSERT INTO Category VALUES ('TSB', 'Behind the back')")
-            Program.OnUi(Sub()
-                             ShowTable(ed, "SubCategory")
-                             AddRow(ed, "SubCategoryID", "TSA", "Description", "Saved first")
-                             ShowTable(ed, "Category")
-                             AddRow(ed, "CategoryID", "TSB", "Description", "Clashes")
-                             ed.butUpdate.PerformClick()
-                             Assert.DoesNotContain("Update successful", Messages())
-                         End Sub)
+            Program.OnUi(Sub() ShowTable(ed, "SubCategory"))
+            TypeRow(ed, "SubCategoryID", "TSA", "Description", "Saved first")
+            Program.OnUi(Sub() ShowTable(ed, "Category"))
+            TypeRow(ed, "CategoryID", "TSB", "Description", "Clashes")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.False(Program.WaitFor(Function() Messages().Contains("Update successful"), 3))
             Assert.Null(Sql("SELECT Description FROM SubCategory WHERE SubCategoryID = 'TSA'"))
             Assert.Equal("Behind the back", Sql("SELECT Description FROM Category WHERE CategoryID = 'TSB'"))
         Finally
@@ -384,34 +455,27 @@ Public Class EditorTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Deletes a grid row as the Delete key does on .NET: UserDeletingRow, then, unless cancelled, the
-    ''' row's removal and UserDeletedRow (Mono's grid deletes without raising UserDeletingRow).
-    ''' </summary>
-    Private Shared Sub DeleteRow(ByVal grid As DataGridView, ByVal row As DataGridViewRow)
-        Dim raise = Sub(m As String, e As Object) GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
-        Dim deleting As New DataGridViewRowCancelEventArgs(row)
-        raise("OnUserDeletingRow", deleting)
-        If deleting.Cancel Then Return
-        CType(row.DataBoundItem, DataRowView).Delete()
-        raise("OnUserDeletedRow", New DataGridViewRowEventArgs(row))
+    ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
+    Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
+        Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
+        ClickForKeys(grid, Program.CellPoint(grid, -1, row))
+        Program.Keys("Delete")
     End Sub
 
     <Fact>
-    Public Sub AProductUsedInAJobIsNotDeletedAnUnusedOneIs()
+    Public Sub DeleteRefusesAProductAJobUsesAndDeletesAnUnusedOne()
         Sql("INSERT INTO StandardItem (Itemnumber) VALUES ('Unused Item')")
         Dim ed = OpenEditor("Product Names")
         Try
-            Program.OnUi(Sub() ed.butAdd.PerformClick())
-            For Each item In {"Bracket A10", "Unused Item"}
-                Program.OnUi(Sub()
-                                 Answer("Product Deletion", DialogResult.Yes)
-                                 DeleteRow(ed.gridData, ed.gridData.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells("Itemnumber").Value, item)))
-                             End Sub)
-            Next
-            Assert.Contains("Product is not discontinued", Program.OnUi(Function() Messages()))
-            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Bracket A10'")))
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Unused Item'")))
+            Program.OnUi(Sub()
+                             ed.butAdd.PerformClick()
+                             Answer("Product Deletion", DialogResult.Yes)
+                         End Sub)
+            PressDelete(ed.gridData, "Itemnumber", "Bracket A10")
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Product is not discontinued"), 10))
+            PressDelete(ed.gridData, "Itemnumber", "Unused Item")
+            Assert.True(Program.WaitFor(Function() CInt(Sql("SELECT COUNT(*) FROM StandardItem WHERE Itemnumber = 'Unused Item'")) = 0, 10))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM ProductName WHERE ProductName = 'Bracket A10'")))
         Finally
             Close(ed)
             Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Unused Item'")

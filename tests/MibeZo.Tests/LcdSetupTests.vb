@@ -61,25 +61,14 @@ Public Class LcdSetupTests
         f.butUnlock.PerformClick()
     End Sub
 
-    Private Function LogLength() As Long
-        Return New IO.FileInfo(IO.Path.Combine(Program.State, "plc.log")).Length
-    End Function
-
-    Private Function LogSince(ByVal before As Long) As String
-        Using s As New IO.FileStream(IO.Path.Combine(Program.State, "plc.log"), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-            s.Seek(before, IO.SeekOrigin.Begin)
-            Return New IO.StreamReader(s, Text.Encoding.GetEncoding(28591)).ReadToEnd()
-        End Using
-    End Function
-
     ''' <summary>LCD row n of the panel of a slave, as the panel's "row" line prints it.</summary>
     Private Function PanelRow(ByVal slave As Integer, ByVal n As Integer) As String
-        Dim before As Long = LogLength()
+        Dim before As Long = Program.PanelLogLength()
         Dim marker As String = "row slave=" & slave & " " & n & ": "
         Program.Panel("row " & slave & " " & n)
         For i As Integer = 1 To 50
             Thread.Sleep(100)
-            Dim found = LogSince(before).Split(ChrW(10)).FirstOrDefault(Function(l) l.StartsWith(marker))
+            Dim found = Program.PanelLog(before).Split(ChrW(10)).FirstOrDefault(Function(l) l.StartsWith(marker))
             If found IsNot Nothing Then Return found.Substring(marker.Length)
         Next
         Return Nothing
@@ -158,24 +147,39 @@ Public Class LcdSetupTests
     ''' </summary>
     <Fact>
     Public Sub ReadBringsBackTheMenuFromThePanelAndACellClickRereadsARow()
-        OnSetup(Sub(f)
-                    Dim texts = ScadaTexts(f)
-                    f.ButSaveAll.PerformClick()
-                    f.DataGridView1.Rows.Clear()
-                    f.butReadAll.PerformClick()
-                    Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow).ToArray()
-                    ' A row holds 16 characters, so a longer name comes back cut.
-                    Assert.Equal(texts.Select(Function(t) Left(t, 16).PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))
-                    Assert.Equal({"Start Line 4", "Shift 1", "Shift 4", "Product 1", "Product 4", "Stoppage 1", "Stoppage 12"},
-                                 {3, 4, 7, 8, 11, 12, 23}.Select(Function(i) CStr(rows(i).HeaderCell.Value)))
-                    Assert.Equal(23 * 16, CInt(rows(23).Cells("Index").Value))
-
-                    rows(5).Cells("PLC").Value = "stale"
-                    f.DataGridView1.CurrentCell = rows(5).Cells("Scada")
-                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                        .Invoke(f.DataGridView1, New Object() {New DataGridViewCellEventArgs(2, 5)})
-                    Assert.Equal("Team A".PadRight(16), rows(5).Cells("PLC").Value)
-                End Sub)
+        ' The screen is opened without waiting for it: the click on a Scada cell goes through X, which
+        ' the UI thread takes only while it is free, so the work is done from here.
+        Dim watch As System.Windows.Forms.Timer = Nothing
+        Program.OnUi(Sub()
+                         watch = New System.Windows.Forms.Timer With {.Interval = 100}
+                         AddHandler watch.Tick, AddressOf AnswerMessageBoxes
+                         watch.Start()
+                         Program.Scada.BeginInvoke(New MethodInvoker(AddressOf Program.Scada.mnuPLCSetup.PerformClick))
+                     End Sub)
+        Assert.True(Program.WaitFor(Function() Application.OpenForms.OfType(Of frm2LCDSetup)().Any(Function(s) s.Visible), 30))
+        Dim f As frm2LCDSetup = Program.OnUi(Function() Application.OpenForms.OfType(Of frm2LCDSetup)().First())
+        Try
+            Program.OnUi(Sub()
+                             Dim texts = ScadaTexts(f)
+                             f.ButSaveAll.PerformClick()
+                             f.DataGridView1.Rows.Clear()
+                             f.butReadAll.PerformClick()
+                             Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow).ToArray()
+                             ' A row holds 16 characters, so a longer name comes back cut.
+                             Assert.Equal(texts.Select(Function(t) Left(t, 16).PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))
+                             Assert.Equal({"Start Line 4", "Shift 1", "Shift 4", "Product 1", "Product 4", "Stoppage 1", "Stoppage 12"},
+                                          {3, 4, 7, 8, 11, 12, 23}.Select(Function(i) CStr(rows(i).HeaderCell.Value)))
+                             Assert.Equal(23 * 16, CInt(rows(23).Cells("Index").Value))
+                             rows(5).Cells("PLC").Value = "stale"
+                         End Sub)
+            Program.Click(f.DataGridView1, Program.CellPoint(f.DataGridView1, Program.OnUi(Function() f.DataGridView1.Columns("Scada").Index), 5))
+            Assert.True(Program.WaitFor(Function() CStr(f.DataGridView1.Rows(5).Cells("PLC").Value) = "Team A".PadRight(16), 10))
+        Finally
+            Program.OnUi(Sub()
+                             f.Close()
+                             watch.Dispose()
+                         End Sub)
+        End Try
     End Sub
 
     <Fact>
@@ -213,7 +217,7 @@ Public Class LcdSetupTests
         Messages.Clear()
         OnSetup(Sub(f)
                     Unlock(f)
-                    Dim before As Long = LogLength()
+                    Dim before As Long = Program.PanelLogLength()
                     ProgramFixture.WhenShown(Of frmSlaveNumber)(Sub(d)
                                                                     d.ComNewSlave.Text = "9"
                                                                     d.ComSen0DeTimeL.Text = "100"
@@ -226,7 +230,7 @@ Public Class LcdSetupTests
                         Assert.Contains("Slave Number set OK!", Messages)
                         Assert.Equal(9, Program.Scada.mMachine.SlaveNumber)
                         Assert.Equal("20,10,10,10,10,10,1,3,48,0,0", PanelState(9, "box"))
-                        Assert.Matches("slave 1 'B' .*\n.*slave 1 'S' .*\n.*slave 9 'B' -> 'OKB'", LogSince(before))
+                        Assert.Matches("slave 1 'B' .*\n.*slave 1 'S' .*\n.*slave 9 'B' -> 'OKB'", Program.PanelLog(before))
                     Finally
                         ProgramFixture.WhenShown(Of frmSlaveNumber)(Sub(d)
                                                                         d.ComNewSlave.Text = "1"

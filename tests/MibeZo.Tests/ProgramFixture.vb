@@ -107,7 +107,8 @@ Public Class ProgramFixture
         Xdotool(If(typing, "type --delay 50 """ & names & """", "key --delay 50 " & names))
     End Sub
 
-    Private Sub Xdotool(ByVal args As String)
+    ''' <summary>Runs xdotool with the arguments (for what Click and Keys do not cover) and waits as they do.</summary>
+    Public Sub Xdotool(ByVal args As String)
         Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
             p.WaitForExit()
         End Using
