@@ -100,52 +100,56 @@ Public Class frmScada
     ''' one sends each machine its packet and hands a reply from that slave to DoMachine. A
     ''' missing or damaged reply counts as a lost packet.
     ''' </summary>
-    Private Sub timerMachine_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerMachine.Tick
+    Private Async Sub timerMachine_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerMachine.Tick
         If frmLCDVisable Or mPolling Then Exit Sub
         mPolling = True
         For Each thisMachine As Machine In mMachines
             If LoadReadOnly Then
                 thisMachine.DoReadOnly()
             Else
-                PollMachine(thisMachine)
-                SendWaiting()
+                Await PollMachine(thisMachine)
+                Await SendWaiting()
             End If
             If frmLCDVisable Then Exit For
         Next
         mPolling = False
     End Sub
 
-    Private Sub PollMachine(ByVal thisMachine As Machine)
-        On Error GoTo dialerror
+    ''' <remarks>
+    ''' The reply is awaited on a worker thread, and the windows go on in their own message loops
+    ''' meanwhile. Mono's DoEvents hands keys on without the pre-processing of those loops, so Tab,
+    ''' Return and Escape typed during a DoEvents wait were lost, and a dialog opened from inside
+    ''' the wait held the polling until it closed.
+    ''' </remarks>
+    Private Async Function PollMachine(ByVal thisMachine As Machine) As Task
         Dim sReply As String
         Dim bSetByUser As Boolean = thisMachine.ProductSetByUser
-
-        WritePackage(thisMachine)
-        sReply = ReadRFBytes()
-        If sReply.Length >= 33 AndAlso Asc(sReply(3)) = thisMachine.SlaveNumber Then
-            If thisMachine.CRC_Send(sReply.ToCharArray(), 32) = &H30 Then
-                For i As Integer = 0 To 32
-                    thisMachine.myBuffer(i) = sReply(i)
-                Next
-                ' A product or shift chosen while this reply was awaited was not in the packet:
-                ' DoMachine reads past this reply, and the choice goes with the next packet.
-                bSetByUser = thisMachine.ProductSetByUser And Not bSetByUser
-                thisMachine.DoMachine()
-                If bSetByUser Then thisMachine.ProductSetByUser = True
-                Exit Sub
+        Try
+            WritePackage(thisMachine)
+            sReply = Await Task.Run(Function() ReadRFBytes(False))
+            If sReply.Length >= 33 AndAlso Asc(sReply(3)) = thisMachine.SlaveNumber Then
+                If thisMachine.CRC_Send(sReply.ToCharArray(), 32) = &H30 Then
+                    For i As Integer = 0 To 32
+                        thisMachine.myBuffer(i) = sReply(i)
+                    Next
+                    ' A product or shift chosen while this reply was awaited was not in the packet:
+                    ' DoMachine reads past this reply, and the choice goes with the next packet.
+                    bSetByUser = thisMachine.ProductSetByUser And Not bSetByUser
+                    thisMachine.DoMachine()
+                    If bSetByUser Then thisMachine.ProductSetByUser = True
+                    Exit Function
+                End If
+                thisMachine.CRCCount = thisMachine.CRCCount + 1
             End If
-            thisMachine.CRCCount = thisMachine.CRCCount + 1
-        End If
-        thisMachine.RFLossCount = thisMachine.RFLossCount + 1
-        If Not thisMachine.LinkLoss Then thisMachine.LinkLossActivate(True)
-        thisMachine.LinkLossDo()
-        UpdateDebugInfo(thisMachine, "No reply")
-        Exit Sub
-
-dialerror:
-        thisMachine.WriteErrors("frmScada.PollMachine", Err())
-        Err.Clear()
-    End Sub
+            thisMachine.RFLossCount = thisMachine.RFLossCount + 1
+            If Not thisMachine.LinkLoss Then thisMachine.LinkLossActivate(True)
+            thisMachine.LinkLossDo()
+            UpdateDebugInfo(thisMachine, "No reply")
+        Catch
+            thisMachine.WriteErrors("frmScada.PollMachine", Err())
+            Err.Clear()
+        End Try
+    End Function
 
     ''' <summary>
     ''' Sends the machine's poll packet, 26 bytes:
@@ -197,29 +201,28 @@ dialerror:
     ''' reply as a poll does. Made while an exchange is under way (ReadRFBytes lets the window work
     ''' meanwhile), it goes out when that exchange is over, so that neither loses its reply.
     ''' </summary>
-    Public Sub SendPackage(ByVal thisMachine As Machine)
+    Public Async Sub SendPackage(ByVal thisMachine As Machine)
         If Not mWaiting.Contains(thisMachine) Then mWaiting.Add(thisMachine)
         If mPolling Then Exit Sub
         mPolling = True
-        SendWaiting()
+        Await SendWaiting()
         mPolling = False
     End Sub
 
-    Private Sub SendWaiting()
+    Private Async Function SendWaiting() As Task
         Do While mWaiting.Count > 0
             Dim thisMachine As Machine = mWaiting(0)
             mWaiting.RemoveAt(0)
-            PollMachine(thisMachine)
+            Await PollMachine(thisMachine)
         Loop
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Waits up to half a second for a reply, then reads until the line is quiet for 50 ms,
-    ''' letting the window work meanwhile. Returns what came ("" for nothing) and keeps it char
-    ''' by char in myBuffer.
-
+    ''' letting the window work meanwhile (DoEvents, unless bDoEvents is False: a poll reads on a
+    ''' worker thread). Returns what came ("" for nothing) and keeps it char by char in myBuffer.
     ''' </summary>
-    Public Function ReadRFBytes() As String
+    Public Function ReadRFBytes(Optional ByVal bDoEvents As Boolean = True) As String
         Dim sReply As String = ""
         Dim myWatch As Stopwatch = Stopwatch.StartNew()
         Dim lastByte As Long = 0
@@ -230,7 +233,7 @@ dialerror:
             ElseIf myWatch.ElapsedMilliseconds - lastByte > If(sReply = "", 500, 50) Then
                 Exit Do
             End If
-            My.Application.DoEvents()
+            If bDoEvents Then My.Application.DoEvents()
             Threading.Thread.Sleep(5)
         Loop
         For i As Integer = 0 To 32

@@ -341,6 +341,28 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub TabsTypedWhileAPollWaitsForItsReplyMoveToTheNextCell()
+        Dim ed = OpenEditor("Product Names")
+        Dim grid As DataGridView = ed.gridData
+        ' With the panels off, each poll waits half a second for a reply that does not come.
+        Program.Panel("off 1") : Program.Panel("off 2")
+        Try
+            OpenAddView(ed, "Product Names", "Press3")
+            ClickForKeys(grid, Program.CellPoint(grid, Program.OnUi(Function() grid.Columns("Itemnumber").Index), Program.OnUi(Function() grid.NewRowIndex)))
+            Program.Xdotool("type --delay 50 ""Tab Widget" & vbTab & vbTab & "8" & vbTab & "TB8""")
+            Program.Click(grid, Program.CellPoint(grid, 0, 0))
+            Assert.True(Program.WaitFor(Function() Items(ed.lstOut).Any(Function(s) s.Contains("Tab Widget")), 15))
+            Assert.Equal("8|TB8", Sql("SELECT CONCAT(SwitchPosition, '|', ProductCode) FROM ProductName WHERE ProductName = 'Tab Widget'"))
+        Finally
+            Program.Panel("on 1") : Program.Panel("on 2")
+            Close(ed)
+            Sql("DELETE FROM ProductName WHERE ProductName = 'Tab Widget'")
+            Sql("DELETE FROM ItemSpecification WHERE ItemNumber = 'Tab Widget'")
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Tab Widget'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProductsAreGivenToAMachineWithAStandardTimeAndTakenBack()
         Dim ed = OpenEditor("Product Names")
         Const onPress3 As String = "SELECT StandardTime FROM ProductNamePLC WHERE PLCID = 3 AND ProductNameID = 2"
