@@ -98,6 +98,22 @@ INSERT INTO RealTimeUpdate_Press1 (effPeriod, PeriodStart, ShiftPOS, SCADALastRe
   CURDATE() - INTERVAL 1 DAY + INTERVAL h + 8 HOUR, 1, 0, 0, 0, 0, 480, 0, 480, 'Run', 0
  FROM (SELECT 6 e, 6 h, 1 pos UNION ALL SELECT 14, 14, 2 UNION ALL SELECT 22, 22, 3 UNION ALL SELECT 6, 30, 4) d;
 INSERT INTO RealTimeUpdate_Press2 SELECT * FROM RealTimeUpdate_Press1;
+-- Their product that day, Bracket A10: each shift's quantity row, and the run logged in the Night
+-- shift, from whose GroupItemID the first start takes its current product
+INSERT INTO Quantity_Press1 (RealTimeUpdateID, StartTime, GroupItemID) SELECT r.RealtimeUpdateID, r.PeriodStart,
+ gi.GroupItemID FROM RealTimeUpdate_Press1 r, GroupItem gi WHERE r.ShiftPOS <= 3 AND gi.Groupname = 'Press Line 1'
+ AND gi.ItemNumber = 'Bracket A10';
+INSERT INTO Quantity_Press2 (RealTimeUpdateID, StartTime, GroupItemID) SELECT r.RealtimeUpdateID, r.PeriodStart,
+ gi.GroupItemID FROM RealTimeUpdate_Press2 r, GroupItem gi WHERE r.ShiftPOS <= 3 AND gi.Groupname = 'Press Line 2'
+ AND gi.ItemNumber = 'Bracket A10';
+INSERT INTO LoggedData_Press1 (RealtimeUpdateID, TimeLog, StoppageStatus, CategoryID, GroupDelayID, GroupItemID,
+  ShiftNumber) SELECT 3, CURDATE() - INTERVAL 1 DAY + INTERVAL 22 HOUR, 0, 'NV', d.GroupDelayID, gi.GroupItemID, 3
+ FROM DelayCode d JOIN GroupItem gi ON gi.Groupname = d.GroupName
+ WHERE d.GroupName = 'Press Line 1' AND d.ACode = '000' AND gi.ItemNumber = 'Bracket A10';
+INSERT INTO LoggedData_Press2 (RealtimeUpdateID, TimeLog, StoppageStatus, CategoryID, GroupDelayID, GroupItemID,
+  ShiftNumber) SELECT 3, CURDATE() - INTERVAL 1 DAY + INTERVAL 22 HOUR, 0, 'NV', d.GroupDelayID, gi.GroupItemID, 3
+ FROM DelayCode d JOIN GroupItem gi ON gi.Groupname = d.GroupName
+ WHERE d.GroupName = 'Press Line 2' AND d.ACode = '000' AND gi.ItemNumber = 'Bracket A10';
 
 -- Press3's shifts of the day the data is loaded: Morning, Afternoon (running), Night not yet begun
 -- (the shift day begins with the 06:00 changeover shift, so before 06:00 it is yesterday)
