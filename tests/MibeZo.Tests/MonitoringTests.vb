@@ -394,11 +394,12 @@ Public Class MonitoringTests
         Dim m As Machine = Machine(2)
         Ready(m)
         ' The machine is put back in the shift before the clock's one: that shift's time is up, so the
-        ' next poll rolls over to the shift the clock is in. In the day's first shift that would be
-        ' yesterday's, whose rollover starts a new day and clears the grid the other tests read, so
-        ' the test only runs in the later shifts.
+        ' next poll rolls over to the shift the clock is in. In the day's first shift that is the last
+        ' shift of the day before, whose rollover starts a new day.
         Dim shift As Short = Program.OnUi(Function() m.ShiftTime)
-        If shift = 1 Then Return
+        Dim current As Period = Program.OnUi(Function() m.CurrentPeriod)
+        Dim last As Period = Program.OnUi(Function() m.MachinePeriods.Item(If(shift = 1, m.NumberOfShifts, shift - 1) - 1))
+        Dim day As Date = Program.OnUi(Function() m.myCurrentDate.AddDays(If(shift = 1, -1, 0)))
         Program.Panel("run 2 5")
         Assert.True(Program.WaitFor(Function() m.CurrentPeriod.Status = "Run", 40))
         Program.Panel("count 2 100")
@@ -408,27 +409,24 @@ Public Class MonitoringTests
         Program.OnUi(Sub() frmLCDVisable = True)
         Threading.Thread.Sleep(1500)
         Program.Panel("shifts 2 " & Now.ToString("HH:mm:ss"))
-        Dim current As Period = Program.OnUi(Function() m.CurrentPeriod)
-        Dim last As Period = Program.OnUi(Function()
-                                              Dim p As Period = m.MachinePeriods.Item(shift - 2)
-
-                                              m.ShiftTime = CShort(p.GridRow)
-                                              m.CurrentPeriod = p
-                                              m.ProductStart = p.ShiftStart
-                                              frmLCDVisable = False
-                                              Return p
-                                          End Function)
+        Program.OnUi(Sub()
+                         m.myCurrentDate = day
+                         m.ShiftTime = CShort(last.GridRow)
+                         m.CurrentPeriod = last
+                         m.ProductStart = current.ShiftStart.AddMinutes(-last.ShiftDurationMinutes)
+                         frmLCDVisable = False
+                     End Sub)
         Try
             Assert.True(Program.WaitFor(Function() m.ShiftTime = shift And m.CurrentPeriod Is current And m.ShiftChangeActive, 20))
             ' The new period's product starts with the shift, and its quantity row is written from there.
             Assert.Equal(current.ShiftStart, Program.OnUi(Function() m.ProductStart))
             Assert.True(Program.WaitFor(Function() CInt(Scalar("SELECT COUNT(*) FROM Quantity_Press2 WHERE RealTimeUpdateID = @p0 AND StartTime = @p1", current.RealtimeUpdateID, current.ShiftStart)) = 1, 10))
-            ' The old period's row is closed at the shift's length: run plus stop, never more than it.
-            Dim row = Function(col As String) CInt(Scalar("SELECT " & col & " FROM RealTimeUpdate_Press2 WHERE RealtimeUpdateID = @p0", last.RealtimeUpdateID))
+            ' The old period's row, on its own day, is closed at the shift's length: run plus stop, no more.
+            Dim row = Function(col As String) CInt(Scalar("SELECT " & col & " FROM RealTimeUpdate_Press2 WHERE ShiftPOS = @p0 AND effPeriod >= @p1 AND effPeriod < @p2", last.GridRow, day, day.AddDays(1)))
             Assert.Equal(row("TotalMinutes"), row("TotalRunTime") + row("TotalStopTime"))
             Assert.InRange(row("TotalMinutes"), 0, last.ShiftDurationMinutes)
             ' The old shift keeps its count, the new one counts from zero, and the Total is their sum.
-            Assert.True(Program.WaitFor(Function() last.OutQuantity >= 100 And current.OutQuantity > 0 And current.OutQuantity < 100, 20))
+            Assert.True(Program.WaitFor(Function() row("OutQuantity") >= 100 And current.OutQuantity > 0 And current.OutQuantity < 100, 20))
             Program.OnUi(Sub()
                              Dim cells = m.MachineGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("Out Quantity").Value)).ToList()
                              Assert.Equal(cells.Last(), cells.Take(cells.Count - 1).Sum())
