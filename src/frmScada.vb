@@ -198,8 +198,8 @@ Public Class frmScada
 
     ''' <summary>
     ''' Sends the machine's packet at once (a counter edit or a product/shift choice) and takes the
-    ''' reply as a poll does. Made while an exchange is under way (ReadRFBytes lets the window work
-    ''' meanwhile), it goes out when that exchange is over, so that neither loses its reply.
+    ''' reply as a poll does. Made while an exchange is under way (the windows work while a reply
+    ''' is awaited), it goes out when that exchange is over, so that neither loses its reply.
     ''' </summary>
     Public Async Sub SendPackage(ByVal thisMachine As Machine)
         If Not mWaiting.Contains(thisMachine) Then mWaiting.Add(thisMachine)
