@@ -148,45 +148,100 @@ Partial Public Class frmEditorCore
 
     ''' <summary>The row the current cell last left, for gridData_RowEnter (Mono).</summary>
     Private rowLeft As Integer = -1
+    ''' <summary>Set while keepIn puts the current cell back, so that the row it leaves is not validated.</summary>
+    Private puttingBack As Boolean
 
     ''' <summary>
     ''' Mono's grid raises neither RowValidating nor RowValidated, so on Mono the row left is validated
-    ''' when the current cell has entered another row or the grid loses the focus, as Windows does on
-    ''' leaving it (a row being added is committed first). Mono's grid shows a row twice when it hears
-    ''' the commit of a row it added, so the binding is kept quiet while the position move commits it.
+    ''' when the current cell has entered another row or the grid is validated on losing the focus, as
+    ''' Windows does on leaving it (a row being added is committed first). Mono's grid shows a row twice
+    ''' when it hears the commit of a row it added, so the binding is kept quiet while the position move
+    ''' commits it; and a commit that fails there would throw out of Mono's grid, so the constraints wait
+    ''' until the move is over (a row that does not meet them is put back by validateRow).
     ''' </summary>
     Private Sub gridData_RowLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridData.RowLeave
         If Not onMono Then Exit Sub
         rowLeft = e.RowIndex
         bindSource.RaiseListChangedEvents = Not rowBeingAdded()
+        If Not bindSource.RaiseListChangedEvents Then datEditor.EnforceConstraints = False
     End Sub
 
     Private Sub gridData_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridData.RowEnter
         If Not onMono Then Exit Sub
         bindSource.RaiseListChangedEvents = True
+        Try
+            datEditor.EnforceConstraints = True
+        Catch ex As ConstraintException
+        End Try
         ' After the move: a save from RowValidated that resets the grid would break Mono's move under way.
-        If rowLeft >= 0 AndAlso rowLeft <> e.RowIndex Then BeginInvoke(New Action(Of Integer)(AddressOf validateRow), rowLeft)
+        If rowLeft >= 0 AndAlso rowLeft <> e.RowIndex AndAlso Not puttingBack Then BeginInvoke(New Func(Of Integer, Boolean)(AddressOf validateRow), rowLeft)
         rowLeft = -1
     End Sub
 
-    Private Sub gridData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridData.Leave
-        If onMono Then validateRow(gridData.CurrentCellAddress.Y)
+    ''' <summary>
+    ''' Windows' grid, on losing the focus, validates and keeps the focus (the click that took it is
+    ''' not acted on) if the row cannot be taken or RowValidating cancels; on Mono the grid's
+    ''' Validating does so.
+    ''' </summary>
+    Private Sub gridData_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gridData.Validating
+        If onMono Then e.Cancel = Not validateRow(gridData.CurrentCellAddress.Y)
     End Sub
 
-    Private Sub validateRow(ByVal row As Integer)
-        If row < 0 OrElse row >= bindSource.Count Then Exit Sub
+    Private Function validateRow(ByVal row As Integer) As Boolean
+        If row < 0 OrElse row >= bindSource.Count Then Return True
+        If Not datEditor.EnforceConstraints Then
+            ' The row left was committed unchecked (gridData_RowLeave): it is added again, unsaved, as
+            ' Windows' grid keeps it, and taken as any row being added.
+            Dim values() As Object = CType(bindSource(row), DataRowView).Row.ItemArray
+            CType(bindSource(row), DataRowView).Row.RejectChanges()
+            datEditor.EnforceConstraints = True
+            allowNewRows(True)
+            bindSource.CurrencyManager.AddNew()
+            CType(bindSource.Current, DataRowView).Row.ItemArray = values
+            row = bindSource.Position
+        End If
         If rowBeingAdded() AndAlso bindSource.Position = row Then
-            bindSource.RaiseListChangedEvents = False : bindSource.EndEdit() : bindSource.RaiseListChangedEvents = True
+            Try
+                bindSource.RaiseListChangedEvents = False : bindSource.EndEdit()
+            Catch ex As Exception
+                startMsgBox(ex.Message, MsgBoxStyle.Exclamation, "Invalid Data")
+                Return keepIn(row)
+            Finally
+                bindSource.RaiseListChangedEvents = True
+            End Try
         End If
         Dim validating As New DataGridViewCellCancelEventArgs(gridData.CurrentCellAddress.X, row)
         gridData_RowValidating(gridData, validating)
-        If Not validating.Cancel Then gridData_RowValidated(gridData, New DataGridViewCellEventArgs(gridData.CurrentCellAddress.X, row))
-    End Sub
+        If validating.Cancel Then Return False
+        gridData_RowValidated(gridData, New DataGridViewCellEventArgs(gridData.CurrentCellAddress.X, row))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Windows' grid keeps the current cell in a row it cannot commit; Mono's has moved on by then, so
+    ''' the cell is put back.
+    ''' </summary>
+    Private Function keepIn(ByVal row As Integer) As Boolean
+        If gridData.CurrentCellAddress.Y <> row Then
+            puttingBack = True
+            gridData.CurrentCell = gridData.Rows(row).Cells(gridData.CurrentCellAddress.X)
+            puttingBack = False
+        End If
+        Return False
+    End Function
 
     Private Function rowBeingAdded() As Boolean
         Dim current As DataRowView = TryCast(bindSource.Current, DataRowView)
         Return current IsNot Nothing AndAlso current.IsNew
     End Function
+
+    ''' <summary>
+    ''' Windows' grid takes back a row being added on Escape outside an edit; Mono's leaves it, so on
+    ''' Mono the key takes it back here.
+    ''' </summary>
+    Private Sub gridData_EscapeKey(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gridData.KeyDown
+        If onMono AndAlso e.KeyCode = Keys.Escape AndAlso rowBeingAdded() Then bindSource.CancelEdit()
+    End Sub
 
     ''' <summary>
     ''' Mono's grid deletes the selected rows on the Delete key without raising UserDeletingRow or

@@ -455,6 +455,21 @@ Public Class EditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ANewScadaRowWithoutAPcNameIsRefusedAndNotSaved()
+        Dim ed = OpenEditor("SCADA Admin")
+        Try
+            TypeRow(ed, "MachineName", "Press9")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("PCName"), 10))
+            Assert.True(Program.OnUi(Function() ed.Visible))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM InterfaceAdmin WHERE MachineName = 'Press9'")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM InterfaceAdmin WHERE MachineName = 'Press9'")
+        End Try
+    End Sub
+
     ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
     Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
         Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
