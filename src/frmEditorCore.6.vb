@@ -180,11 +180,11 @@ Partial Public Class frmEditorCore
 
     ''' <summary>
     ''' Windows' grid, on losing the focus, validates and keeps the focus (the click that took it is
-    ''' not acted on) if the row cannot be taken or RowValidating cancels; on Mono the grid's
-    ''' Validating does so.
+    ''' not acted on) if the cell's value or the row cannot be taken or RowValidating cancels; on Mono
+    ''' the grid's Validating does so (Mono's grid leaves a cell whose value it cannot take in edit).
     ''' </summary>
     Private Sub gridData_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gridData.Validating
-        If onMono Then e.Cancel = Not validateRow(gridData.CurrentCellAddress.Y)
+        If onMono Then e.Cancel = gridData.IsCurrentCellInEditMode OrElse Not validateRow(gridData.CurrentCellAddress.Y)
     End Sub
 
     Private Function validateRow(ByVal row As Integer) As Boolean
@@ -234,6 +234,19 @@ Partial Public Class frmEditorCore
         Dim current As DataRowView = TryCast(bindSource.Current, DataRowView)
         Return current IsNot Nothing AndAlso current.IsNew
     End Function
+
+    ''' <summary>
+    ''' Mono's grid shows nothing when it cannot take a cell's value (text in a number column), where
+    ''' Windows' grid shows its error dialog, and then commits the row being added, which it shows
+    ''' twice on hearing it; so on Mono (only, as a handler replaces Windows' dialog) the message is
+    ''' shown and that commit kept quiet and unchecked, for validateRow to take up as on leaving the row.
+    ''' </summary>
+    Private Sub gridData_MonoDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
+        startMsgBox(e.Exception.Message, MsgBoxStyle.Exclamation, "Invalid Data")
+        If Not rowBeingAdded() Then Exit Sub
+        bindSource.RaiseListChangedEvents = False : datEditor.EnforceConstraints = False
+        BeginInvoke(New Action(Sub() bindSource.RaiseListChangedEvents = True))
+    End Sub
 
     ''' <summary>
     ''' Windows' grid takes back a row being added on Escape outside an edit; Mono's leaves it, so on

@@ -62,6 +62,7 @@ Partial Class frmEditorCore
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        If onMono Then AddHandler gridData.DataError, AddressOf gridData_MonoDataError
         addTags()
         Splitter1.SplitPosition = CInt(Me.Height / 2)
         Splitter2.SplitPosition = Me.Height

@@ -470,6 +470,20 @@ Public Class EditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TextInANumberCellOfANewPlcRowSavesNoRow()
+        Dim ed = OpenEditor("PLC Admin")
+        Try
+            TypeRow(ed, "MachineName", "Press9", "SlaveNumber", "x")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("not a valid value"), 10))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM InterfaceAdmin_PLC WHERE MachineName = 'Press9'")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM InterfaceAdmin_PLC WHERE MachineName = 'Press9'")
+        End Try
+    End Sub
+
     ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
     Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
         Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
