@@ -212,14 +212,14 @@ Partial Public Class frmEditorCore
         End If
         Dim validating As New DataGridViewCellCancelEventArgs(gridData.CurrentCellAddress.X, row)
         gridData_RowValidating(gridData, validating)
-        If validating.Cancel Then Return False
+        If validating.Cancel Then Return keepIn(row)
         gridData_RowValidated(gridData, New DataGridViewCellEventArgs(gridData.CurrentCellAddress.X, row))
         Return True
     End Function
 
     ''' <summary>
-    ''' Windows' grid keeps the current cell in a row it cannot commit; Mono's has moved on by then, so
-    ''' the cell is put back.
+    ''' Windows' grid keeps the current cell in a row it cannot commit or whose RowValidating cancels;
+    ''' Mono's has moved on by then, so the cell is put back.
     ''' </summary>
     Private Function keepIn(ByVal row As Integer) As Boolean
         If gridData.CurrentCellAddress.Y <> row Then

@@ -484,6 +484,22 @@ Public Class EditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnIncompleteProductRowKeepsTheCursor()
+        Dim ed = OpenEditor("Product Names")
+        Try
+            OpenAddView(ed, "Product Names", "Press3")
+            TypeRow(ed, "Itemnumber", "Half Widget")
+            Dim row As Integer = Program.OnUi(Function() ed.gridData.CurrentCellAddress.Y)
+            Program.Click(ed.gridData, Program.CellPoint(ed.gridData, 0, 0))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Please insert a value"), 10))
+            Assert.True(Program.WaitFor(Function() ed.gridData.CurrentCellAddress.Y = row, 5))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Half Widget'")
+        End Try
+    End Sub
+
     ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
     Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
         Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
