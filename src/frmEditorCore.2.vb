@@ -515,6 +515,9 @@ Partial Public Class frmEditorCore
 
 
             End Select
+            ' Mono's combo drops its selection when the Add view's fill resets the table it is still bound
+            ' to, where Windows' keeps the item at the binding's position; without it the lists are for PLCID 0.
+            If cmbSorter.Visible Then cmbData.SelectedIndex = BindingContext(cmbData.DataSource).Position
             ' This is set after all fills. If loaded rows break a constraint, it throws
             ' ConstraintException and the Catch below unbinds the grid.
             datEditor.EnforceConstraints = True

@@ -500,6 +500,23 @@ Public Class EditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ShiftNamesAddOpenedAfterAddProductListsTheChosenMachines()
+        Dim ed = OpenEditor("Product Names")
+        Try
+            Program.Click(ed.butAdd, New Point(10, 10))
+            Program.OnUi(Sub() OpenNode(ed, ed.treeMain, "Shift names"))
+            Program.Click(ed.butAdd, New Point(10, 10))
+            Program.OnUi(Sub()
+                             Assert.Equal("Press1", ed.cmbData.Text)
+                             Assert.Contains("Team A", String.Join("|", Items(ed.lstIn)))
+                             Assert.Empty(Items(ed.lstOut))
+                         End Sub)
+        Finally
+            Close(ed)
+        End Try
+    End Sub
+
     ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
     Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
         Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
