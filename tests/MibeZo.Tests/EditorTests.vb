@@ -477,6 +477,68 @@ Public Class EditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ANewScadaRowWithoutAPcNameIsRefusedAndNotSaved()
+        Dim ed = OpenEditor("SCADA Admin")
+        Try
+            TypeRow(ed, "MachineName", "Press9")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("PCName"), 10))
+            Assert.True(Program.OnUi(Function() ed.Visible))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM InterfaceAdmin WHERE MachineName = 'Press9'")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM InterfaceAdmin WHERE MachineName = 'Press9'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TextInANumberCellOfANewPlcRowSavesNoRow()
+        Dim ed = OpenEditor("PLC Admin")
+        Try
+            TypeRow(ed, "MachineName", "Press9", "SlaveNumber", "x")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("not a valid value"), 10))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM InterfaceAdmin_PLC WHERE MachineName = 'Press9'")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM InterfaceAdmin_PLC WHERE MachineName = 'Press9'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnIncompleteProductRowKeepsTheCursor()
+        Dim ed = OpenEditor("Product Names")
+        Try
+            OpenAddView(ed, "Product Names", "Press3")
+            TypeRow(ed, "Itemnumber", "Half Widget")
+            Dim row As Integer = Program.OnUi(Function() ed.gridData.CurrentCellAddress.Y)
+            Program.Click(ed.gridData, Program.CellPoint(ed.gridData, 0, 0))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Please insert a value"), 10))
+            Assert.True(Program.WaitFor(Function() ed.gridData.CurrentCellAddress.Y = row, 5))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'Half Widget'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShiftNamesAddOpenedAfterAddProductListsTheChosenMachines()
+        Dim ed = OpenEditor("Product Names")
+        Try
+            Program.Click(ed.butAdd, New Point(10, 10))
+            Program.OnUi(Sub() OpenNode(ed, ed.treeMain, "Shift names"))
+            Program.Click(ed.butAdd, New Point(10, 10))
+            Program.OnUi(Sub()
+                             Assert.Equal("Press1", ed.cmbData.Text)
+                             Assert.Contains("Team A", String.Join("|", Items(ed.lstIn)))
+                             Assert.Empty(Items(ed.lstOut))
+                         End Sub)
+        Finally
+            Close(ed)
+        End Try
+    End Sub
+
     ''' <summary>Selects a grid row with a click on its header and presses Delete.</summary>
     Private Sub PressDelete(ByVal grid As DataGridView, ByVal column As String, ByVal value As Object)
         Dim row As Integer = Program.OnUi(Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(column).Value, value)).Index)
