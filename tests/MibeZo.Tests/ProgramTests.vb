@@ -1,6 +1,10 @@
 ''' <summary>
-''' Jobs of the program that need neither the database nor a PLC, and the rules they rest on.
+''' Jobs of the program that need neither the database nor a PLC, and the rules they rest on. They
+''' run after ProgramFixture has started the program: Mono's WindowsFormsSynchronizationContext posts
+''' through one control made on the thread that makes the process's first control, and the program's
+''' polls come back to its window through it, so the forms made here must not be the first.
 ''' </summary>
+<Collection("Program")>
 Public Class ProgramTests
 
     Private Shared Function LoadConnections() As CWXConnections
