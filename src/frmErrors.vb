@@ -258,6 +258,16 @@ Public Class frmErrors
         lastViewChoice = 3
     End Sub
 
+    ' Mono's grid selects the row whose header is clicked but leaves the current row where it was
+    ' (Windows makes that row current), and Delete takes the current row.
+    Private Sub DataGridErrors_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridErrors.MouseUp
+        Dim hit As DataGridView.HitTestInfo = DataGridErrors.HitTest(e.X, e.Y)
+        If hit.Type = DataGridViewHitTestType.RowHeader Then
+            DataGridErrors.CurrentCell = DataGridErrors.Rows(hit.RowIndex).Cells(0)
+            DataGridErrors.Rows(hit.RowIndex).Selected = True
+        End If
+    End Sub
+
     Private Sub cmdDelError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelError.Click
         'checks for current row, then gets the value in that row, this being the ref ID for the file to be
         'deleted in dell error.

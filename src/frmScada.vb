@@ -26,6 +26,8 @@ Public Class frmScada
     ''' </summary>
     Public LoadReadOnly As Boolean
     Private mPolling As Boolean
+    ''' <summary>PLC Setup was chosen and waits for the exchange under way: no new poll starts.</summary>
+    Private mSetupChosen As Boolean
     ''' <summary>Machines sent for at once (SendPackage) while another exchange was under way.</summary>
     Private mWaiting As New List(Of Machine)
 
@@ -101,7 +103,7 @@ Public Class frmScada
     ''' missing or damaged reply counts as a lost packet.
     ''' </summary>
     Private Async Sub timerMachine_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerMachine.Tick
-        If frmLCDVisable Or mPolling Then Exit Sub
+        If frmLCDVisable Or mPolling Or mSetupChosen Then Exit Sub
         mPolling = True
         For Each thisMachine As Machine In mMachines
             If LoadReadOnly Then
@@ -110,7 +112,7 @@ Public Class frmScada
                 Await PollMachine(thisMachine)
                 Await SendWaiting()
             End If
-            If frmLCDVisable Then Exit For
+            If frmLCDVisable Or mSetupChosen Then Exit For
         Next
         mPolling = False
     End Sub
@@ -258,7 +260,18 @@ Public Class frmScada
         End With
     End Sub
 
-    Private Sub mnuPLCSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPLCSetup.Click
+    ''' <remarks>
+    ''' Chosen while a poll awaits its reply (the windows work meanwhile), the screen opens once that
+    ''' exchange and its handling are over, and no poll or direct send runs while it is open, so the
+    ''' screen's frames never share the port with a poll's.
+    ''' </remarks>
+    Private Async Sub mnuPLCSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPLCSetup.Click
+        mSetupChosen = True
+        Do While mPolling
+            Await Task.Delay(10)
+        Loop
+        mPolling = True
+        mSetupChosen = False
         Dim thisSetup As New frm2LCDSetup
         thisSetup.mfrmScada = Me
         thisSetup.mMachines = mMachines
@@ -266,6 +279,7 @@ Public Class frmScada
         thisSetup.ShowDialog()
         frmLCDVisable = False
         thisSetup.Dispose()
+        mPolling = False
     End Sub
 
     Private Sub mnuDataEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataEditor.Click

@@ -170,10 +170,10 @@ Public Class EditorTests
                          End Sub)
             Dim shown = Ids(f)
             Assert.Equal(3, shown.Count)
-            Program.OnUi(Sub()
-                             f.DataGridErrors.CurrentCell = f.DataGridErrors.Rows(1).Cells(0)
-                             f.cmdDelError.PerformClick()
-                         End Sub)
+            ' The row is picked by a click on its header, once painted (the header row takes its height then).
+            Program.OnUi(Sub() f.DataGridErrors.Refresh())
+            Program.Click(f.DataGridErrors, Program.CellPoint(f.DataGridErrors, -1, 1))
+            Program.OnUi(Sub() f.cmdDelError.PerformClick())
             Assert.Equal({shown(0), shown(2)}, Ids(f))
             Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM Errors WHERE [Procedure] = 'EditorPurge'")))
 

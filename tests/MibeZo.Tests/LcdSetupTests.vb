@@ -22,8 +22,11 @@ Public Class LcdSetupTests
     ''' </summary>
     Private Sub OnSetup(ByVal work As Action(Of frm2LCDSetup))
         Dim failure As Exception = Nothing
+        ' Chosen during a poll, the screen opens after it, so the menu click may return first.
+        Dim closed As New ManualResetEventSlim
+        Dim watch As System.Windows.Forms.Timer = Nothing
         Program.OnUi(Sub()
-                         Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
+                         watch = New System.Windows.Forms.Timer With {.Interval = 100}
                          AddHandler watch.Tick, AddressOf AnswerMessageBoxes
                          watch.Start()
                          ProgramFixture.WhenShown(Of frm2LCDSetup)(Sub(f)
@@ -33,10 +36,12 @@ Public Class LcdSetupTests
                                                                           failure = ex
                                                                       End Try
                                                                       f.Close()
+                                                                      closed.Set()
                                                                   End Sub)
                          Program.Scada.mnuPLCSetup.PerformClick()
-                         watch.Dispose()
                      End Sub)
+        closed.Wait(TimeSpan.FromMinutes(2))
+        Program.OnUi(Sub() watch.Dispose())
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -177,6 +182,49 @@ Public Class LcdSetupTests
         Finally
             Program.OnUi(Sub()
                              f.Close()
+                             watch.Dispose()
+                         End Sub)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' PLC Setup chosen while a poll awaits Press2's late reply opens once that exchange is over, so
+    ''' the screen's Read meets no poll.
+    ''' </summary>
+    <Fact>
+    Public Sub SetupChosenWhileAPollAwaitsItsReplyReadsThePanel()
+        Dim watch As System.Windows.Forms.Timer = Nothing
+        Dim f As frm2LCDSetup = Nothing
+        Messages.Clear()
+        Reply = "No"
+        Program.OnUi(Sub()
+                         watch = New System.Windows.Forms.Timer With {.Interval = 100}
+                         AddHandler watch.Tick, AddressOf AnswerMessageBoxes
+                         watch.Start()
+                     End Sub)
+        Program.Panel("fault 2 4")
+        Try
+            Dim menu As Drawing.Point = Program.OnUi(Function() Program.Scada.MenuStrip1.PointToScreen(Program.Scada.mnuPLCSetup.Bounds.Location + New Drawing.Size(10, 10)))
+            Dim before As Long = Program.PanelLogLength()
+            Do Until Program.PanelLog(before).Contains("slave 2 '")
+                Thread.Sleep(5)
+            Loop
+            before = Program.PanelLogLength()
+            ' Clicked without the fixture's pause after it, so that Read is clicked as soon as the screen shows.
+            Process.Start("xdotool", "mousemove " & menu.X & " " & menu.Y & " click 1").WaitForExit()
+            Do While f Is Nothing
+                f = Program.OnUi(Function() Application.OpenForms.OfType(Of frm2LCDSetup)().FirstOrDefault(Function(s) s.Visible))
+            Loop
+            Program.Click(f.butReadAll, New Drawing.Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Program.PanelLog(before).Contains("slave 1 'Z'") AndAlso Program.OnUi(Function() f.butUnlock.Enabled), 60))
+            Assert.DoesNotContain("Error Reading, Continue? Yes or No", Messages)
+            Dim texts As String() = Program.OnUi(Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("PLC").Value)).ToArray())
+            Assert.Equal(Enumerable.Range(0, texts.Length).Select(Function(n) PanelRow(1, n)), texts)
+        Finally
+            Program.Panel("fault 2 0")
+            Reply = "OK"
+            Program.OnUi(Sub()
+                             If f IsNot Nothing Then f.Close()
                              watch.Dispose()
                          End Sub)
         End Try
