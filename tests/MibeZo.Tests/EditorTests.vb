@@ -170,9 +170,10 @@ Public Class EditorTests
                          End Sub)
             Dim shown = Ids(f)
             Assert.Equal(3, shown.Count)
-            ' The row is picked by a click on its header, once painted (the header row takes its height then).
+            ' The row is picked by a click on its header, placed in the grid's own X window once it has painted.
             Program.OnUi(Sub() f.DataGridErrors.Refresh())
-            Program.Click(f.DataGridErrors, Program.CellPoint(f.DataGridErrors, -1, 1))
+            Dim header As Point = Program.CellPoint(f.DataGridErrors, -1, 1)
+            Program.Xdotool("mousemove --window " & Program.OnUi(Function() f.DataGridErrors.Handle).ToString() & " " & header.X & " " & header.Y & " click 1")
             Program.OnUi(Sub() f.cmdDelError.PerformClick())
             Assert.Equal({shown(0), shown(2)}, Ids(f))
             Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM Errors WHERE [Procedure] = 'EditorPurge'")))
