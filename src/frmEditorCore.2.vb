@@ -174,6 +174,10 @@ Partial Public Class frmEditorCore
                     mfrmErrors.Show()
                     ' The form is an MDI container, and the child just shown is the active one.
                     ActiveMdiChild.Dock = DockStyle.Fill
+                    ' Mono moves a maximized MDI child to its maximized bounds and the Dock lays it out to the
+                    ' client area, each in turn without end, so that the window never paints; there the
+                    ' maximized child fills the client area alone.
+                    If onMono Then ActiveMdiChild.Dock = DockStyle.None
                     SplitContainer1.Visible = False
 
                 Case "Query"

@@ -117,6 +117,11 @@ Public Class EditorTests
         Dim ed = OpenEditor("Error Evaluation")
         Try
             Dim f = ErrorsForm()
+            ' The window settles (on Mono a docked maximized child was resized without end and never painted).
+            Dim resized As Integer = 0
+            Program.OnUi(Sub() AddHandler f.Resize, Sub() resized += 1)
+            Threading.Thread.Sleep(1000)
+            Assert.InRange(resized, 0, 2)
             Program.OnUi(Sub()
                              Assert.False(ed.SplitContainer1.Visible)
                              f.numUpDown.Value = 2
