@@ -266,6 +266,7 @@ Public Class frmScada
     ''' screen's frames never share the port with a poll's.
     ''' </remarks>
     Private Async Sub mnuPLCSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPLCSetup.Click
+        If mSetupChosen Then Exit Sub
         mSetupChosen = True
         Do While mPolling
             Await Task.Delay(10)
