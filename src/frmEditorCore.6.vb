@@ -249,6 +249,20 @@ Partial Public Class frmEditorCore
     End Sub
 
     ''' <summary>
+    ''' Mono gives the keyboard of the editor, an MDI container, to its MdiClient when the editor is made
+    ''' the active window again (a message window closed) and no MDI child is open; Windows gives it back
+    ''' to the control that had it (the grid's cell), so on Mono that control takes it back.
+    ''' </summary>
+    Private Sub mdiClient_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
+        If ActiveMdiChild IsNot Nothing Then Exit Sub
+        Dim inner As Control = ActiveControl
+        Do While TypeOf inner Is ContainerControl AndAlso CType(inner, ContainerControl).ActiveControl IsNot Nothing
+            inner = CType(inner, ContainerControl).ActiveControl
+        Loop
+        If inner IsNot Nothing Then inner.Focus()
+    End Sub
+
+    ''' <summary>
     ''' Windows' grid takes back a row being added on Escape outside an edit; Mono's leaves it, so on
     ''' Mono the key takes it back here.
     ''' </summary>

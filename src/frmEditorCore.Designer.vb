@@ -63,6 +63,7 @@ Partial Class frmEditorCore
         MyBase.New()
         InitializeComponent()
         If onMono Then AddHandler gridData.DataError, AddressOf gridData_MonoDataError
+        If onMono Then AddHandler Controls.OfType(Of MdiClient)().First().GotFocus, AddressOf mdiClient_GotFocus
         addTags()
         Splitter1.SplitPosition = CInt(Me.Height / 2)
         Splitter2.SplitPosition = Me.Height

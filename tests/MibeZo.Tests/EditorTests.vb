@@ -493,6 +493,26 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub AScadaRowRefusedForItsPcNameTakesTheNameTypedAfterTheMessage()
+        Dim ed = OpenEditor("SCADA Admin")
+        Try
+            TypeRow(ed, "MachineName", "Press9", "AdminUserName", "adm", "AdminPassword", "pw", "ActivePC", " ", "ScreenDump", " ", "WirelessWarningSMSNumber", "1")
+            ClickForKeys(ed.gridData, Program.CellPoint(ed.gridData, Program.OnUi(Function() ed.gridData.Columns("PCName").Index), Program.OnUi(Function() ed.gridData.CurrentCellAddress.Y)))
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("PCName"), 10))
+            ' The message closed, the editor window has the keyboard (as a window manager gives it): the name is typed at once.
+            Program.Xdotool("windowfocus " & Program.OnUi(Function() ed.Handle).ToString())
+            Program.Keys("vm", True)
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Update successful"), 10))
+            Assert.Equal("vm", Sql("SELECT PCName FROM InterfaceAdmin WHERE MachineName = 'Press9'"))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM InterfaceAdmin WHERE MachineName = 'Press9'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TextInANumberCellOfANewPlcRowSavesNoRow()
         Dim ed = OpenEditor("PLC Admin")
         Try
