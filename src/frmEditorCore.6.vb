@@ -264,10 +264,25 @@ Partial Public Class frmEditorCore
 
     ''' <summary>
     ''' Windows' grid takes back a row being added on Escape outside an edit; Mono's leaves it, so on
-    ''' Mono the key takes it back here.
+    ''' Mono the key takes it back here, also when Mono has committed it on a value error (unchecked,
+    ''' gridData_MonoDataError) and the row has not been left.
     ''' </summary>
     Private Sub gridData_EscapeKey(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gridData.KeyDown
-        If onMono AndAlso e.KeyCode = Keys.Escape AndAlso rowBeingAdded() Then bindSource.CancelEdit()
+        If Not onMono OrElse e.KeyCode <> Keys.Escape Then Exit Sub
+        If rowBeingAdded() Then
+            bindSource.CancelEdit()
+        ElseIf Not datEditor.EnforceConstraints AndAlso bindSource.Current IsNot Nothing Then
+            CType(bindSource.Current, DataRowView).Row.RejectChanges()
+            datEditor.EnforceConstraints = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid, on Escape in a cell's edit, takes the editing control away with the keyboard in it,
+    ''' so that no control has it; Windows' grid keeps it, so on Mono the grid takes it back.
+    ''' </summary>
+    Private Sub gridData_ControlRemoved(ByVal sender As Object, ByVal e As ControlEventArgs) Handles gridData.ControlRemoved
+        If onMono AndAlso e.Control.Focused Then gridData.Focus()
     End Sub
 
     ''' <summary>

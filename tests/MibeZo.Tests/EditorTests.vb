@@ -513,6 +513,23 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub EscapeTwiceTakesBackANewPlcRowWithTextInItsNumber()
+        Dim ed = OpenEditor("PLC Admin")
+        Try
+            TypeRow(ed, "MachineName", "Press9", "SlaveNumber", "x")
+            Program.Keys("Tab")
+            Assert.True(Program.WaitFor(Function() Messages().Contains("not a valid value"), 10))
+            Program.Keys("Escape Escape")
+            Program.Click(ed.butUpdate, New Point(10, 10))
+            Assert.True(Program.WaitFor(Function() Messages().Contains("Nothing to Update"), 10))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM InterfaceAdmin_PLC WHERE MachineName = 'Press9'")))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM InterfaceAdmin_PLC WHERE MachineName = 'Press9'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TextInANumberCellOfANewPlcRowSavesNoRow()
         Dim ed = OpenEditor("PLC Admin")
         Try
