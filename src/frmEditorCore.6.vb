@@ -249,11 +249,40 @@ Partial Public Class frmEditorCore
     End Sub
 
     ''' <summary>
+    ''' Mono gives the keyboard of the editor, an MDI container, to its MdiClient when the editor is made
+    ''' the active window again (a message window closed) and no MDI child is open; Windows gives it back
+    ''' to the control that had it (the grid's cell), so on Mono that control takes it back.
+    ''' </summary>
+    Private Sub mdiClient_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
+        If ActiveMdiChild IsNot Nothing Then Exit Sub
+        Dim inner As Control = ActiveControl
+        Do While TypeOf inner Is ContainerControl AndAlso CType(inner, ContainerControl).ActiveControl IsNot Nothing
+            inner = CType(inner, ContainerControl).ActiveControl
+        Loop
+        If inner IsNot Nothing Then inner.Focus()
+    End Sub
+
+    ''' <summary>
     ''' Windows' grid takes back a row being added on Escape outside an edit; Mono's leaves it, so on
-    ''' Mono the key takes it back here.
+    ''' Mono the key takes it back here, also when Mono has committed it on a value error (unchecked,
+    ''' gridData_MonoDataError) and the row has not been left.
     ''' </summary>
     Private Sub gridData_EscapeKey(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gridData.KeyDown
-        If onMono AndAlso e.KeyCode = Keys.Escape AndAlso rowBeingAdded() Then bindSource.CancelEdit()
+        If Not onMono OrElse e.KeyCode <> Keys.Escape Then Exit Sub
+        If rowBeingAdded() Then
+            bindSource.CancelEdit()
+        ElseIf Not datEditor.EnforceConstraints AndAlso bindSource.Current IsNot Nothing Then
+            CType(bindSource.Current, DataRowView).Row.RejectChanges()
+            datEditor.EnforceConstraints = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid, on Escape in a cell's edit, takes the editing control away with the keyboard in it,
+    ''' so that no control has it; Windows' grid keeps it, so on Mono the grid takes it back.
+    ''' </summary>
+    Private Sub gridData_ControlRemoved(ByVal sender As Object, ByVal e As ControlEventArgs) Handles gridData.ControlRemoved
+        If onMono AndAlso e.Control.Focused Then gridData.Focus()
     End Sub
 
     ''' <summary>
