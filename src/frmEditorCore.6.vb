@@ -285,6 +285,27 @@ Partial Public Class frmEditorCore
         If onMono AndAlso e.Control.Focused Then gridData.Focus()
     End Sub
 
+    <Runtime.InteropServices.DllImport("libX11")> Private Shared Function XSelectInput(ByVal display As IntPtr, ByVal window As IntPtr, ByVal mask As IntPtr) As Integer
+    End Function
+
+    ''' <summary>
+    ''' On Mono's X11 the X server gives a key to the window under the pointer: keys typed ahead after
+    ''' a click on a cell (while the window is busy, e.g. with a poll's reply) go to the X windows of
+    ''' the cell's editing control, which Mono's grid destroys when a Tab ends the edit, and Mono drops
+    ''' the keys still queued for them (Windows queues keys for the focus). So on Mono those windows
+    ''' take no keys (Mono's masks for them less KeyPress and KeyRelease): the keys reach the grid's
+    ''' window, and Mono hands them to the control with the focus in their order.
+    ''' </summary>
+    Private Sub gridData_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles gridData.EditingControlShowing
+        If Not onMono Then Exit Sub
+        Dim forms As Reflection.Assembly = GetType(Control).Assembly
+        Dim display As IntPtr = forms.GetType("System.Windows.Forms.XplatUIX11").GetField("DisplayHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        If display = IntPtr.Zero Then Exit Sub
+        Dim hwnd As Object = forms.GetType("System.Windows.Forms.Hwnd").GetMethod("ObjectFromHandle").Invoke(Nothing, New Object() {e.Control.Handle})
+        XSelectInput(display, hwnd.ClientWindow, New IntPtr(&H2A80FC))
+        XSelectInput(display, hwnd.WholeWindow, New IntPtr(&H6A80FC))
+    End Sub
+
     ''' <summary>
     ''' Mono's grid deletes the selected rows on the Delete key without raising UserDeletingRow or
     ''' UserDeletedRow, so on Mono the key is taken here and goes the way Windows' grid takes it; the

@@ -363,6 +363,35 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub AProductRowTypedAheadJustAfterAPollFrameLandsInItsColumns()
+        Dim ed = OpenEditor("Product Names")
+        Dim grid As DataGridView = ed.gridData
+        Try
+            OpenAddView(ed, "Product Names", "Press3")
+            ' Past start-up and the LEDs' clearing, whose waits hand keys on without their pre-processing.
+            Assert.True(Program.WaitFor(Function() Program.Scada.mMachines.Cast(Of Machine)().All(Function(m) m.FstPass > 0 And Not m.SettleTime And Not m.LinkLoss And m.LockTheStoppage), 60))
+            ClickForKeys(grid, Program.CellPoint(grid, Program.OnUi(Function() grid.Columns("Itemnumber").Index), Program.OnUi(Function() grid.NewRowIndex)))
+            ' The keys start just after a poll frame of Press1, while its reply is taken in.
+            Dim before As Long = Program.PanelLogLength()
+            For i As Integer = 1 To 5000
+                If Program.PanelLog(before).Contains("slave 1 '") Then Exit For
+                Threading.Thread.Sleep(1)
+            Next
+            ' Typed at 12 ms a key, the two Tabs in one go.
+            Program.Xdotool("type --delay 12 --terminator / ""T Widget"" / key --delay 0 Tab Tab type --delay 12 ""40" & vbTab & "T40" & vbTab & "3.5" & vbTab & "4.5" & vbTab & "20""")
+            Program.Click(grid, Program.CellPoint(grid, 0, 0))
+            Assert.True(Program.WaitFor(Function() Items(ed.lstOut).Any(Function(s) s.Contains("T Widget")), 15))
+            Assert.Equal("40|T40", Sql("SELECT CONCAT(SwitchPosition, '|', ProductCode) FROM ProductName WHERE ProductName = 'T Widget'"))
+            Assert.Equal("3.5|4.5|20", Sql("SELECT CONCAT(StandardCost, '|', StandardPrice, '|', ChangeoverMinutes) FROM StandardItem WHERE Itemnumber = 'T Widget'"))
+        Finally
+            Close(ed)
+            Sql("DELETE FROM ProductName WHERE ProductName = 'T Widget'")
+            Sql("DELETE FROM ItemSpecification WHERE ItemNumber = 'T Widget'")
+            Sql("DELETE FROM StandardItem WHERE Itemnumber = 'T Widget'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProductsAreGivenToAMachineWithAStandardTimeAndTakenBack()
         Dim ed = OpenEditor("Product Names")
         Const onPress3 As String = "SELECT StandardTime FROM ProductNamePLC WHERE PLCID = 3 AND ProductNameID = 2"
