@@ -375,7 +375,7 @@ Public Class EditorTests
         Try
             OpenAddView(ed, "Product Names", "Press3")
             ' Past start-up and the LEDs' clearing, whose waits hand keys on without their pre-processing.
-            Assert.True(Program.WaitFor(Function() Program.Scada.mMachines.Cast(Of Machine)().All(Function(m) m.FstPass > 0 And Not m.SettleTime And Not m.LinkLoss And m.LockTheStoppage), 60))
+            Assert.True(Program.WaitFor(Function() Program.Scada.mMachines.Cast(Of Machine)().All(Function(m) m.FstPass > 0 And Not m.SettleTime And Not m.LinkLoss And (m.LockTheStoppage Or m.Stoppage)), 60))
             ClickForKeys(grid, Program.CellPoint(grid, Program.OnUi(Function() grid.Columns("Itemnumber").Index), Program.OnUi(Function() grid.NewRowIndex)))
             ' The keys start just after a poll frame of Press1, while its reply is taken in.
             Dim before As Long = Program.PanelLogLength()
