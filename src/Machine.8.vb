@@ -378,7 +378,7 @@ ErrorHandler:
                     .STDMinutes = Format(mTotalSTDMinutes, "0.00")
                     .TotalMinutes = mTotalRunMinutes + mTotalStoppageMinutes
                     .SCADADownMinutes = mTotalSCADADownMinutes
-                    If mTotalRunMinutes > 0 And mTotalStoppageMinutes > 0 Then
+                    If mTotalRunMinutes + mTotalStoppageMinutes > 0 Then
                         ' Example: 400 run and 80 stoppage minutes give 400 / 480 × 100 = 83.33.
                         .Utilisation = Format(((mTotalRunMinutes / (mTotalStoppageMinutes + mTotalRunMinutes)) * 100), "0.00")
                     Else

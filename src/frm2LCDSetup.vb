@@ -342,6 +342,9 @@ PROC_ERR:
         StoppageStart = (Asc(strCommand2(13)) * 256) + Asc(strCommand2(14))
         StoppageEnd = (Asc(strCommand2(15)) * 256) + Asc(strCommand2(16))
         NoStoppages = (StoppageEnd - StoppageStart) / 16
+        ' The panel sends the address just past the last row; StoppageEnd holds the last row's offset,
+        ' as ButSetupfromDB sets it and ButSaveAll uses it, so a Write after a Read adds no blank row.
+        StoppageEnd -= 16
 
         ' The four start lines sit outside every span. The stoppage span also covers the category
         ' rows, because ButSaveAll sends its end 16 past StoppageEnd.

@@ -268,6 +268,13 @@ Public Class frmErrors
         End If
     End Sub
 
+    ' Mono's NumericUpDown writes back the number it has taken with its ChangingText flag set, and an
+    ' unchanged text leaves the flag set, so it takes the next number typed for its own write and Value
+    ' keeps the count before (Windows takes each). Each change of the text is the user's edit here.
+    Private Sub numUpDown_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numUpDown.TextChanged
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then GetType(UpDownBase).GetProperty("UserEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(numUpDown, True)
+    End Sub
+
     Private Sub cmdDelError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelError.Click
         'checks for current row, then gets the value in that row, this being the ref ID for the file to be
         'deleted in dell error.

@@ -10,6 +10,7 @@ Public Class Panel
     Public Pos(3) As Integer                         ' panel knobs: product, category, shift, stoppage
     Public ScadaPos(3) As Integer                    ' the SCADA values, same order
     Public Enter, EnterSent As Boolean
+    Public ShiftEnter As Boolean                     ' Enter pressed with the shift LED lit: it confirms a shift
     Public PowerUp As Boolean = True
     Public ShiftLed As Boolean                       ' shift knob turned: lit until an E frame
     Public FrameLeds(1) As Boolean                   ' stoppage / shift-change LED as the last poll left it
@@ -87,15 +88,16 @@ Public Class Panel
                 Counters(i) = If(cmd = "#"c, f(5 + 3 * i) * 65535L + f(6 + 3 * i) * 256 + f(7 + 3 * i), 0)
             Next
         End If
-        ' An Enter the PC has seen is accepted by "*"/"+" (classified) or by the reset-Enter flag.
+        ' An Enter the PC has seen is accepted by "*"/"+" (classified) or by the reset-Enter flag;
+        ' the shift knob becomes the SCADA shift only if that Enter confirmed a shift.
         If EnterSent AndAlso (cmd = "*"c OrElse cmd = "+"c OrElse f(16) = 1) Then
             Enter = False
             If cmd = "*"c OrElse cmd = "+"c Then ScadaPos(1) = Pos(1) : ScadaPos(3) = Pos(3)
-            If f(16) = 1 Then ScadaPos(2) = Pos(2)
+            If f(16) = 1 AndAlso ShiftEnter Then ScadaPos(2) = Pos(2)
         End If
         If f(22) = 1 Then ScadaPos(0) = f(20) : ScadaPos(2) = f(21)
-        ' A changeover accepted by the PC ("@") makes the product knob the SCADA product.
-        If cmd = "@"c Then ScadaPos(0) = Pos(0)
+        ' A changeover accepted by the PC ("@") makes the product, category and stoppage knobs the SCADA ones.
+        If cmd = "@"c Then ScadaPos(0) = Pos(0) : ScadaPos(1) = Pos(1) : ScadaPos(3) = Pos(3)
         ' The PC's request (bytes 14/15) lights an LED until an E frame or, for the stoppage LED,
         ' "-" puts it out; once the PC has seen it out and drops the request, a new one lights it
         ' again. The demo bytes 17/18 light them while set.

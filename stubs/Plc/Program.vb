@@ -8,7 +8,8 @@
 '   count <slave> <n>                 add n pulses at once
 '   product|category|shift|stoppage <slave> <pos>   turn a knob (shift also lights the shift LED)
 '   shifts <slave> <hh:mm>[,<hh:mm>...]   the machine's shift start times (stubs/start sends them)
-'   enter <slave>                     press Enter;  powerup <slave>  power-up flag back on
+'   enter <slave>                     press Enter (with the shift LED lit it confirms the shift knob);
+'   powerup <slave>                   power-up flag back on
 '   off <slave> / on <slave>          switch the panel off (it answers nothing) and on again
 '   fault <slave> <n>                 radio fault on poll replies: 0 none, 1 bad checksum, 2 another slave's number, 3 no reply,
 '                                     4 late reply (0.3 s)
@@ -82,7 +83,7 @@ Module Program
                 Case "shift" : p.Pos(2) = CInt(n) : p.ShiftLed = True
                 Case "stoppage" : p.Pos(3) = CInt(n)
                 Case "shifts" : p.ShiftStarts = w.Skip(2).SelectMany(Function(a) a.Split(","c)).Select(Function(t) TimeSpan.Parse(t)).ToList()
-                Case "enter" : p.Enter = True
+                Case "enter" : p.Enter = True : p.ShiftEnter = p.ShiftLed
                 Case "powerup" : p.PowerUp = True
                 Case "off" : p.Off = True
                 Case "on" : p.Off = False

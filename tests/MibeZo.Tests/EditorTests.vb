@@ -122,13 +122,18 @@ Public Class EditorTests
             Program.OnUi(Sub() AddHandler f.Resize, Sub() resized += 1)
             Threading.Thread.Sleep(1000)
             Assert.InRange(resized, 0, 2)
-            Program.OnUi(Sub()
-                             Assert.False(ed.SplitContainer1.Visible)
-                             f.numUpDown.Value = 2
-                             f.cmbView.PerformClick()
-                         End Sub)
-            Dim latest = Ids(f)
-            Assert.Equal(2, latest.Count)
+            Assert.False(Program.OnUi(Function() ed.SplitContainer1.Visible))
+            ' Each count typed into the box, one after the other, lists that many rows.
+            Dim latest As List(Of Integer) = Nothing
+            For Each count As Integer In {5, 2}
+                ' (Not at the View click's point in its window: Mono takes a second click there within the double-click time for a double-click.)
+                Program.Click(f.numUpDown, New Point(30, 10))
+                Program.Keys("ctrl+a")
+                Program.Keys(count.ToString(), True)
+                Program.Click(f.cmbView, New Point(10, 10))
+                latest = Ids(f)
+                Assert.Equal(count, latest.Count)
+            Next
             Assert.Equal(CInt(Sql("SELECT MAX(ErrorID) FROM Errors")), latest(0))
             Assert.True(latest(0) > latest(1))
 

@@ -169,6 +169,9 @@ Public Class LcdSetupTests
                              f.ButSaveAll.PerformClick()
                              f.DataGridView1.Rows.Clear()
                              f.butReadAll.PerformClick()
+                             ' A Write after the Read stores the same rows: the next Read finds no row added.
+                             f.ButSaveAll.PerformClick()
+                             f.butReadAll.PerformClick()
                              Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow).ToArray()
                              ' A row holds 16 characters, so a longer name comes back cut.
                              Assert.Equal(texts.Select(Function(t) Left(t, 16).PadRight(16)), rows.Select(Function(r) CStr(r.Cells("PLC").Value)))

@@ -101,6 +101,18 @@ Public Class MonitoringTests
             AndAlso Program.Scada.ToolStripStatusLabel3.Text = "Connected", 40))
         Dim shown As Integer = Program.OnUi(Function() CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value))
         Assert.True(Program.WaitFor(Function() CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value) > shown, 10), "the count does not rise")
+        ' The Total row's Utilisation is run minutes over run and stoppage minutes: 100.00 while the shifts have no stoppage minutes.
+        Dim utilisation As Object = Program.OnUi(Function()
+                                                     Dim shifts = m.MachinePeriods.Cast(Of Period)().Where(Function(p) p.PeriodName <> "Total").ToList()
+                                                     Dim stopped = shifts.Select(Function(p) p.StoppageMinutes).ToList()
+                                                     shifts.ForEach(Sub(p) p.StoppageMinutes = 0)
+                                                     m.CalcTheDayShiftTotals()
+                                                     Dim shownTotal As Object = m.MachinePeriods.Item(m.NumberOfShifts).ShiftUtilisation.Value
+                                                     For i As Integer = 0 To shifts.Count - 1 : shifts(i).StoppageMinutes = stopped(i) : Next
+                                                     m.CalcTheDayShiftTotals()
+                                                     Return shownTotal
+                                                 End Function)
+        Assert.Equal("100.00", utilisation)
     End Sub
 
     <Fact>
@@ -205,6 +217,9 @@ Public Class MonitoringTests
             Assert.True(Program.WaitFor(Function() m.SCADAProduct = product.SwitchPosition And m.ProductStart = start And m.TachoNewValue = 0, 20))
             Dim id As Integer = Program.OnUi(Function() m.CurrentPeriod.RealtimeUpdateID)
             Assert.True(Program.WaitFor(Function() CInt(Scalar("SELECT COUNT(*) FROM Quantity_Press1 WHERE RealTimeUpdateID = @p0 AND StartTime = @p1 AND GroupItemID = @p2", id, start, product.GroupItemID)) = 1, 20))
+            ' The machine's SCADA stoppage boxes show the changeover's category and stoppage.
+            Assert.True(Program.WaitFor(Function() m.txtStoppageCategoryScada.Text = Trim(changeover.SwitchPosition) & " - " & changeover.StoppageCategoryName _
+                And m.txtStoppageScada.Text = Trim(code.SwitchPosition) & " - " & code.StoppageName, 20))
         Finally
             Program.Panel("category 1 0")
             Program.Panel("stoppage 1 0")
@@ -260,6 +275,18 @@ Public Class MonitoringTests
                 DoubleClick(m, box)
                 Assert.True(PanelSays(2, key, PanelState(2)(key).Split("/"c)(0) & "/" & chosen), title & " " & chosen)
                 Assert.True(Program.WaitFor(Function() box.Text.StartsWith(chosen & " - "), 10))
+                If pick And key = "shift" Then
+                    ' A stoppage classified at the panel afterwards leaves the PC's shift on the panel and in the box.
+                    Dim knob As String = PanelState(2)("shift").Split("/"c)(0)
+                    RunThenStop(m)
+                    Dim category As StoppageCategory = OrdinaryCategory(m)
+                    Program.Panel("category 2 " & category.SwitchPosition)
+                    Program.Panel("enter 2")
+                    Program.Panel("category 2 0")
+                    Assert.True(Program.WaitFor(Function() CStr(LastLogged("Press2", "CategoryID")) = category.StoppageCategoryID, 20))
+                    Assert.False(Program.WaitFor(Function() Not box.Text.StartsWith(chosen & " - "), 3))
+                    Assert.Equal(knob & "/" & chosen, PanelState(2)("shift"))
+                End If
             Next
         Next
     End Sub
