@@ -282,8 +282,8 @@ Public Class MonitoringTests
                     Dim category As StoppageCategory = OrdinaryCategory(m)
                     Program.Panel("category 2 " & category.SwitchPosition)
                     Program.Panel("enter 2")
-                    Program.Panel("category 2 0")
                     Assert.True(Program.WaitFor(Function() CStr(LastLogged("Press2", "CategoryID")) = category.StoppageCategoryID, 20))
+                    Program.Panel("category 2 0")
                     Assert.False(Program.WaitFor(Function() Not box.Text.StartsWith(chosen & " - "), 3))
                     Assert.Equal(knob & "/" & chosen, PanelState(2)("shift"))
                 End If
