@@ -93,8 +93,8 @@ Partial Public Class frmEditorCore
         If gridData.DataSource Is bindSource Then gridData.DataSource = Nothing : gridData.DataSource = bindSource
     End Sub
 
-    ''' <summary>True on Mono's WinForms, whose grid the handlers below mend.</summary>
-    Private Shared ReadOnly onMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    ''' <summary>True on Mono's WinForms, whose grid the handlers below mend (frmErrors reads it too).</summary>
+    Friend Shared ReadOnly onMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     ''' <summary>The new-row line the current cell rests on while Mono may not start a row there.</summary>
     Private heldRow As DataGridViewRow
 

@@ -272,7 +272,7 @@ Public Class frmErrors
     ' unchanged text leaves the flag set, so it takes the next number typed for its own write and Value
     ' keeps the count before (Windows takes each). Each change of the text is the user's edit here.
     Private Sub numUpDown_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numUpDown.TextChanged
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then GetType(UpDownBase).GetProperty("UserEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(numUpDown, True)
+        If frmEditorCore.onMono Then GetType(UpDownBase).GetProperty("UserEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(numUpDown, True)
     End Sub
 
     Private Sub cmdDelError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelError.Click
