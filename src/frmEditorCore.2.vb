@@ -105,6 +105,9 @@ Partial Public Class frmEditorCore
         ' Nodes with children get no menu. The menu opens at the node's top-left corner.
         If treeMain.SelectedNode.GetNodeCount(True) > 0 Then Exit Sub
 
+        ' Mono's ContextMenuStrip.Show(Control, Point) does not make the control its SourceControl,
+        ' as Windows does (only Mono's own right-click sets it), and mnuOpen_Click picks the tree by it.
+        If onMono Then GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ContextMenu1, {sender})
         ContextMenu1.Show(sender, New Point(treeMain.SelectedNode.Bounds.X, _
                                                             treeMain.SelectedNode.Bounds.Y))
     End Sub

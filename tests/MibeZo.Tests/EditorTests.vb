@@ -169,8 +169,18 @@ Public Class EditorTests
     <Fact>
     Public Sub ErrorLogDeletesTheChosenRowThenAllRowsShown()
         Sql("INSERT INTO Errors ([Procedure], TimeHappened, ErrorCode, SlaveNumber) VALUES ('EditorPurge', '2001-03-05 10:00', 'a', 9), ('EditorPurge', '2001-03-05 10:01', 'b', 9), ('EditorPurge', '2001-03-05 10:02', 'c', 9)")
-        Dim ed = OpenEditor("Error Evaluation")
+        Dim ed = Program.OnUi(Function()
+                                  Program.Scada.mnuDataEditor.PerformClick()
+                                  Return Application.OpenForms.OfType(Of frmEditorCore)().Last()
+                              End Function)
         Try
+            ' Opened in the fresh editor as the user does: a double-click expands the folder, one on the node shows the menu, then Open.
+            For Each text As String In {"Data Mining", "Error Evaluation"}
+                Dim node As Rectangle = Program.OnUi(Function() ed.treeMain.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode)())).First(Function(n) n.Text = text).Bounds)
+                Program.Click(ed.treeMain, New Point(node.X + node.Width \ 2, node.Y + node.Height \ 2), 2)
+            Next
+            Dim open As Rectangle = Program.OnUi(Function() ed.mnuOpen.Bounds)
+            Program.Click(ed.ContextMenu1, New Point(open.X + open.Width \ 2, open.Y + open.Height \ 2))
             Dim f = ErrorsForm()
             Program.OnUi(Sub()
                              f.RadioButton1.Checked = True
