@@ -26,12 +26,12 @@ Public Class EditorTests
         End Using
     End Function
 
-    ''' <summary>Opens the editor as the main form's menu does and opens the named tree node.</summary>
-    Private Function OpenEditor(ByVal node As String) As frmEditorCore
+    ''' <summary>Opens the editor as the main form's menu does and opens the named tree node, if one is named.</summary>
+    Private Function OpenEditor(Optional ByVal node As String = Nothing) As frmEditorCore
         Return Program.OnUi(Function()
                                 Program.Scada.mnuDataEditor.PerformClick()
                                 Dim ed = Application.OpenForms.OfType(Of frmEditorCore)().Last()
-                                OpenNode(ed, ed.treeMain, node)
+                                If node IsNot Nothing Then OpenNode(ed, ed.treeMain, node)
                                 Return ed
                             End Function)
     End Function
@@ -169,10 +169,7 @@ Public Class EditorTests
     <Fact>
     Public Sub ErrorLogDeletesTheChosenRowThenAllRowsShown()
         Sql("INSERT INTO Errors ([Procedure], TimeHappened, ErrorCode, SlaveNumber) VALUES ('EditorPurge', '2001-03-05 10:00', 'a', 9), ('EditorPurge', '2001-03-05 10:01', 'b', 9), ('EditorPurge', '2001-03-05 10:02', 'c', 9)")
-        Dim ed = Program.OnUi(Function()
-                                  Program.Scada.mnuDataEditor.PerformClick()
-                                  Return Application.OpenForms.OfType(Of frmEditorCore)().Last()
-                              End Function)
+        Dim ed = OpenEditor()
         Try
             ' Opened in the fresh editor as the user does: a double-click expands the folder, one on the node shows the menu, then Open.
             For Each text As String In {"Data Mining", "Error Evaluation"}
