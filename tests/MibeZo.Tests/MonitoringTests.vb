@@ -102,12 +102,15 @@ Public Class MonitoringTests
         Dim shown As Integer = Program.OnUi(Function() CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value))
         Assert.True(Program.WaitFor(Function() CInt(m.MachineGrid.Rows(m.ShiftTime - 1).Cells("Out Quantity").Value) > shown, 10), "the count does not rise")
         ' The Total row's Utilisation is run minutes over run and stoppage minutes: 100.00 while the shifts have no stoppage minutes.
+        ' (The shift under way is given a run minute more: just after the day's first shift starts, the day has none yet.)
         Dim utilisation As Object = Program.OnUi(Function()
                                                      Dim shifts = m.MachinePeriods.Cast(Of Period)().Where(Function(p) p.PeriodName <> "Total").ToList()
                                                      Dim stopped = shifts.Select(Function(p) p.StoppageMinutes).ToList()
                                                      shifts.ForEach(Sub(p) p.StoppageMinutes = 0)
+                                                     m.CurrentPeriod.RunMinutes += 1
                                                      m.CalcTheDayShiftTotals()
                                                      Dim shownTotal As Object = m.MachinePeriods.Item(m.NumberOfShifts).ShiftUtilisation.Value
+                                                     m.CurrentPeriod.RunMinutes -= 1
                                                      For i As Integer = 0 To shifts.Count - 1 : shifts(i).StoppageMinutes = stopped(i) : Next
                                                      m.CalcTheDayShiftTotals()
                                                      Return shownTotal
