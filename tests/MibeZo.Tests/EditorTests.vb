@@ -41,6 +41,14 @@ Public Class EditorTests
     ''' WM_CONTEXTMENU message: Mono only sets SourceControl, which mnuOpen reads, on that path).
     ''' </summary>
     Private Shared Sub OpenNode(ByVal ed As frmEditorCore, ByVal tree As TreeView, ByVal text As String)
+        tree.SelectedNode = FindNode(tree, text)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {Message.Create(tree.Handle, &H7B, tree.Handle, New IntPtr(-1))})
+        ed.mnuOpen.PerformClick()
+        ed.ContextMenu1.Close()
+    End Sub
+
+    ''' <summary>The tree's node, at any depth, that shows text.</summary>
+    Private Shared Function FindNode(ByVal tree As TreeView, ByVal text As String) As TreeNode
         Dim all As New List(Of TreeNode)
         Dim walk As Action(Of TreeNodeCollection) = Sub(nodes)
                                                         For Each n As TreeNode In nodes
@@ -48,11 +56,8 @@ Public Class EditorTests
                                                         Next
                                                     End Sub
         walk(tree.Nodes)
-        tree.SelectedNode = all.First(Function(n) n.Text = text)
-        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {Message.Create(tree.Handle, &H7B, tree.Handle, New IntPtr(-1))})
-        ed.mnuOpen.PerformClick()
-        ed.ContextMenu1.Close()
-    End Sub
+        Return all.First(Function(n) n.Text = text)
+    End Function
 
     ''' <summary>
     ''' Answers the next modal dialog titled caption (message box or input box) with reply, typing
@@ -173,7 +178,7 @@ Public Class EditorTests
         Try
             ' Opened in the fresh editor as the user does: a double-click expands the folder, one on the node shows the menu, then Open.
             For Each text As String In {"Data Mining", "Error Evaluation"}
-                Dim node As Rectangle = Program.OnUi(Function() ed.treeMain.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode)())).First(Function(n) n.Text = text).Bounds)
+                Dim node As Rectangle = Program.OnUi(Function() FindNode(ed.treeMain, text).Bounds)
                 Program.Click(ed.treeMain, New Point(node.X + node.Width \ 2, node.Y + node.Height \ 2), 2)
             Next
             Dim open As Rectangle = Program.OnUi(Function() ed.mnuOpen.Bounds)
