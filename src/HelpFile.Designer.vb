@@ -30,7 +30,7 @@ Partial Class HelpFile
         Me.WebBrowser1.Name = "WebBrowser1"
         Me.WebBrowser1.Size = New System.Drawing.Size(652, 495)
         Me.WebBrowser1.TabIndex = 0
-        Me.WebBrowser1.Url = New System.Uri("C:\Documents and Settings\helpuser\My Documents\ReportsAndGraphsHelpFile.htm", System.UriKind.Absolute)
+        Me.WebBrowser1.Url = New System.Uri(System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "ReportsAndGraphsHelpFile.htm"), System.UriKind.Absolute)
         '
         'HelpFile
         '
