@@ -12,7 +12,7 @@ Partial Public Class Machine
     Private Sub MachineGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MachineGrid.CellDoubleClick
 
         ' RowIndex is -1 for the header row, which is ignored.
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
 
             If MachineGrid.Columns(e.ColumnIndex).Name = "Period" Then
                 ' The TOTAL row opens no detail view.
@@ -189,6 +189,8 @@ Partial Public Class Machine
 
                     Catch e1 As Exception
 
+                    Finally
+                        frmDisplayStops.Dispose()
                     End Try
 
 
@@ -358,6 +360,8 @@ Partial Public Class Machine
 
                     Catch ex As Exception
 
+                    Finally
+                        frmDisplayStops.Dispose()
                     End Try
 
 
@@ -374,17 +378,18 @@ Partial Public Class Machine
                     Dim sTemp As String = InputBox("Set Current Out Counter to ?", Me.MachineName, Me.TachoNewValue)
                     ' A cancelled InputBox returns "", so cancelling changes nothing.
                     If (sTemp <> "") And IsNumeric(sTemp) Then
+                        Dim lOutValue As Long = CLng(sTemp)
                         ' The timer goes off before any value changes and comes back on only after
                         ' SendPackage and the flag reset.
                         Me.thisScadaForm.EnabledTimer(Me, False)
-                        ' The counter keeps the value as typed, but CLng below sends it with
+                        ' The counter keeps the value as typed, but CLng sends it with
                         ' banker's rounding, so 12.5 is sent as 12 and 13.5 as 14. A value outside
                         ' the Long range passes IsNumeric but makes CLng throw an
                         ' OverflowException.
                         Me.TachoNewValue = CSng(sTemp)
                         TachoOldValue = TachoNewValue
                         ' Queue the change
-                        ChangePLCCounter(CLng(Me.InputValue), CLng(Me.InputValue2), CLng(sTemp), "#")
+                        ChangePLCCounter(CLng(Me.InputValue), CLng(Me.InputValue2), lOutValue, "#")
                         ' now send the package to the PLC if its waiting for a command
                         Me.thisScadaForm.SendPackage(Me)
 
@@ -401,11 +406,12 @@ Partial Public Class Machine
                     'WORT? Are we on the incoming counter??? OK, you want to change that, follow me!
                     Dim sTemp As String = InputBox("Set Current Input Counter to ?", Me.MachineName, Me.InputValue)
                     If (sTemp <> "") And IsNumeric(sTemp) Then
+                        Dim lInValue As Long = CLng(sTemp)
                         Me.thisScadaForm.EnabledTimer(Me, False)
                         Me.InputValue = CSng(sTemp)
                         Me.InputOldValue = Me.InputValue
                         ' Queue the change
-                        ChangePLCCounter(CLng(sTemp), CLng(Me.InputValue2), CLng(Me.TachoNewValue), "#")
+                        ChangePLCCounter(lInValue, CLng(Me.InputValue2), CLng(Me.TachoNewValue), "#")
                         ' now send the package to the PLC if its waiting for a command
                         Me.thisScadaForm.SendPackage(Me)
 
@@ -419,11 +425,12 @@ Partial Public Class Machine
                 If Me.MachineGrid.Columns(e.ColumnIndex).Name = "Input Quantity2" Then
                     Dim sTemp As String = InputBox("Set Current Input Counter2 to ?", Me.MachineName, Me.InputValue2)
                     If (sTemp <> "") And IsNumeric(sTemp) Then
+                        Dim lInValue2 As Long = CLng(sTemp)
                         Me.thisScadaForm.EnabledTimer(Me, False)
                         Me.InputValue2 = CSng(sTemp)
                         Me.InputOldValue2 = Me.InputValue2
                         ' Queue the change
-                        ChangePLCCounter(CLng(Me.InputValue), CLng(sTemp), CLng(Me.TachoNewValue), "#")
+                        ChangePLCCounter(CLng(Me.InputValue), lInValue2, CLng(Me.TachoNewValue), "#")
                         ' now send the package to the PLC if its waiting for a command
                         Me.thisScadaForm.SendPackage(Me)
 
@@ -452,6 +459,7 @@ Partial Public Class Machine
                 frmStatus.mMachine = Me
                 frmStatus.Text = "Change Product"
                 frmStatus.ShowDialog()
+                frmStatus.Dispose()
             Catch ex As Exception
                 startMsgBox(ex.Message, ex.Source.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -467,6 +475,7 @@ Partial Public Class Machine
                 frmStatus.mMachine = Me
                 frmStatus.Text = "Change Sift"
                 frmStatus.ShowDialog()
+                frmStatus.Dispose()
             Catch ex As Exception
                 startMsgBox(ex.Message, ex.Source.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
