@@ -236,12 +236,11 @@ Partial Public Class Machine
                     If Me.MachinePeriods.ChangeoverShift Is Nothing Then
                         .ShiftStart = DateAdd(DateInterval.Minute, .ShiftTime.TimeOfDay.TotalMinutes, newCurrentDate.Date)
                     Else
-                        ' This compares against the shift's time on today's date (Now.Date), not
-                        ' on newCurrentDate. A period whose time today is earlier than the
-                        ' changeover shift's start is moved 1440 minutes (one day) later. With the
-                        ' changeover shift starting at 22:00 today, a 06:00 period starts at 06:00
-                        ' on the day after newCurrentDate.
-                        If Me.MachinePeriods.ChangeoverShift.ShiftStart > DateAdd(DateInterval.Minute, .ShiftTime.TimeOfDay.TotalMinutes, Now.Date) Then
+                        ' This compares times of day only, whatever date either period holds. A
+                        ' period whose time of day is earlier than the changeover shift's time is
+                        ' moved 1440 minutes (one day) later. With the changeover shift starting
+                        ' at 22:00, a 06:00 period starts at 06:00 on the day after newCurrentDate.
+                        If Me.MachinePeriods.ChangeoverShift.ShiftTime.TimeOfDay > .ShiftTime.TimeOfDay Then
                             .ShiftStart = DateAdd(DateInterval.Minute, .ShiftTime.TimeOfDay.TotalMinutes + 1440, newCurrentDate.Date)
                         Else
                             .ShiftStart = DateAdd(DateInterval.Minute, .ShiftTime.TimeOfDay.TotalMinutes, newCurrentDate.Date)
