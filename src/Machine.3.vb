@@ -74,8 +74,8 @@ Partial Public Class Machine
                         Portperiod.InputQuantity2 = myDR("InQuantity2")
                     End If
 
-                    If Not IsDBNull(myDR("InQuantity")) Then  'This to prevent an error if InQuntity contains a value of NULL
-                        Portperiod.OutQuantity = myDR("InQuantity")
+                    If Not IsDBNull(myDR("OutQuantity")) Then  'This to prevent an error if OutQuantity contains a value of NULL
+                        Portperiod.OutQuantity = myDR("OutQuantity")
                     End If
 
 
