@@ -267,13 +267,13 @@ Partial Public Class Machine
                     ' Create item specification
                     Dim daItemSpec As New SqlDataAdapter
                     Dim dtNew As DataTable
-                    ' The TOP 1 read only supplies the column layout and adapter for NewRow. If
-                    ' the table is empty, nothing is added and iItemSpecID stays 0. The Job,
+                    ' The TOP 1 read only supplies the column layout and adapter for NewRow. A
+                    ' row is added even when the table is empty. The Job,
                     ' Quantity and ExtendedQuantity steps below follow the same rule.
                     sfw = "SELECT TOP 1 * "
                     sfw += "FROM [ItemSpecification] "
                     dtNew = GetTable("ItemSpecification", daItemSpec, conCore, sfw, True)
-                    If dtNew.Rows.Count > 0 Then
+                    If dtNew IsNot Nothing Then
                         dr = dtNew.NewRow
                         dr("ItemNumber") = sItemNumber
                         dr("Definition") = 0
@@ -305,7 +305,7 @@ Partial Public Class Machine
                     sfw = "SELECT TOP 1 * "
                     sfw += "FROM [Job] "
                     dtNew = GetTable("Job", daItemSpec, conCore, sfw, True)
-                    If dtNew.Rows.Count > 0 Then
+                    If dtNew IsNot Nothing Then
                         dr = dtNew.NewRow
                         dr("Manufacturer") = sManufacturer
                         dr("Model") = sModel
@@ -324,7 +324,7 @@ Partial Public Class Machine
                     sfw = "SELECT TOP 1 * "
                     sfw += "FROM [Quantity] "
                     dtNew = GetTable("Quantity", daItemSpec, conCore, sfw, True)
-                    If dtNew.Rows.Count > 0 Then
+                    If dtNew IsNot Nothing Then
                         dr = dtNew.NewRow
                         dr("Prime") = 0
                         dr("Scrap") = 0
@@ -339,7 +339,7 @@ Partial Public Class Machine
                     sfw = "SELECT TOP 1 * "
                     sfw += "FROM [ExtendedQuantity] "
                     dtNew = GetTable("ExtendedQuantity", daItemSpec, conCore, sfw, True)
-                    If dtNew.Rows.Count > 0 Then
+                    If dtNew IsNot Nothing Then
                         dr = dtNew.NewRow
                         dr("QuantityID") = iQuantityID
                         dr.Item("Slow Run Reason") = ""
@@ -493,6 +493,8 @@ Partial Public Class Machine
                         If dt.Rows.Count > 0 Then
                             ' If start timelog available then change dtStart to prev start timelog 
                             dtStart = DateTimeRemoveSeconds(dt.Rows(0).Item("TimeLog"))
+                        Else
+                            dtStart = dtNow
                         End If
 
                         ' Calculate running minutes (fAT)
@@ -608,6 +610,8 @@ Partial Public Class Machine
                         If dt.Rows.Count > 0 Then
                             ' If start timelog available then change dtStart to prev start timelog 
                             dtStart = DateTimeRemoveSeconds(dt.Rows(0).Item("TimeLog"))
+                        Else
+                            dtStart = dtNow
                         End If
 
                         ' Calculate running minutes (fAT)
