@@ -128,7 +128,7 @@ ThisError:
 
                     mySQLString = "Select top 1 * From LoggedData_" & MachineName & " order by LoggedID desc "
                     myPeriod = GetTable("LoggedData_" & MachineName, thisDataAdapter, conCore, mySQLString, True)
-                    myPeriod.Rows(0)("RealtimeUpdateID") = myRealTimeData.Rows(0)("RealtimeUpdateID")
+                    myPeriod.Rows(0)("RealtimeUpdateID") = MachinePeriods.Item(ShiftTime - 1).RealtimeUpdateID
 
                     thisDataAdapter.Update(myPeriod)
 
