@@ -231,9 +231,9 @@ errorhandler:
         If Not thisData2 Is Nothing Then
             thisData2.Dispose()
         End If
-        Exit Sub
         Call WriteErrors("ScreenDump", Err)
         Err.Clear()
+        Exit Sub
         Resume Next
 
     End Sub
@@ -340,7 +340,7 @@ errorhandler:
         ' A shift start later than now is treated as 24 hours back, and myCurrentDate moves to
         ' that day. A gap above 1440 loses one day, so 1500 becomes 60.
         If MyLong < 0 Then
-            myTemp = DateAdd("n", -1440, Now) 'if this python has reset at Midnight i.e. temp should not be < 0
+            myTemp = DateAdd("n", -1440, myTemp) 'if this python has reset at Midnight i.e. temp should not be < 0
             MyLong = DateDiff("n", myTemp, Now)
             myCurrentDate = myTemp.Date
         Else
