@@ -10,9 +10,9 @@ Partial Public Class Machine
         Dim vShiftsCounter As Boolean
         Dim myAdapter As New SqlClient.SqlDataAdapter
         Dim StoppageData As New DataTable
-        ' Any runtime error is logged by Err_Handler, and execution resumes at the next statement.
-        ' A failed read therefore does not stop the LED, command and shift steps further down, but
-        ' StoppageData may still hold an earlier table.
+        ' Any runtime error is logged by Err_Handler, and execution then goes to Exit_Handler,
+        ' which releases the table and adapter and returns. A failed read therefore also skips the
+        ' LED, command and shift steps further down.
         On Error GoTo Err_Handler
         Dim MySQL As String
         Dim vProduct As Product
@@ -364,6 +364,8 @@ CurrentPLCStoppage.IsProductChangeOver Then
         Else
             ResetEnterBit = False
         End If
+Exit_Handler:
+        On Error Resume Next
         If Not StoppageData Is Nothing Then
             StoppageData.Dispose()
         End If
@@ -374,7 +376,7 @@ CurrentPLCStoppage.IsProductChangeOver Then
 Err_Handler:
         WriteErrors("Machine.TestPLCResponce", Err)
         Err.Clear()
-        Resume Next
+        Resume Exit_Handler
 
     End Sub
 
