@@ -120,7 +120,7 @@ Public Class Machines
                         .Text = "Panel Change"
                         .Location = New System.Drawing.Point(20, 30)
                         ' Each label is sized to its measured text, with 2 px added to the width.
-                        .Size = New System.Drawing.Size(Label1.CreateGraphics.MeasureString(Label1.Text, Label1.Font).Width + 2, Label1.CreateGraphics.MeasureString(Label1.Text, Label1.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label1).Width + 2, MeasureLabel(Label1).Height)
                     End With
                     'Leds for PLC PANEL STATUS
                     With .LEDPanelChange
@@ -140,7 +140,7 @@ Public Class Machines
                         .Text = "Stoppage"
                         ' Labels in a row are placed 20 px to the right of the previous label.
                         .Location = New System.Drawing.Point(CInt(Label1.Left + Label1.Width + 20), 30)
-                        .Size = New System.Drawing.Size(Label2.CreateGraphics.MeasureString(Label2.Text, Label2.Font).Width + 2, Label2.CreateGraphics.MeasureString(Label2.Text, Label2.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label2).Width + 2, MeasureLabel(Label2).Height)
                     End With
                     'Led for Stoppage
                     With .LEDStoppage
@@ -157,7 +157,7 @@ Public Class Machines
                     With Label3
                         .Text = "Shift Change"
                         .Location = New System.Drawing.Point(CInt(Label2.Left + Label2.Width + 20), 30)
-                        .Size = New System.Drawing.Size(Label3.CreateGraphics.MeasureString(Label3.Text, Label3.Font).Width + 2, Label3.CreateGraphics.MeasureString(Label3.Text, Label3.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label3).Width + 2, MeasureLabel(Label3).Height)
                     End With
                     'Led for Shift Change
                     With .LEDShiftChange
@@ -180,7 +180,7 @@ Public Class Machines
                         ' The position scales with the box. For 390 x 200 it is 390 / 1.3 = 300
                         ' and 200 / 3 ≈ 66.7, which becomes 67 under implicit conversion.
                         .Location = New System.Drawing.Point(tmpMachine.PLCPanelStatusGroupBox.Width / 1.3, tmpMachine.PLCPanelStatusGroupBox.Height / 3)
-                        .Size = New System.Drawing.Size(Label4.CreateGraphics.MeasureString(Label4.Text, Label4.Font).Width + 2, Label4.CreateGraphics.MeasureString(Label4.Text, Label4.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label4).Width + 2, MeasureLabel(Label4).Height)
                     End With
                     'Leds for Enter
                     With .LEDEnter
@@ -213,7 +213,7 @@ Public Class Machines
 
                         .Text = "Shift Change Active"
                         .Location = New System.Drawing.Point(20, 30)
-                        .Size = New System.Drawing.Size(Label5.CreateGraphics.MeasureString(Label5.Text, Label5.Font).Width + 2, Label5.CreateGraphics.MeasureString(Label5.Text, Label5.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label5).Width + 2, MeasureLabel(Label5).Height)
                     End With
                     'Led Shift Change Active
                     With .LEDShiftChangeActive
@@ -229,7 +229,7 @@ Public Class Machines
                     With Label6
                         .Text = "Stoppage Active"
                         .Location = New System.Drawing.Point(CInt(Label5.Left + Label5.Width + 20), 30)
-                        .Size = New System.Drawing.Size(Label6.CreateGraphics.MeasureString(Label6.Text, Label6.Font).Width + 2, Label6.CreateGraphics.MeasureString(Label6.Text, Label6.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label6).Width + 2, MeasureLabel(Label6).Height)
                     End With
                     'Led Stoppage Active
                     With .LEDStoppageActive
@@ -245,7 +245,7 @@ Public Class Machines
                     With Label7
                         .Text = "Packet Received from PLC"
                         .Location = New System.Drawing.Point(CInt(Label6.Left + Label6.Width + 15), 30)
-                        .Size = New System.Drawing.Size(Label7.CreateGraphics.MeasureString(Label7.Text, Label7.Font).Width, Label7.CreateGraphics.MeasureString(Label7.Text, Label7.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label7).Width, MeasureLabel(Label7).Height)
                     End With
                     'Led for Packet Received From PLC
                     With .LEDPacketReceivedFromPLC
@@ -267,7 +267,7 @@ Public Class Machines
                         ' The height of the panel box is used here. At 200 this gives 200 / 1.8 ≈
                         ' 111.
                         .Location = New System.Drawing.Point(CInt(Label6.Left + Label6.Width + 20), CInt(tmpMachine.PLCPanelStatusGroupBox.Height / 1.8))
-                        .Size = New System.Drawing.Size(Label8.CreateGraphics.MeasureString(Label8.Text, Label8.Font).Width + 2, Label8.CreateGraphics.MeasureString(Label8.Text, Label8.Font).Height)
+                        .Size = New System.Drawing.Size(MeasureLabel(Label8).Width + 2, MeasureLabel(Label8).Height)
                     End With
                     'Led for Packet Sent to PLC
                     With .LEDPacketSendToPLC
@@ -328,7 +328,7 @@ Public Class Machines
     Default Public ReadOnly Property getMachine(ByVal MachineName As String) As Machine
         'DATAMODULE MACHINES COLLECTION-ITEM
         Get
-            Dim Index As Integer
+            Dim Index As Integer = -1
 
             ' Names are compared case-sensitively, and the first match wins.
             For Each DataMachine As Machine In Me
@@ -337,6 +337,7 @@ Public Class Machines
                     Exit For
                 End If
             Next
+            If Index < 0 Then Return Nothing
             Return CType(Me.InnerList.Item(Index), Machine)
         End Get
 
@@ -391,6 +392,13 @@ Public Class Machines
 		End If
 
 	End Sub
+
+	'----------------------------------------------------------------------------
+    Private Function MeasureLabel(ByVal rLabel As System.Windows.Forms.Label) As System.Drawing.SizeF
+        Using g As System.Drawing.Graphics = rLabel.CreateGraphics
+            Return g.MeasureString(rLabel.Text, rLabel.Font)
+        End Using
+    End Function
 
 	'----------------------------------------------------------------------------
 	Public Sub Load(ByRef rsLogger As DataSet, ByRef rfrmScada As frmScada, ByRef LoadReadOnly As Boolean)
