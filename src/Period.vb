@@ -551,7 +551,7 @@ Public Class Period
                 StringSQL = "SELECT * "
                 StringSQL = StringSQL & "FROM [OrderItem] "
                 StringSQL = StringSQL & "WHERE [OrderNum] = 'No Order' "
-                StringSQL = StringSQL & "AND [Item] >= '" & SqlQuote(ProductName) & "' "
+                StringSQL = StringSQL & "AND [Item] = '" & SqlQuote(ProductName) & "' "
                 Dim DaaOrderItem As New SqlClient.SqlDataAdapter
                 Dim DtOrderItem As DataTable = Parent.Parent.GetTable("OrderItem", DaaOrderItem, conCore, StringSQL, True)
                 Dim DrOrderItem As DataRow
@@ -683,7 +683,7 @@ Public Class Period
                 StringSQL = "SELECT * "
                 StringSQL = StringSQL & "FROM [OrderItem] "
                 StringSQL = StringSQL & "WHERE [OrderNum] = 'No Order' "
-                StringSQL = StringSQL & "AND [Item] >= '" & SqlQuote(ProductName) & "' "
+                StringSQL = StringSQL & "AND [Item] = '" & SqlQuote(ProductName) & "' "
                 Dim DaaOrderItem As New SqlClient.SqlDataAdapter
                 Dim DtOrderItem As DataTable = Parent.Parent.GetTable("OrderItem", DaaOrderItem, conCore, StringSQL, True)
                 Dim DrOrderItem As DataRow
