@@ -61,10 +61,10 @@ Public Class Periods
                 .ShiftChange = mShiftChange
                 If mShiftChange = True Then
                     Parent.ShiftChangeoverNumber = .GridRow
-                    ' Only hours are compared. With changeover at 06:00 and now 03:00 the shift
-                    ' day began yesterday. With changeover at 06:30 and now 06:10 it counts as
-                    ' today.
-                    If (Now.Hour >= .ShiftTime.Hour) Then
+                    ' Times of day are compared. With changeover at 06:00 and now 03:00 the shift
+                    ' day began yesterday. With changeover at 06:30 and now 06:10 it also began
+                    ' yesterday.
+                    If (Now.TimeOfDay >= .ShiftTime.TimeOfDay) Then
                         PeriodsDate = Now
                     Else
                         PeriodsDate = Now.AddDays(-1)
@@ -134,13 +134,13 @@ Public Class Periods
     End Sub
 
     ''' <summary>
-    ''' Sets Parent.CurrentPeriod to the last period with start &lt;= Now &lt; end. Only the exact
-    ''' name "Total" is skipped. If no period matches, CurrentPeriod keeps its old value.
+    ''' Sets Parent.CurrentPeriod to the last period with start &lt;= Now &lt; end. The name
+    ''' "Total" (any case) is skipped. If no period matches, CurrentPeriod keeps its old value.
     ''' </summary>
     Public Sub setActivePeriod()
         Dim ap As Period
         For Each ap In Me
-            If ap.PeriodName <> "Total" Then 'it's not the total
+            If UCase(ap.PeriodName) <> "TOTAL" Then 'it's not the total
                 ap.Status = ""
                 If Now() >= ap.ShiftStart And Now() < ap.ShiftEnd Then
                     Parent.CurrentPeriod = ap
