@@ -86,7 +86,7 @@ Public Class Products
   Public Sub Load(ByVal mGroupName As String, ByVal mScadaConnection As SqlConnection)
     Dim sqlCommand As SqlCommand
     Dim SQL As String
-    Dim dbReader As SqlDataReader
+    Dim dbReader As SqlDataReader = Nothing
 
 
     Try
@@ -130,6 +130,8 @@ Public Class Products
       ' Errors are only shown; products read before the failure stay in the list.
       startMsgBox(e.Message, e.Source.ToString + " - ProductsLoad", MessageBoxButtons.OK, MessageBoxIcon.Hand)
 
+    Finally
+      If Not dbReader Is Nothing Then dbReader.Close()
     End Try
   End Sub
 End Class
