@@ -218,8 +218,8 @@ Public Class StoppageCategories
     'load stoppage categories
     Public Sub Load(ByVal mGroupName As String, ByVal mScadaConnection As Data.SqlClient.SqlConnection)
         Dim SQLString As String
-        Dim SQLComm As Data.SqlClient.SqlCommand
-        Dim SQLReader As Data.SqlClient.SqlDataReader
+        Dim SQLComm As Data.SqlClient.SqlCommand = Nothing
+        Dim SQLReader As Data.SqlClient.SqlDataReader = Nothing
         Try
             Clear()
             ' Resetting the count makes a reload start category positions at 0 again.
@@ -276,6 +276,9 @@ Public Class StoppageCategories
             ' A failure stops the load partway, and the categories read before it stay in the
             ' list.
             startMsgBox(eStoppageCategoriesLoad.Message, eStoppageCategoriesLoad.Source.ToString & " - StoppageCategoriesLoad", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If SQLReader IsNot Nothing Then SQLReader.Close()
+            If SQLComm IsNot Nothing Then SQLComm.Dispose()
         End Try
     End Sub
 End Class
@@ -442,8 +445,8 @@ Public Class Stoppages
     'stoppages load
     Public Sub Load(ByVal mGroupName As String, ByVal mStoppageCategoryID As String, ByRef mScadaConnection As Data.SqlClient.SqlConnection)
         Dim SQLString As String
-        Dim SQLComm As Data.SqlClient.SqlCommand
-        Dim SQLReader As Data.SqlClient.SqlDataReader
+        Dim SQLComm As Data.SqlClient.SqlCommand = Nothing
+        Dim SQLReader As Data.SqlClient.SqlDataReader = Nothing
         Dim blnIsProductChange As Boolean
         Try
             Clear()
@@ -480,6 +483,9 @@ Public Class Stoppages
             SQLComm.Dispose()
         Catch eStoppagesLoad As Exception
             startMsgBox(eStoppagesLoad.Message, eStoppagesLoad.Source.ToString & " - StoppagesLoad", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If SQLReader IsNot Nothing Then SQLReader.Close()
+            If SQLComm IsNot Nothing Then SQLComm.Dispose()
         End Try
     End Sub
 
