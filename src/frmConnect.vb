@@ -7,6 +7,7 @@ Imports System.Reflection
 Public Class frmConnect
     Inherits System.Windows.Forms.Form
     Private mIsInitializing As Boolean
+    Private mLogonTypeLoaded As Boolean
     Private str_ServerName As String
     Private str_DatabaseName As String
     Private str_LogonUserName As String
@@ -142,8 +143,10 @@ LocalError:
     End Sub
 
     Private Sub frmConnect_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
-        ' Item(0) must exist when the form is activated. Each activation resets the checkbox from
+        ' Item(0) must exist when the form is activated. The first activation sets the checkbox from
         ' that first entry and runs the CheckStateChanged layout.
+        If mLogonTypeLoaded Then Exit Sub
+        mLogonTypeLoaded = True
         If Me.thisConnectionCollection.Item(0).Logon = "NT" Then
             chbLogonWithNT.CheckState = System.Windows.Forms.CheckState.Checked
         Else
@@ -316,6 +319,7 @@ LocalError:
         ' Closing is always cancelled, so the form is only hidden and can be shown again with its
         ' state kept.
         e.Cancel = True
+        Me.Hide()
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
