@@ -216,7 +216,7 @@ Partial Public Class frmEditorCore
                         datEditor.DelayCode.Columns("Info").Expression = "GroupdelayID + ' , ' + Description + ' , ' + ACODE + ' , ' + CategoryID + ' , ' + SubCategoryID"
                 End Select
 
-                myView = New DataView(datEditor.DelayCode, "GroupName = '" & cmbData.SelectedItem("GroupName") & "'", sorter & " ASC", DataViewRowState.CurrentRows)
+                myView = New DataView(datEditor.DelayCode, "GroupName = '" & Replace(Convert.ToString(cmbData.SelectedItem("GroupName")), "'", "''") & "'", sorter & " ASC", DataViewRowState.CurrentRows)
                 lstIn.DataSource = myView
                 lstIn.ValueMember = "GroupDelayID"
                 lstIn.DisplayMember = "INFO"
