@@ -276,6 +276,7 @@ Partial Public Class frmEditorCore
                                 arrAdapter(I, 0).Update(arrAdapter(I, 1))
                             Catch ex As DBConcurrencyException
                                 'nothing to accept in case that were causing the db concurrency
+                                Throw
                             End Try
                         Next
 
@@ -325,8 +326,8 @@ Partial Public Class frmEditorCore
                                             ".dbo.QueryLibrary where QueryName = @QueryName"
                     mycommand2 = New SqlCommand(mystring, conCoreEditor)
                     mycommand2.Parameters.AddWithValue("@QueryName", cmbTableSelect.Text)
+                    myreader2 = mycommand2.ExecuteReader
                     Using myreader2
-                        myreader2 = mycommand2.ExecuteReader
                         ' An unknown query name leaves the query box unchanged.
                         If myreader2.HasRows Then
                             myreader2.Read()

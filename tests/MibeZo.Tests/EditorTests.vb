@@ -520,9 +520,12 @@ Public Class EditorTests
             Program.OnUi(Sub() ed.butAdd.PerformClick())
             EditAndSave(ed, "Itemnumber", "No Production", "ChangeoverMinutes", 7)
             Assert.Equal(7.0, CDbl(Sql(minutes, "No Production")))
+            Program.OnUi(Function() Messages())
             Sql("UPDATE StandardItem SET StandardPrice = 2.5 WHERE Itemnumber = 'No Report'")
             EditAndSave(ed, "Itemnumber", "No Report", "ChangeoverMinutes", 7)
             Assert.IsType(Of DBNull)(Sql(minutes, "No Report"))
+            ' The save is reported as failed, not as done.
+            Assert.DoesNotContain("Update successful", Program.OnUi(Function() Messages()))
         Finally
             Close(ed)
             Sql("UPDATE StandardItem SET StandardPrice = NULL, ChangeoverMinutes = NULL WHERE Itemnumber IN ('No Production', 'No Report')")
