@@ -171,7 +171,7 @@ Partial Public Class frmEditorCore
                     Case "StandardItem1"
                         Try
                             objGridRow = gridData.Rows(e.RowIndex)
-                            If (Not IsDBNull(objGridRow.Cells("NewRowProductCode").Value) AndAlso objGridRow.Cells("NewRowProductCode").Value = "") Or IsDBNull(objGridRow.Cells("NewRowSwitchPosition").Value) Then
+                            If (IsDBNull(objGridRow.Cells("NewRowProductCode").Value) OrElse objGridRow.Cells("NewRowProductCode").Value = "") Or IsDBNull(objGridRow.Cells("NewRowSwitchPosition").Value) Then
                                 startMsgBox("Please insert a value into Newrow... Fields")
                                 gridData.Rows(e.RowIndex).ErrorText = "Invalid values specified"
                                 e.Cancel = True
@@ -267,7 +267,11 @@ Partial Public Class frmEditorCore
                         myData = New DataTable("Reader")
                         myCommand.CommandText = myStr2
                         myReader = myCommand.ExecuteReader
-                        myData.Load(myReader)
+                        Try
+                            myData.Load(myReader)
+                        Finally
+                            myReader.Close()
+                        End Try
                         bindSource.DataSource = myData
                     Else
                         myCommand = New SqlCommand(queryBox.Text, conCoreEditor)
@@ -396,7 +400,7 @@ Partial Public Class frmEditorCore
             End Using
         Catch ex As Exception
             startMsgBox(ex.Message, ex.Source.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            If Not myreader2.IsClosed Then myreader2.Close()
+            If myreader2 IsNot Nothing AndAlso Not myreader2.IsClosed Then myreader2.Close()
         End Try
     End Sub
 
