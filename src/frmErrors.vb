@@ -69,7 +69,7 @@ Public Class frmErrors
         End If
         If bydate = 2 Then
             'new version 
-            sql = "SELECT  * FROM [dbo].[Errors] where [TimeHappened] between @start and @end ORDER BY [ErrorID] ASC"
+            sql = "SELECT  * FROM [dbo].[Errors] where [TimeHappened] >= @start and [TimeHappened] < @end ORDER BY [ErrorID] ASC"
         End If
         If bydate = 3 Then 'time specific
             sql = "SELECT  * FROM [dbo].[Errors] where [TimeHappened] between @start" _
@@ -87,10 +87,10 @@ Public Class frmErrors
                 cmd.Parameters.AddWithValue("@day", DTPStart.Value.Day)
             End If
             If bydate = 2 Then
-                ' .Date cuts both pickers to midnight. With BETWEEN, a start of 01/03 and an end
-                ' of 05/03 covers 01/03 00:00 up to exactly 05/03 00:00.
+                ' .Date cuts both pickers to midnight. A start of 01/03 and an end of 05/03
+                ' covers 01/03 00:00 up to, but not including, 06/03 00:00.
                 cmd.Parameters.AddWithValue("@start", DTPStart.Value.Date)
-                cmd.Parameters.AddWithValue("@end", DTPEnd.Value.Date)
+                cmd.Parameters.AddWithValue("@end", DTPEnd.Value.Date.AddDays(1))
             End If
             If bydate = 3 Then
                 cmd.Parameters.AddWithValue("@start", DTPStart.Value)
@@ -102,14 +102,9 @@ Public Class frmErrors
             da.Fill(ds, "Results")
             DataGridErrors.DataSource = ds.Tables(0)
         Catch ex As Exception
-            ' OK reruns the same query by calling this method again. Cancel leaves the grid as it
-            ' was and skips setting lastViewChoice.
-            If MessageBox.Show("Please use the time specific option to select a smaller time frame ", _
- "Request is too large", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
-            Else
-                ReturnDateErrors(False)
-            End If
+            ' Shows the error, leaves the grid as it was and skips setting lastViewChoice.
+            MessageBox.Show(ex.Message, ex.Source.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         lastViewChoice = 2
     End Sub
@@ -184,7 +179,7 @@ Public Class frmErrors
             dt = DataGridErrors.DataSource
             noOfRows = dt.Rows.Count
             first = DataGridErrors.Item(0, 0).Value
-            second = DataGridErrors.Item(noOfRows - 1, 0).Value
+            second = DataGridErrors.Item(0, noOfRows - 1).Value
 
 
             DeleteMany(first, second, False)

@@ -155,6 +155,12 @@ Public Class EditorTests
                              f.cmbView.PerformClick()
                          End Sub)
             Assert.Equal({early, early + 1}, Ids(f))
+            ' The end day is listed too.
+            Program.OnUi(Sub()
+                             f.DTPEnd.Value = New Date(2001, 2, 3)
+                             f.cmbView.PerformClick()
+                         End Sub)
+            Assert.Equal({early, early + 1}, Ids(f))
 
             Program.OnUi(Sub()
                              f.RadioButton1.Checked = True
