@@ -84,23 +84,30 @@ KeyOK:
     End Sub
 
     Private Sub txtMultiplicationFactor0_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMultiplicationFactor0.KeyPress
-        ' This checks the value the text would have with the new digit added at the end. For
-        ' example, "100" plus "0" gives 1000 and is rejected, while "99.9" plus "9" gives 99.99
-        ' and is kept. An empty box skips the check, since one digit is always below 1000.
+        ' This checks the value the text would have with the new digit typed at the caret, in
+        ' place of any selected text. For example, "100" plus "0" gives 1000 and is rejected,
+        ' while "99.9" plus "9" gives 99.99 and is kept. An empty box skips the check, since one
+        ' digit is always below 1000.
         If Char.IsNumber(e.KeyChar) AndAlso txtMultiplicationFactor0.Text.Length > 0 Then
             ' Setting the key to Chr(0) drops the character.
-            If CSng(txtMultiplicationFactor0.Text & e.KeyChar) >= 1000 Then e.KeyChar = Chr(0)
+            If ExceedsLimit(txtMultiplicationFactor0, e.KeyChar) Then e.KeyChar = Chr(0)
         End If
     End Sub
     Private Sub txtMultiplicationFactor1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMultiplicationFactor1.KeyPress
         If Char.IsNumber(e.KeyChar) AndAlso txtMultiplicationFactor1.Text.Length > 0 Then
-            If CSng(txtMultiplicationFactor1.Text & e.KeyChar) >= 1000 Then e.KeyChar = Chr(0)
+            If ExceedsLimit(txtMultiplicationFactor1, e.KeyChar) Then e.KeyChar = Chr(0)
         End If
     End Sub
     Private Sub txtMultiplicationFactor3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMultiplicationFactor3.KeyPress
         If Char.IsNumber(e.KeyChar) AndAlso txtMultiplicationFactor3.Text.Length > 0 Then
-            If CSng(txtMultiplicationFactor3.Text & e.KeyChar) >= 1000 Then e.KeyChar = Chr(0)
+            If ExceedsLimit(txtMultiplicationFactor3, e.KeyChar) Then e.KeyChar = Chr(0)
         End If
     End Sub
+
+    Private Function ExceedsLimit(ByVal box As TextBox, ByVal keyChar As Char) As Boolean
+        Dim newText As String = box.Text.Remove(box.SelectionStart, box.SelectionLength).Insert(box.SelectionStart, keyChar.ToString())
+        Dim value As Single
+        Return Single.TryParse(newText, value) AndAlso value >= 1000
+    End Function
 
 End Class

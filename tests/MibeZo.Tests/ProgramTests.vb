@@ -72,11 +72,19 @@ Public Class ProgramTests
     Public Sub FactorsStayBelowAThousandAndBlanksBecomeOne()
         Dim thisFactor As New frmFactor
         Dim keyPress = GetType(frmFactor).GetMethod("txtMultiplicationFactor0_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' A digit goes in at the caret: after "100", then before the point of "100.5".
         thisFactor.txtMultiplicationFactor0.Text = "100"
+        thisFactor.txtMultiplicationFactor0.SelectionStart = 3
         Dim e As New KeyPressEventArgs("0"c)
         keyPress.Invoke(thisFactor, New Object() {Nothing, e})
         Assert.Equal(Chr(0), e.KeyChar)
+        thisFactor.txtMultiplicationFactor0.Text = "100.5"
+        thisFactor.txtMultiplicationFactor0.SelectionStart = 3
+        e = New KeyPressEventArgs("0"c)
+        keyPress.Invoke(thisFactor, New Object() {Nothing, e})
+        Assert.Equal(Chr(0), e.KeyChar)
         thisFactor.txtMultiplicationFactor0.Text = "99.9"
+        thisFactor.txtMultiplicationFactor0.SelectionStart = 4
         e = New KeyPressEventArgs("9"c)
         keyPress.Invoke(thisFactor, New Object() {Nothing, e})
         Assert.Equal("9"c, e.KeyChar)
