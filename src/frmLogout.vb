@@ -31,8 +31,8 @@ Public Class frmLogout
 
         With dtValue
             If .Rows.Count > 0 Then
-                gPriviledge = .Rows(0).Item("Priviledge")
                 If strPW = .Rows(0).Item("NTUserGroup") And .Rows(0).Item("Priviledge") = "S" Then
+                    gPriviledge = .Rows(0).Item("Priviledge")
                     CheckLogon = True
                 End If
             End If
