@@ -177,8 +177,8 @@ Public Class Shifts
     'shift load
     Public Sub Load(ByVal mPLCID As Integer, ByVal mScadaConnection As Data.SqlClient.SqlConnection)
         Dim SQLString As String
-        Dim SQLComm As Data.SqlClient.SqlCommand
-        Dim SQLReader As Data.SqlClient.SqlDataReader
+        Dim SQLComm As Data.SqlClient.SqlCommand = Nothing
+        Dim SQLReader As Data.SqlClient.SqlDataReader = Nothing
         Try
             ' Clearing and resetting the count makes a reload start switch positions at 0 again.
             Clear()
@@ -226,6 +226,9 @@ Public Class Shifts
         Catch eShiftsLoad As Exception
             ' A failure stops the load partway, and the shifts read before it stay in the list.
             startMsgBox(eShiftsLoad.Message, eShiftsLoad.Source.ToString & " - ShiftsLoad", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If SQLReader IsNot Nothing Then SQLReader.Close()
+            If SQLComm IsNot Nothing Then SQLComm.Dispose()
         End Try
     End Sub
 End Class
