@@ -542,6 +542,7 @@ Partial Public Class frmEditorCore
         Finally
             ' This resets the cursor even when loading throws.
             Me.Cursor = Cursors.Default
+            If myDataReader IsNot Nothing Then myDataReader.Close()
         End Try
     End Sub
     ''' <summary>
