@@ -319,7 +319,7 @@ ClearGrid_Error:
 
         Dim ShiftTime As Date
         Dim ChangeoverShift As Boolean
-        Dim ShiftIsChambg As Boolean
+        Dim ShiftIsChangeover As Boolean
 
         Dim ThisHour As Integer
         Dim StartHour As Integer
@@ -430,19 +430,19 @@ ClearGrid_Error:
             NewShift = 1
             For Each row In tbl.Rows
                 MachinePeriods.Parent = Me
-                ShiftIsChambg = False
+                ShiftIsChangeover = False
                 ' The local ShiftTime keeps the changeover shift's time for the Total row added
                 ' after the loop. If several rows are marked ChangeOver, the last one wins. If
                 ' none is, it keeps its default value, whose time of day is midnight.
                 If Not IsDBNull(row.Item("ChangeOver")) Then
-                    ShiftIsChambg = CBool(row.Item("ChangeOver"))
-                    If ShiftIsChambg Then
+                    ShiftIsChangeover = CBool(row.Item("ChangeOver"))
+                    If ShiftIsChangeover Then
                         ShiftTime = CDate(row.Item("ShiftTime"))
                     End If
                 End If
                 MachinePeriods.Add(row.Item("ShiftName").ToString, CDate(row.Item("ShiftTime")), _
-                  CInt(row.Item("ShiftDurationMinutes")), ShiftIsChambg)
-                If ShiftIsChambg Then
+                  CInt(row.Item("ShiftDurationMinutes")), ShiftIsChangeover)
+                If ShiftIsChangeover Then
                     ' The time is formatted as a short time string and parsed back, so
                     ' Me.ShiftChange carries only the time of day.
                     Me.ShiftChange = CDate(row.Item("ShiftTime").ToShortTimeString)
