@@ -26,12 +26,13 @@ Public Class frmLogout
 
         CheckLogon = False
 
-        strQuest = "SELECT Priviledge, ISNULL(NTUserGroup,'') as NTUserGroup FROM [Priviledges] WHERE [PersonID] = '" & Replace(strID, "'", "''") & "'"
+        strQuest = "SELECT Priviledge, NTUserGroup FROM [Priviledges] WHERE [PersonID] = '" & Replace(strID, "'", "''") & "'"
         dtValue = getDataTable(objAdapter, strQuest, conCore, False, False, "Priviledges")
 
         With dtValue
             If .Rows.Count > 0 Then
-                If strPW = .Rows(0).Item("NTUserGroup") And .Rows(0).Item("Priviledge") = "S" Then
+                ' A user with no password stored (NULL) is never let in, not even with an empty one.
+                If Not IsDBNull(.Rows(0).Item("NTUserGroup")) AndAlso strPW = .Rows(0).Item("NTUserGroup") And .Rows(0).Item("Priviledge") = "S" Then
                     gPriviledge = .Rows(0).Item("Priviledge")
                     CheckLogon = True
                 End If

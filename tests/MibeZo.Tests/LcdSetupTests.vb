@@ -255,6 +255,14 @@ Public Class LcdSetupTests
                     Unlock(f, "wrong")
                     Assert.Contains("Password wrong!", Messages)
                     Assert.False(f.GroupBox4.Enabled)
+                    ' A user with no password stored (NULL) is not let in with an empty one.
+                    Using c As New SqlClient.SqlCommand("UPDATE Priviledges SET NTUserGroup = NULL WHERE PersonID = 'admin'", conCore)
+                        c.ExecuteNonQuery()
+                        Unlock(f, "")
+                        c.CommandText = "UPDATE Priviledges SET NTUserGroup = 'secret' WHERE PersonID = 'admin'"
+                        c.ExecuteNonQuery()
+                    End Using
+                    Assert.False(f.GroupBox4.Enabled)
                     Unlock(f)
                     Assert.True(f.GroupBox4.Enabled)
                     Assert.Equal("Lock Settings", f.butUnlock.Text)
