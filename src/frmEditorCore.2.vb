@@ -102,14 +102,15 @@ Partial Public Class frmEditorCore
 #End Region
 
     Private Sub treeMain_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles treeSec.DoubleClick, treeMain.DoubleClick
-        ' Nodes with children get no menu. The menu opens at the node's top-left corner.
-        If treeMain.SelectedNode.GetNodeCount(True) > 0 Then Exit Sub
+        ' Nodes with children get no menu, nor empty space (no node selected). The menu opens at the
+        ' top-left corner of the node of the tree double-clicked (sender).
+        If sender.SelectedNode Is Nothing OrElse sender.SelectedNode.GetNodeCount(True) > 0 Then Exit Sub
 
         ' Mono's ContextMenuStrip.Show(Control, Point) does not make the control its SourceControl,
         ' as Windows does (only Mono's own right-click sets it), and mnuOpen_Click picks the tree by it.
         If onMono Then GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ContextMenu1, {sender})
-        ContextMenu1.Show(sender, New Point(treeMain.SelectedNode.Bounds.X, _
-                                                            treeMain.SelectedNode.Bounds.Y))
+        ContextMenu1.Show(sender, New Point(sender.SelectedNode.Bounds.X, _
+                                                            sender.SelectedNode.Bounds.Y))
     End Sub
     Private Sub FillData(ByVal thisStr As String)
         Try
