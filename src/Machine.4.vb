@@ -9,8 +9,8 @@ Partial Public Class Machine
         'Save a stoppage start or end in the relevant file
 
         Dim DataAdapter As New System.Data.SqlClient.SqlDataAdapter
-        ' Errors are logged by WriteErrors and execution resumes at the statement after the
-        ' failing one, so the steps after a failure still run.
+        ' Errors are logged by WriteErrors and the save ends there, so no later step (the row, the
+        ' ClockWorks copy, the period totals) runs after a load or update that failed.
         On Error GoTo ErrHandle
 
         Dim ShiftCount As Integer
@@ -49,8 +49,8 @@ Partial Public Class Machine
                 ' start row is saved first so that it is written before the end row.
                 If CurrentReading("Timelog") > StartOFRunTime Then
                     CurrentReading("Timelog") = StartOFRunTime
-                    StartOFRunTime = JoinUpdateDate 'Don't use currentperiod so that this will trickle down to next shift
                     DataAdapter.Update(DataTable)
+                    StartOFRunTime = JoinUpdateDate 'Don't use currentperiod so that this will trickle down to next shift
                 End If
 
 
@@ -222,7 +222,7 @@ Partial Public Class Machine
 ErrHandle:
         WriteErrors("Machine.SaveStoppages", Err)
         Err.Clear()
-        Resume Next
+        Exit Sub
     End Sub
 
 End Class
