@@ -908,8 +908,8 @@ Write_PLC_again:
 
         ' Category IDs go out in "Y" frames of eight two-byte entries in bytes 7-22. Bytes 5 and 6
         ' carry the first and last entry numbers, counted from 1. With NoCategory = 5, one frame
-        ' is sent carrying 1 and 5.
-        For ShiftNumber = 0 To NoCategory \ 9
+        ' is sent carrying 1 and 5; with 17, three frames carry 1-8, 9-16 and 17-17.
+        For ShiftNumber = 0 To (NoCategory - 1) \ 8
             thisCommandBuffer(0) = "<"
             thisCommandBuffer(1) = "^"
             thisCommandBuffer(2) = ">"
@@ -922,12 +922,13 @@ Write_PLC_again:
             Dim Stoppage As Integer
             TempStart = (ShiftNumber * 8) + 1
             thisCommandBuffer(5) = Chr(TempStart)
-            If ShiftNumber = NoCategory \ 9 Then
-                ' On the last frame, a remainder of zero sends the same number as first and last.
-                If (NoCategory Mod 9) = 0 Then
+            If ShiftNumber = (NoCategory - 1) \ 8 Then
+                ' The last frame ends at the last category. With no category, the one frame sends
+                ' the same number as first and last.
+                If NoCategory = 0 Then
                     TempEnd = TempStart
                 Else
-                    TempEnd = TempStart + (NoCategory Mod 9) - 1
+                    TempEnd = NoCategory
                 End If
             Else
                 TempEnd = TempStart + 7

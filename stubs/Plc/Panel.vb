@@ -140,6 +140,7 @@ Public Class Panel
             $"category={Pos(1)}/{ScadaPos(1)} shift={Pos(2)}/{ScadaPos(2)} stoppage={Pos(3)}/{ScadaPos(3)} enter={B(Enter)} " &
             $"powerup={B(PowerUp)} stopled={B(FrameLeds(0))} shiftled={B(ShiftLed OrElse FrameLeds(1))} rate={Rate} " &
             $"stoppages={Stoppages} on={B(CounterOn(0))},{B(CounterOn(1))},{B(CounterOn(2))} header={String.Join(",", Header)} " &
-            $"shifts={String.Join(",", ShiftStarts)} screen={Screen} display={Display} factors={String.Join(",", Factors.Select(Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture)))} box={String.Join(",", Box)} off={B(Off)}"
+            $"shifts={String.Join(",", ShiftStarts)} screen={Screen} display={Display} factors={String.Join(",", Factors.Select(Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture)))} box={String.Join(",", Box)} off={B(Off)} " &
+            $"categories={String.Join(",", Categories.Skip(1).Take(Header(12)))}"
     End Function
 End Class

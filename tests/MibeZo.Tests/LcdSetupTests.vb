@@ -134,6 +134,27 @@ Public Class LcdSetupTests
                     Next
                     Assert.Equal("0,64,0,128,0,128,0,192,0,192,1,128,5", PanelState(1, "header"))
                     Assert.Equal("H", PanelState(1, "screen"))
+
+                    ' Category IDs (their rows' offsets) go out eight to a frame: with 17 categories the
+                    ' 16th and the 17th reach the panel too.
+                    Dim categories = Program.Scada.mMachines.Cast(Of Machine)().First(Function(m) m.SlaveNumber = 1).MachineStoppageCategories
+                    Dim count As Integer = categories.NumberOfCategories
+                    Dim added As New List(Of StoppageCategory)
+                    Try
+                        For i As Integer = 1 To 12
+                            added.Add(categories.Add(CStr(900 + i), "Extra " & i))
+                            added.Last().MachineStoppages.Add(900 + i, "Stop " & i, "S" & i, False)
+                        Next
+                        f.ButSetupfromDB.PerformClick()
+                        f.ButSaveAll.PerformClick()
+                        Dim rows = f.DataGridView1.Rows.Cast(Of DataGridViewRow)()
+                        Assert.Equal(17, rows.Count(Function(r) CStr(r.HeaderCell.Value).StartsWith("Category")))
+                        Assert.Equal(String.Join(",", rows.Where(Function(r) CStr(r.HeaderCell.Value).StartsWith("Category")).Select(Function(r) r.Cells("Index").Value)),
+                                     PanelState(1, "categories"))
+                    Finally
+                        For Each c In added : categories.Remove(c) : Next
+                        categories.NumberOfCategories = count
+                    End Try
                 End Sub)
         Dim positions = Program.OnUi(Function()
                                          Using c As New SqlClient.SqlCommand("SELECT SwitchPosition FROM ShiftName ORDER BY ShiftNameID", conCore)
