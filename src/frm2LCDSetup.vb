@@ -622,7 +622,9 @@ PROC_ERR:
                                        e As DragEventArgs) _
             Handles DataGridView1.DragDrop
 #Region "Declarations"
-        Dim ht As DataGridView.HitTestInfo = DataGridView1.HitTest(e.X, e.Y)
+        ' The drop point comes in screen coordinates; HitTest takes the grid's own.
+        Dim pt As Point = DataGridView1.PointToClient(New Point(e.X, e.Y))
+        Dim ht As DataGridView.HitTestInfo = DataGridView1.HitTest(pt.X, pt.Y)
 #End Region
 
         Select Case ht.Type
@@ -630,10 +632,9 @@ PROC_ERR:
 
             Case DataGridViewHitTestType.Cell
                 If ht.ColumnIndex = 1 Then
-                    ' A drop on the PLC column writes the dragged text into the row above the one
-                    ' under the cursor.
-                    DataGridView1.Rows(ht.RowIndex - 1).Cells(ht.ColumnIndex).Value = e.Data.GetData(DataFormats.Text).ToString()
-                    DataGridView1.CurrentCell = DataGridView1.Rows(ht.RowIndex - 1).Cells(ht.ColumnIndex)
+                    ' A drop on the PLC column writes the dragged text into the row under the cursor.
+                    DataGridView1.Rows(ht.RowIndex).Cells(ht.ColumnIndex).Value = e.Data.GetData(DataFormats.Text).ToString()
+                    DataGridView1.CurrentCell = DataGridView1.Rows(ht.RowIndex).Cells(ht.ColumnIndex)
                 End If
 
             Case DataGridViewHitTestType.ColumnHeader

@@ -108,6 +108,17 @@ Public Class LcdSetupTests
                     f.DataGridView1.Rows(2).Cells("Scada").Value = "edited"
                     f.ButSetupfromDB.PerformClick()
                     Assert.Equal("Press1", ScadaTexts(f)(2))
+
+                    ' A stoppage name dragged onto the first row's PLC cell lands in that row.
+                    Dim source As Drawing.Point = f.DataGridView2.PointToScreen(f.DataGridView2.GetCellDisplayRectangle(f.DataGridView2.Columns("StoppageName").Index, 0, False).Location + New Drawing.Size(10, 5))
+                    Dim target As Drawing.Point = f.DataGridView1.PointToScreen(f.DataGridView1.GetCellDisplayRectangle(1, 0, False).Location + New Drawing.Size(10, 5))
+                    Process.Start("xdotool", $"mousemove {source.X} {source.Y} mousedown 1 sleep 0.3 mousemove {target.X - 5} {target.Y} sleep 0.3 mousemove {target.X} {target.Y} sleep 0.3 mouseup 1")
+                    Dim dropped As String = CStr(CType(f.DataGridView2.DataSource, DataTable).Rows(0)("StoppageName"))
+                    Dim until As Date = Now.AddSeconds(10)
+                    Do Until CStr(f.DataGridView1.Rows(0).Cells(1).Value) = dropped OrElse Now > until
+                        Application.DoEvents()
+                    Loop
+                    Assert.Equal(dropped, CStr(f.DataGridView1.Rows(0).Cells(1).Value))
                 End Sub)
     End Sub
 
