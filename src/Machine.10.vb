@@ -521,10 +521,10 @@ Partial Public Class Machine
         sSQL = "SELECT * "
         sSQL += "FROM " & sTABLENAME & Me.MachineName & " "
         sSQL += "WHERE RealTimeUpdateID = " & RealtimeUpdateID & " "
-        ' The date goes in as the Date's default string for the current culture, which has no
-        ' fractional seconds. A match depends on SQL Server reading that form and on StartTime
-        ' holding whole seconds. With no match, a new row is inserted.
-        sSQL += "AND StartTime = '" & StartTime & "' "
+        ' The date goes in as yyyy-MM-dd HH:mm:ss whatever the culture, with no fractional
+        ' seconds, so a match depends on StartTime holding whole seconds. With no match, a new row
+        ' is inserted.
+        sSQL += "AND StartTime = '" & DateTimeToSqlString(StartTime) & "' "
 
         mdaDatatable = GetTable(sTABLENAME & Me.MachineName, mdaDataAdapter, conCore, sSQL, True)
 

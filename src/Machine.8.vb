@@ -589,7 +589,7 @@ ErrorHandler:
                 strSQL = "SELECT * "
                 strSQL += "FROM Quantity_" & MachineName & " "
                 strSQL += "WHERE RealTimeUpdateID = " & dr.Item("RealtimeUpdateID") & " "
-                strSQL += "And StartTime >= '" & dr.Item("PeriodStart") & "' "
+                strSQL += "And StartTime >= '" & DateTimeToSqlString(dr.Item("PeriodStart")) & "' "
                 ' Newest first, so Rows(0) holds the quantities last recorded since the period
                 ' start and sets the current product.
                 strSQL += "Order by StartTime Desc "
@@ -775,9 +775,9 @@ ErrorHandler:
 
         count = tabletoUse.Rows.Count
 
-        ' The dialog opens only when the table has more than one column. Otherwise an empty string
-        ' is returned and nothing is saved.
-        If count > 1 Then
+        ' The dialog opens only when the table has a column past the first two to offer. Otherwise
+        ' an empty string is returned and nothing is saved.
+        If count > fixCount Then
 
             Dim prod As New frmProdSelection
             While fixCount < count
