@@ -173,7 +173,8 @@ Public Class CWXConnections
         Dim thisKey As Microsoft.Win32.RegistryKey
         aConnectionKey = "SOFTWARE\\Syvodor Systems\\Interface"
         thisKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(aConnectionKey)
-        thisKey.DeleteValue(sValueName)
+        ' A value that was never saved, such as that of Load's default entry, is no error.
+        thisKey.DeleteValue(sValueName, False)
         thisKey.Close()
         thisKey = Nothing
     End Sub

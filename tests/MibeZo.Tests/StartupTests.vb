@@ -26,4 +26,41 @@ Public Class StartupTests
                      End Sub)
     End Sub
 
+    <Fact>
+    Public Sub OnAPcWithNoSavedConnectionTheOfferedDefaultCanBeRemoved()
+        Const sKey As String = "SOFTWARE\\Syvodor Systems\\Interface"
+        Dim saved As New Dictionary(Of String, Object)
+        Dim failure As Exception = Nothing
+        Dim left As Integer = -1
+        Program.OnUi(Sub()
+                         Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sKey)
+                             For Each name In key.GetValueNames().Where(Function(n) n.StartsWith("Connection"))
+                                 saved(name) = key.GetValue(name)
+                                 key.DeleteValue(name)
+                             Next
+                         End Using
+                         Dim connections As New CWXConnections
+                         connections.Load(True)
+                         Dim dialog As New frmConnect With {.thisConnectionCollection = connections}
+                         ProgramFixture.WhenShown(Of frmConnect)(Sub(d)
+                                                                     ProgramFixture.WhenShown(Function(m) m.GetType().Name = "MessageBoxForm",
+                                                                                              Sub(m) m.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick())
+                                                                     Try
+                                                                         d.cmdRemove.PerformClick()
+                                                                     Catch ex As Exception
+                                                                         failure = ex
+                                                                     End Try
+                                                                     left = connections.Count
+                                                                     d.Hide()
+                                                                 End Sub)
+                         dialog.ShowDialog()
+                         dialog.Dispose()
+                         Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sKey)
+                             For Each pair In saved : key.SetValue(pair.Key, pair.Value) : Next
+                         End Using
+                     End Sub)
+        Assert.Null(failure)
+        Assert.Equal(0, left)
+    End Sub
+
 End Class
