@@ -69,7 +69,7 @@ Public Class CWXConnections
             For Each thisResolver In Me
                 i = i + 1
                 thisResolver.Index = i - 1
-                SetRegKeyValue("Connection" & i, thisResolver.NetworkServer & "," & thisResolver.Database & "," & thisResolver.Logon & "," & thisResolver.UserID & "," & thisResolver.Password & "," & thisResolver.InterfaceLocation)
+                SetRegKeyValue("Connection" & i, JoinFields(thisResolver.NetworkServer, thisResolver.Database, thisResolver.Logon, thisResolver.UserID, thisResolver.Password, thisResolver.InterfaceLocation))
             Next
             i = i + 1
             aConnectionKey = "SOFTWARE\\Syvodor Systems\\Interface"
@@ -95,7 +95,15 @@ Public Class CWXConnections
         UseDropDown = True
         If GetRegKeyValue("UseDropDown") = "No" Then UseDropDown = False
         Do While GetRegKeyValue("Connection" & i) <> ""
-            subStrings = Split(GetRegKeyValue("Connection" & i), ",")
+            ' A field holding a comma or a quote is saved in quotes (JoinFields); a value that the
+            ' quotes do not fit is split at every comma, as before.
+            Try
+                Using parser As New FileIO.TextFieldParser(New IO.StringReader(GetRegKeyValue("Connection" & i))) With {.Delimiters = {","}, .TrimWhiteSpace = False}
+                    subStrings = parser.ReadFields()
+                End Using
+            Catch eFormat As FileIO.MalformedLineException
+                subStrings = Split(GetRegKeyValue("Connection" & i), ",")
+            End Try
             With Me
                 Select Case UBound(subStrings)
                     Case 6
@@ -116,7 +124,7 @@ Public Class CWXConnections
     Public Sub Save(ByRef cNetworkServer As String, ByRef cDatabase As String, ByRef cLogon As String, ByRef cUID As String, ByRef cPWD As String, ByRef cInterfaceLocation As String)
         Dim i3 As Int32
 
-        SetRegKeyValue("Connection1", cNetworkServer & "," & cDatabase & "," & cLogon & "," & cUID & "," & cPWD & "," & cInterfaceLocation)
+        SetRegKeyValue("Connection1", JoinFields(cNetworkServer, cDatabase, cLogon, cUID, cPWD, cInterfaceLocation))
         Dim i As Int32 = 2
         Dim aConnectionKey As String
         Dim thisKey As Microsoft.Win32.RegistryKey
@@ -130,7 +138,7 @@ Public Class CWXConnections
                 If thisResolver.NetworkServer = cNetworkServer And thisResolver.Database = cDatabase And thisResolver.Logon = cLogon And thisResolver.UserID = cUID And thisResolver.Password = cPWD And thisResolver.InterfaceLocation = cInterfaceLocation Then
 
                 Else
-                    SetRegKeyValue("Connection" & i, thisResolver.NetworkServer & "," & thisResolver.Database & "," & thisResolver.Logon & "," & thisResolver.UserID & "," & thisResolver.Password & "," & thisResolver.InterfaceLocation)
+                    SetRegKeyValue("Connection" & i, JoinFields(thisResolver.NetworkServer, thisResolver.Database, thisResolver.Logon, thisResolver.UserID, thisResolver.Password, thisResolver.InterfaceLocation))
                     i = i + 1
                 End If
             End If
@@ -147,6 +155,15 @@ Public Class CWXConnections
         thisKey.Close()
         thisKey = Nothing
     End Sub
+
+    ' The fields joined by commas; one holding a comma or a quote goes in quotes, its quotes
+    ' doubled, so that Load reads it back whole (a server "name,port" or a password with a comma).
+    Private Function JoinFields(ByVal ParamArray fields() As String) As String
+        For f As Integer = 0 To UBound(fields)
+            If InStr(fields(f), ",") > 0 Or InStr(fields(f), Chr(34)) > 0 Then fields(f) = Chr(34) & Replace(fields(f), Chr(34), Chr(34) & Chr(34)) & Chr(34)
+        Next
+        Return Join(fields, ",")
+    End Function
 
     Private Function GetRegKeyValue(ByRef sValueName As String) As String
         Dim aConnectionKey As String

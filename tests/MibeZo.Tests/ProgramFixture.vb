@@ -27,8 +27,7 @@ Public Class ProgramFixture
 
         Dim ready As New ManualResetEvent(False)
         Dim ui As New Thread(Sub()
-                                 ' A saved "server,port" does not survive the comma-separated registry value, so
-                                 ' the connection is typed into the dialog.
+                                 ' The connection is typed into the dialog, as the user does.
                                  WhenShown(Of frmConnect)(Sub(f)
                                                               f.cboInterface.Text = sServer
                                                               f.cboDataBaseName.Text = "BSContainers"

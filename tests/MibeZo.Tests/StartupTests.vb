@@ -27,11 +27,12 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub OnAPcWithNoSavedConnectionTheOfferedDefaultCanBeRemoved()
+    Public Sub OnAPcWithNoSavedConnectionTheOfferedDefaultCanBeRemovedAndASavedOneKeepsItsCommas()
         Const sKey As String = "SOFTWARE\\Syvodor Systems\\Interface"
         Dim saved As New Dictionary(Of String, Object)
         Dim failure As Exception = Nothing
         Dim left As Integer = -1
+        Dim password As String = Nothing
         Program.OnUi(Sub()
                          Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sKey)
                              For Each name In key.GetValueNames().Where(Function(n) n.StartsWith("Connection"))
@@ -55,12 +56,21 @@ Public Class StartupTests
                                                                  End Sub)
                          dialog.ShowDialog()
                          dialog.Dispose()
+                         ' As frmScada_Load does after its own connect dialog: Mono leaves the main form disabled.
+                         Program.Scada.Enabled = True
+                         ' As after a connect, the connection is saved; one with a comma in its password loads whole.
+                         connections.Save("127.0.0.1", "BSContainers", "SQL", "scada", "sc,ada", "")
+                         Dim reloaded As New CWXConnections
+                         reloaded.Load(True)
+                         password = reloaded.Item(0).Password
                          Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(sKey)
+                             key.DeleteValue("Connection1", False)
                              For Each pair In saved : key.SetValue(pair.Key, pair.Value) : Next
                          End Using
                      End Sub)
         Assert.Null(failure)
         Assert.Equal(0, left)
+        Assert.Equal("sc,ada", password)
     End Sub
 
 End Class
