@@ -126,6 +126,7 @@ Public Class frmScada
     Private Async Function PollMachine(ByVal thisMachine As Machine) As Task
         Dim sReply As String
         Dim bSetByUser As Boolean = thisMachine.ProductSetByUser
+        Dim sSent As String = thisMachine.SCADAProduct & "/" & thisMachine.SCADAShift
         Try
             WritePackage(thisMachine)
             sReply = Await Task.Run(Function() ReadRFBytes(False))
@@ -134,11 +135,14 @@ Public Class frmScada
                     For i As Integer = 0 To 32
                         thisMachine.myBuffer(i) = sReply(i)
                     Next
-                    ' A product or shift chosen while this reply was awaited was not in the packet:
-                    ' DoMachine reads past this reply, and the choice goes with the next packet.
-                    bSetByUser = thisMachine.ProductSetByUser And Not bSetByUser
+                    ' A product or shift chosen while this reply was awaited (frmStatus set the flag,
+                    ' or changed them while it was set) was not in the packet: DoMachine reads past
+                    ' this reply, the panel's shift in it does not replace the choice, and the choice
+                    ' goes with the next packet.
+                    bSetByUser = thisMachine.ProductSetByUser And (Not bSetByUser Or sSent <> thisMachine.SCADAProduct & "/" & thisMachine.SCADAShift)
+                    Dim nProduct As Short = thisMachine.SCADAProduct, nShift As Short = thisMachine.SCADAShift
                     thisMachine.DoMachine()
-                    If bSetByUser Then thisMachine.ProductSetByUser = True
+                    If bSetByUser Then thisMachine.ProductSetByUser = True : thisMachine.SCADAProduct = nProduct : thisMachine.SCADAShift = nShift
                     Exit Function
                 End If
                 thisMachine.CRCCount = thisMachine.CRCCount + 1
