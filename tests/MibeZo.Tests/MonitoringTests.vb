@@ -267,6 +267,7 @@ Public Class MonitoringTests
             Dim before As Integer = Program.OnUi(Function() If(title = "Change Product", m.SCADAProduct, m.SCADAShift))
             Dim chosen As String = ""
             For Each pick As Boolean In New Boolean() {True, False}
+                chosen = ""
                 Program.OnUi(Sub()
                                  ProgramFixture.WhenShown(Of frmStatus)(Sub(f)
                                                                             Assert.Equal(title, f.Text)
@@ -276,6 +277,8 @@ Public Class MonitoringTests
                                                                         End Sub)
                              End Sub)
                 DoubleClick(m, box)
+                ' The dialog may be answered after the double-click returns.
+                Assert.True(Program.WaitFor(Function() chosen <> "", 10))
                 Assert.True(PanelSays(2, key, PanelState(2)(key).Split("/"c)(0) & "/" & chosen), title & " " & chosen)
                 Assert.True(Program.WaitFor(Function() box.Text.StartsWith(chosen & " - "), 10))
                 If pick And key = "shift" Then
